@@ -1,0 +1,128 @@
+Public Class ClipboardWatcherform
+
+	Private WithEvents watcher As ClipboardWatcher = ClipboardWatcher.Singleton
+	''' <summary>
+	''' clipboard and clipboard_formats grow and shrink together, so one index addresses both an
+	''' entry's data and its format.
+	''' </summary>
+	Private clipboard As New List(Of Object)
+	Private clipboard_formats As New List(Of String)
+	''' <summary>
+	''' Changed does nothing while this is True. The double-click handlers set it around their own
+	''' clipboard write so a restored entry is not recorded again.
+	''' </summary>
+	Private ignorier_change As Boolean = False
+	Private number As Integer = 0
+	Private oldclipboard As Object = New Object()
+	Private oldtext As String = ""
+	Private Sub Changed() Handles watcher.Changed
+		If ignorier_change = False Then
+			' Only the first format reported decides how the entry is handled.
+			Dim formats() As String = My.Computer.Clipboard.GetDataObject.GetFormats(True)
+			If formats Is Nothing OrElse formats.Length = 0 Then
+				Exit Sub
+			End If
+			Dim format As String = formats(0)
+			' Shell file copies are handled like a file drop list.
+			If format = "Shell IDList Array" Then
+				format = "FileDrop"
+			End If
+			If format.ToLower.Contains("text") Or format.ToLower.Contains("string") Then
+				' Text is stored only when it differs from the last stored text.
+				If oldtext <> CStr(My.Computer.Clipboard.GetData(format)) Then
+					clipboard_formats.Add(format)
+					clipboard.Add(My.Computer.Clipboard.GetData(format))
+					oldtext = My.Computer.Clipboard.GetData(format)
+				End If
+			End If
+
+			Dim f() As String = My.Computer.Clipboard.GetDataObject.GetFormats
+			Dim m As Object = My.Computer.Clipboard.GetData(format)
+			Dim info As String = ""
+			Dim title As String = ""
+			Dim i As New System.Windows.Forms.ListViewItem
+			Select Case format
+				Case "System.String"
+					info = My.Computer.Clipboard.GetText
+					title = My.Computer.Clipboard.GetText
+					i.Text = My.Computer.Clipboard.GetText
+				Case "FileDrop"
+					info = My.Resources.ClipboardWatcher_Changed_File
+					For Each s As String In My.Computer.Clipboard.GetFileDropList()
+						info &= s & "|"
+					Next
+				Case Else
+					If format.Contains("text") Then
+						info = My.Computer.Clipboard.GetText
+						title = My.Computer.Clipboard.GetText
+						i.Text = My.Computer.Clipboard.GetText
+					ElseIf format = "Embed Source" Or format.ToLower.Contains("bitmap") Or format.ToLower.Contains("image") Then
+						Dim erg As Boolean = False
+						Try
+							Dim image As Bitmap
+							image = CType(My.Computer.Clipboard.GetImage, Bitmap)
+							erg = True
+							' number is the image key, so each image gets its own key: the first
+							' is 0, the next 1.
+							ImageList1.Images.Add(number, image)
+							i.ImageKey = number
+							number += 1
+							info = ""
+						Catch ex As Exception
+						End Try
+					Else
+						info = My.Resources.ClipboardWatcher_Changed_unkownType
+					End If
+			End Select
+			' On an empty list the item is added here. The check below then compares it with
+			' itself and adds nothing.
+			If ItemsListView.Items.Count = 0 Then
+				i.SubItems.Add(My.Computer.Clock.LocalTime)
+				ItemsListView.Items.Add(i)
+			End If
+			' A row is added only when its text or image key differs from the last row.
+			If ItemsListView.Items(ItemsListView.Items.Count - 1).Text <> i.Text Or ItemsListView.Items(ItemsListView.Items.Count - 1).ImageKey <> i.ImageKey Then
+				i.SubItems.Add(My.Computer.Clock.LocalTime)
+				ItemsListView.Items.Add(i)
+			End If
+		End If
+	End Sub
+
+	Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ListBox1.DoubleClick
+		ignorier_change = True
+		Dim index As Integer = ListBox1.SelectedIndex
+		Dim format As String = clipboard_formats.Item(index)
+		My.Computer.Clipboard.SetData(format, clipboard.Item(index))
+		ListBox1.Items.RemoveAt(index)
+		clipboard.RemoveAt(index)
+		clipboard_formats.RemoveAt(index)
+		ignorier_change = False
+	End Sub
+
+	Private Sub ClipboardWatcherform_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+
+	End Sub
+
+	Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItemsListView.DoubleClick
+		ignorier_change = True
+		Dim index As Integer = ItemsListView.SelectedIndices.Item(0)
+		Dim format As String = clipboard_formats.Item(index)
+		My.Computer.Clipboard.SetData(format, clipboard.Item(index))
+		ItemsListView.Items.RemoveAt(index)
+		clipboard.RemoveAt(index)
+		clipboard_formats.RemoveAt(index)
+		ignorier_change = False
+	End Sub
+
+	Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearButton.Click
+		My.Computer.Clipboard.Clear()
+	End Sub
+
+	Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteButton.Click
+		For i = 0 To ItemsListView.SelectedIndices.Count - 1
+			clipboard.Remove(ItemsListView.SelectedIndices.Item(i))
+			ItemsListView.Items.RemoveAt(ItemsListView.SelectedIndices.Item(i))
+			clipboard_formats.RemoveAt(i)
+		Next
+	End Sub
+End Class

@@ -1,0 +1,52 @@
+Partial Class MainFrm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents EditMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents ViewMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents ExtrasMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents HelpMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents ExitMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents SettingsMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents ExtensionsMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents PrintMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents PrintDialogMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents PrintPreviewMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents AboutMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents CodeGalleryMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents LivePreviewMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents OpenFileMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents SaveFileMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents SaveAsMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents SaveAllMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents RenameMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents CloseDocumentMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents CopyMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents PasteMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents CutMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents UndoMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents RedoMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents MarkAllMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents UnselectMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents CloseWindowsMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents CloseWindowsToCurrentMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents NewFileMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents SitemapExplorerMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents LinkcheckerMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents ExtensionManagerMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents UpdatesMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents Meldungausblenden As Timer
+    Friend WithEvents MenuItem31 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem29 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem34 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem32 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem33 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem35 As System.Windows.Forms.MenuItem
+    Friend WithEvents CompactViewMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents ClipboardwatcherMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem40 As System.Windows.Forms.MenuItem
+    Public WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents EditorUndoMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents EditorRedoMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents EditorCopyMenuItem As System.Windows.Forms.MenuItem
+End Class

@@ -1,0 +1,12 @@
+Public Class XRefItem
+    Public Property Offset As Integer
+    Public Property GenerationNumber As Integer
+    Public Property Status As XRefItemStatus
+End Class
+''' <summary>
+''' Maps an integer key to its cross-reference entry.
+''' </summary>
+Public Class XRefTable
+    Inherits Dictionary(Of Integer, XRefItem)
+
+End Class

@@ -1,0 +1,31 @@
+Namespace UI
+	<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+	Partial Class AdvancedCheckBox
+		Inherits System.Windows.Forms.CheckBox
+
+		'Control overrides dispose to clean up the component list.
+		<System.Diagnostics.DebuggerNonUserCode()> _
+		Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+			Try
+				If disposing AndAlso components IsNot Nothing Then
+					components.Dispose()
+				End If
+			Finally
+				MyBase.Dispose(disposing)
+			End Try
+		End Sub
+
+		'Required by the Component Designer
+		Private components As System.ComponentModel.IContainer
+
+		<System.Diagnostics.DebuggerStepThrough()> _
+		Private Sub InitializeComponent()
+			Me.SuspendLayout()
+			'
+			'AdvancedCheckBox
+			'
+			Me.Size = New System.Drawing.Size(51, 15)
+			Me.ResumeLayout(False)
+		End Sub
+	End Class
+End Namespace
