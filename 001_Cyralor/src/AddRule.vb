@@ -10,7 +10,7 @@ Public Class AddRule
     ''' <summary>
     ''' Selects the item whose text equals Input.Name; otherwise the selection is left unchanged.
     ''' </summary>
-    Public Shadows Function ShowDialog(ByVal Input As Rule) As DialogResult
+    Public Shadows Function ShowDialog(Optional ByVal Input As Rule = Nothing) As DialogResult
         If Input IsNot Nothing Then
             For i As Integer = 0 To NamesComboBox.Items.Count - 1
                 If NamesComboBox.Items(i).ToString = Input.Name Then

@@ -27,7 +27,7 @@ Public Class ExtensionManager
         ' index to look plugins up again.
         For Each plugin As Plugin In MainFrm.PluginContainer.LoadedPlugins
             Try
-                ExtensionsListView.Items.Add(plugin.Extension.MetaInformation.Name)
+                ExtensionsListView.Items.Add(plugin.ax.MetaInformation.Name)
             Catch
                 MessageBox.Show(
                     String.Format(My.Resources.ExtensionManager_Load_Pluginerror_Text, New FileInfo(plugin.Path).Name),
@@ -84,7 +84,7 @@ Public Class ExtensionManager
         If ExtensionsListView.SelectedIndices.Count = 0 Then
             Return
         End If
-        Dim mi As Copyright = MainFrm.PluginContainer.LoadedPlugins(ExtensionsListView.SelectedIndices(0)).Extension.MetaInformation
+        Dim mi As Copyright = MainFrm.PluginContainer.LoadedPlugins(ExtensionsListView.SelectedIndices(0)).ax.MetaInformation
         NameLabel.Text = "Name: " & mi.Name
         VersionLabel.Text = "Version: " & mi.Version
         AutorLabel.Text = "Autor: " & mi.Creator

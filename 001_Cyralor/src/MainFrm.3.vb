@@ -2,12 +2,11 @@ Imports System.Resources
 Imports AdvancedLib.FileSystem.File
 Imports WeifenLuo.WinFormsUI.Docking
 Imports AdvancedBugtracker
-Imports Interop.UpdateSystem.NET.Controller
 Imports System.IO
 Imports Cyralor.ClsScinttilaExtend
 Imports Microsoft.CSharp
 Imports System.CodeDom.Compiler
-Imports TSB
+Imports Cyralor.TSB
 Imports AdvancedLib
 Imports System.Net
 

@@ -43,7 +43,14 @@ Partial Public Class MainFrm
     ''' <summary>
     ''' FormClosing reads Count on this list, so it must be assigned before the form closes.
     ''' </summary>
-    Public Property ExtensionToDelete As List(Of String)
+    Public Property ExtensionToDelete As New List(Of String)
+
+    ''' <summary>
+    ''' A syntax menu entry sets the active document's language to the entry's text.
+    ''' </summary>
+    Private Sub SyntaxMenuItem_Clicked(ByVal sender As Object, ByVal e As EventArgs)
+        SetSyntax(DirectCast(sender, MenuItem).Text)
+    End Sub
 
     Private Sub MainFrm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -91,12 +98,8 @@ Partial Public Class MainFrm
         ' Plugins get the main form reference before the loading thread starts.
         PluginContainer.MainFrmValue = Me
 
-        'Theme and GUI loading thread
-        LoadingThread.SetApartmentState(ApartmentState.STA)
-        ' SetApartmentState has to be called before Start, because a thread's apartment cannot be
-        ' changed once it is running.
-        LoadingThread.Start()
-        LoadingThread.CurrentUICulture = System.Threading.Thread.CurrentThread.CurrentUICulture
+        'Theme and GUI loading: it builds menus and controls, so it runs on the UI thread
+        Loading()
     End Sub
 
 

@@ -143,7 +143,7 @@ Partial Public Class MainFrm
         End If
 
         If OpenLastSession Then
-            Dim frmNewFile As New DocumentDockableForm(DockPanel, My.Resources.MainFrm_NewFileDefaultTitle, ".txt")
+            Dim frmNewFile As New DocumentDockableForm(DockPanel, My.Resources.MainFrm_NewFileDefaultTitle, ".txt", "")
             frmNewFile.Show()
         End If
     End Sub

@@ -39,7 +39,7 @@ Partial Public Class MainFrm
 	End Sub
 
 	' Timer for starting backup
-	Private Sub BackupTimer_Tick(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub BackupTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles BackupTimer.Tick
 		' RunWorkerAsync throws if the worker is still running, so a tick during a slow backup is
 		' skipped rather than overlapping it.
 		If Not BackupBackgroundWorker.IsBusy Then
@@ -88,7 +88,7 @@ Partial Public Class MainFrm
 				Dim ausgabedatei As IO.StreamWriter = New IO.StreamWriter(
 					IO.Path.Combine(DataPath, "Temp") & DirectCast(i, AdvancedDockableForm).Text & "." &
 					MD5StringHash(DirectCast(DirectCast(i, AdvancedDockableForm).Controls(0), Scintilla).Text).Replace("."c, "|"c), False,
-					Text.Encoding.Default)
+					System.Text.Encoding.Default)
 				ausgabedatei.Write(con)
 				ausgabedatei.Flush()
 				ausgabedatei.Dispose()
@@ -106,7 +106,7 @@ Partial Public Class MainFrm
 				Dim save As New SaveFileDialog
 				save.Filter = My.Resources.MainFrm_SaveAs_AllFiles & "(*.*)|*.*"
 				If save.ShowDialog() = DialogResult.OK Then
-					Dim outputfile As New IO.StreamWriter(save.FileName, False, Text.Encoding.Default)
+					Dim outputfile As New IO.StreamWriter(save.FileName, False, System.Text.Encoding.Default)
 					' The file format is a "#CyraLor" line followed by the active editor's text
 					' encrypted with the entered password.
 					outputfile.Write("#CyraLor" & vbNewLine & ShareDocument.EncryptString(Editor.Text, pw))
@@ -451,6 +451,7 @@ Partial Public Class MainFrm
 		End If
 
 		InitializeComponent()
+		BackupTimer = New System.Windows.Forms.Timer With {.Interval = 60000, .Enabled = True}
 		SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or _
 				 ControlStyles.UserPaint, True)
 		TransparentMenu = INI.INI_Abrufen("Programm", "Transparency", "True", INI_Pfad)

@@ -28,8 +28,8 @@ Partial Public Class MainFrm
                 Dim current_macro As New Macro(New List(Of Message), macro_names(i))
                 Dim encoded_macro As String = INI_Abrufen(macro_names(i), "keys", "", Path.Combine(DataPath, "macros.ini")) 'Laden des Macros (Macroname)
                 'Decodiere macro von Base64 in An Array
-                Dim stream As New IO.MemoryStream(Convert.FromBase64String(encoded_macro))
-                Dim read As New IO.BinaryReader(stream)
+                Dim stream As New System.IO.MemoryStream(Convert.FromBase64String(encoded_macro))
+                Dim read As New System.IO.BinaryReader(stream)
                 ' Each key message is stored as 12 bytes: three Int32 values in the order Msg,
                 ' LParam, WParam. A length that is not a multiple of 12 makes ReadInt32 throw at
                 ' the partial record.

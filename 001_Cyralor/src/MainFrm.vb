@@ -141,11 +141,11 @@ Partial Public Class MainFrm
     Dim ActiveMacro As Macro
     Dim MacroIsPlaying As Boolean
     ''' <summary>
-    ''' Macros, Editors, Lexers and ExtensionToDelete are declared without New, so they are Nothing
-    ''' until assigned. Reading Count or calling Add before then throws NullReferenceException.
+    ''' Macros and Lexers are declared without New, so they are Nothing until Loading and
+    ''' Lexer.LoadLexers assign them.
     ''' </summary>
     Public Macros As List(Of Macro)
-    Public Editors As List(Of Scintilla)
+    Public Editors As New List(Of Scintilla)
     ''' <summary>
     ''' Color is a structure, so these fields start as Color.Empty rather than Nothing. IsEmpty
     ''' tells an unset value apart from a stored one.
@@ -153,14 +153,11 @@ Partial Public Class MainFrm
     Dim OldSelectionColor As Color
     Dim OldSelectionForeColor As Color
     Public UseTaskbarFunctions As Boolean
-    Public Property Lexers As List(Of Lexer)
     Dim Recorder As MacroRecorder
     Dim ActiveLivePreview As LivePreview
-    Public Property TabToSelect As AdvancedDockableForm
     Dim TransparentMenu As Boolean
     Public RestartAfterClosed As Boolean
-    Public PluginContainer As PluginContainer
-    Public Property ExtensionToDelete As List(Of String)
+    Public PluginContainer As New PluginContainer
     ''' <summary>
     ''' Unlike the Windows Forms timers above, this timer raises Elapsed on a thread-pool thread
     ''' unless SynchronizingObject is set, so a handler that touches controls must marshal through

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class Settings
-    Inherits Global.AdvancedLib.AdvancedDockableForm
+    Inherits Global.Cyralor.AdvancedDockableForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

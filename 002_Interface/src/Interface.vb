@@ -2,7 +2,7 @@
 ''' Plain data record that a plugin returns from getcopyright; nothing is checked, so strings may be
 ''' Nothing and year may be zero.
 ''' </summary>
-Public Class copyright
+Public Class Copyright
     Private yearValue As Integer
     Private CreatorValue As String
     Private CompanyValue As String
@@ -119,5 +119,5 @@ Public Interface pluginsystem
     ''' <summary> Get the name of the plugin </summary>
     Function getname() As String
     ''' <summary> Get the copyright information </summary>
-    Function getcopyright() As copyright
+    Function getcopyright() As Copyright
 End Interface

@@ -10,3 +10,10 @@ Public Class XRefTable
     Inherits Dictionary(Of Integer, XRefItem)
 
 End Class
+''' <summary>
+''' State of a cross-reference entry: "f" (free) or "n" (in use).
+''' </summary>
+Public Enum XRefItemStatus
+    Free
+    InUse
+End Enum

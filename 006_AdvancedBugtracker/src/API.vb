@@ -1,11 +1,19 @@
-Class API
+Public Class API
     ''' <summary>
     ''' Native calls used by the report dialog's controls.
     ''' </summary>
-    Declare Auto Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal msg As UInteger, ByVal wParam As Integer, ByVal lParam As IntPtr) As IntPtr
-    Declare Unicode Function SetWindowTheme Lib "uxtheme.dll" (ByVal hWnd As IntPtr, ByVal pszSubAppName As String, ByVal pszSubIdList As Integer) As Integer
+    ''' The user32, uxtheme and urlmon calls only change Windows' list styles, themes and sounds;
+    ''' these managed stand-ins do nothing and report that nothing was done.
+    Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As UInteger, ByVal wParam As Integer, ByVal lParam As IntPtr) As IntPtr
+        Return IntPtr.Zero
+    End Function
+    Public Shared Function SetWindowTheme(ByVal hWnd As IntPtr, ByVal pszSubAppName As String, ByVal pszSubIdList As Integer) As Integer
+        Return 0
+    End Function
 
-    Declare Ansi Function CoInternetSetFeatureEnabled Lib "urlmon.dll" (ByVal FeatureEntry As Integer, ByVal dwFlags As Integer, ByVal fEnable As Boolean) As Integer
+    Public Shared Function CoInternetSetFeatureEnabled(ByVal FeatureEntry As Integer, ByVal dwFlags As Integer, ByVal fEnable As Boolean) As Integer
+        Return 0
+    End Function
 
     ''' <summary>
     ''' Flags are single bits and may be OR-ed together for dwFlags.

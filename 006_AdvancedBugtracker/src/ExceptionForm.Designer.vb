@@ -30,11 +30,11 @@ Partial Class ExceptionForm
         Me.EmailTextBox = New System.Windows.Forms.TextBox()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.ContinueButton = New System.Windows.Forms.Button()
-        Me.EmailCheckBox = New AdvancedBugtracker.UI.AdvancedCheckBox()
-        Me.SendLogCheckBox = New AdvancedBugtracker.UI.AdvancedCheckBox()
-        Me.ErrorMessageLabel = New AdvancedBugtracker.UI.AdvancedLabel()
-        Me.WelcomeLabel = New AdvancedBugtracker.UI.AdvancedLabel()
-        Me.MainWelcomeLabel = New AdvancedBugtracker.UI.AdvancedLabel()
+        Me.EmailCheckBox = New Global.AdvancedBugtracker.UI.AdvancedCheckBox()
+        Me.SendLogCheckBox = New Global.AdvancedBugtracker.UI.AdvancedCheckBox()
+        Me.ErrorMessageLabel = New Global.AdvancedBugtracker.UI.AdvancedLabel()
+        Me.WelcomeLabel = New Global.AdvancedBugtracker.UI.AdvancedLabel()
+        Me.MainWelcomeLabel = New Global.AdvancedBugtracker.UI.AdvancedLabel()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -142,16 +142,16 @@ Partial Class ExceptionForm
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents MainWelcomeLabel As AdvancedBugtracker.UI.AdvancedLabel
+    Friend WithEvents MainWelcomeLabel As Global.AdvancedBugtracker.UI.AdvancedLabel
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents WelcomeLabel As AdvancedBugtracker.UI.AdvancedLabel
-    Friend WithEvents ErrorMessageLabel As AdvancedBugtracker.UI.AdvancedLabel
-    Friend WithEvents SendLogCheckBox As AdvancedBugtracker.UI.AdvancedCheckBox
+    Friend WithEvents WelcomeLabel As Global.AdvancedBugtracker.UI.AdvancedLabel
+    Friend WithEvents ErrorMessageLabel As Global.AdvancedBugtracker.UI.AdvancedLabel
+    Friend WithEvents SendLogCheckBox As Global.AdvancedBugtracker.UI.AdvancedCheckBox
     Friend WithEvents ExitButton As System.Windows.Forms.Button
     Friend WithEvents RestartButton As System.Windows.Forms.Button
     Friend WithEvents DetailsButton As System.Windows.Forms.Button
     Friend WithEvents CommentTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents EmailCheckBox As AdvancedBugtracker.UI.AdvancedCheckBox
+    Friend WithEvents EmailCheckBox As Global.AdvancedBugtracker.UI.AdvancedCheckBox
     Friend WithEvents EmailTextBox As System.Windows.Forms.TextBox
     Friend WithEvents ContinueButton As System.Windows.Forms.Button
 End Class

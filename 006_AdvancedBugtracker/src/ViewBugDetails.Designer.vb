@@ -48,7 +48,7 @@ Partial Class ViewBugDetails
         Me.Label6 = New System.Windows.Forms.Label
         Me.MessageLabel = New System.Windows.Forms.Label
         Me.TabPage3 = New System.Windows.Forms.TabPage
-        Me.AssembliesListView = New AdvancedBugtracker.UI.AdvancedListView
+        Me.AssembliesListView = New Global.AdvancedBugtracker.UI.AdvancedListView
         Me._Name = New System.Windows.Forms.ColumnHeader
         Me.Version_ = New System.Windows.Forms.ColumnHeader
         Me.TabControl1.SuspendLayout()
@@ -297,7 +297,7 @@ Partial Class ViewBugDetails
     Friend WithEvents ExceptionTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents MessageLabel As System.Windows.Forms.Label
-    Friend WithEvents AssembliesListView As AdvancedBugtracker.UI.AdvancedListView
+    Friend WithEvents AssembliesListView As Global.AdvancedBugtracker.UI.AdvancedListView
     Friend WithEvents _Name As System.Windows.Forms.ColumnHeader
     Friend WithEvents Version_ As System.Windows.Forms.ColumnHeader
 End Class

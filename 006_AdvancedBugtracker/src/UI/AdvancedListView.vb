@@ -5,7 +5,7 @@ Namespace UI
 	''' List view that lays child controls over its cells in Details view and repositions them on
 	''' every WM_PAINT.
 	''' </summary>
-	Friend Class AdvancedListView : Inherits ListView
+	Public Class AdvancedListView : Inherits ListView
 		<StructLayout(LayoutKind.Sequential, Pack:=8, CharSet:=CharSet.Auto)> _
 		Public Structure LVGROUP
 			Public cbSize As Integer
@@ -24,16 +24,23 @@ Namespace UI
 		Private Const LVM_FIRST As Integer = &H1000
 		Private Const LVM_GETCOLUMNORDERARRAY As Integer = (LVM_FIRST + 59)
 		Private Const WM_PAINT As Integer = &HF
-		<DllImport("user32.dll")> _
+		' Managed stand-ins for the user32 and uxtheme calls: the column order that
+		' LVM_GETCOLUMNORDERARRAY wrote into the buffer comes from the columns' DisplayIndex;
+		' the other messages and the theme only change Windows' looks and do nothing.
 		Private Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wPar As IntPtr, ByVal lPar As IntPtr) As IntPtr
+			Dim lv As ListView = TryCast(Control.FromHandle(hWnd), ListView)
+			If msg <> LVM_GETCOLUMNORDERARRAY OrElse lv Is Nothing Then Return IntPtr.Zero
+			Dim order As Integer() = lv.Columns.Cast(Of ColumnHeader)().OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Index).Take(wPar.ToInt32()).ToArray()
+			Marshal.Copy(order, 0, lPar, order.Length)
+			Return New IntPtr(1)
 		End Function
 
-		<DllImport("user32.dll", CharSet := CharSet.Auto)> _
 		Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As UInteger, ByVal wParam As Integer, ByVal lParam As IntPtr) As IntPtr
+			Return IntPtr.Zero
 		End Function
 
-		<DllImport("uxtheme.dll", CharSet := CharSet.Unicode, ExactSpelling := True)> _
 		Public Shared Function SetWindowTheme(ByVal hWnd As IntPtr, ByVal pszSubAppName As String, ByVal pszSubIdList As Integer) As Integer
+			Return 0
 		End Function
 		Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
 			Const WM_PRINTCLIENT As Integer = &H318
