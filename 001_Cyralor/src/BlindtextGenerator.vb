@@ -16,15 +16,15 @@ Public Class BlindtextGenerator
         i = Convert.ToInt32(NumericUpDown1.Value)
 
         ' The fixed opening counts as three words. With a value of 10, i becomes 7 and the loop
-        ' runs eight times after it.
+        ' adds seven words after it.
         If i > 3 Then
             i -= 3
             words = "Lorem ipsum dolor"
         End If
 
-        For x As Integer = 0 To i
+        For x As Integer = 1 To i
             If words.Length > 0 Then
-                ' About one pass in 15 adds a period or a comma, evenly split, instead of a word.
+                ' About one pass in 15 adds a period or a comma, evenly split, and is not counted as a word.
                 If rnd.Next(15) <> 9 Then
                     Dim randnumber As Integer = rnd.Next(latinwords.Length - 1)
 
@@ -39,6 +39,7 @@ Public Class BlindtextGenerator
                     Else
                         words &= ","
                     End If
+                    x -= 1
                 End If
             Else
                 ' Only the first pass for values 1 to 3 lands here, so the Substring(words.Length

@@ -8,7 +8,7 @@ Public Class ClipboardWatcher
 
 	Private Sub New()
 		' An invisible window is enough because it only receives messages.
-		MyBase.CreateHandle(New CreateParams)
+		MyBase.CreateHandle(New CreateParams With {.Caption = ""})
 		' SetClipboardViewer puts this window in the clipboard viewer chain and returns the next
 		' viewer's handle.
 		hview = SetClipboardViewer(Handle)
@@ -22,7 +22,22 @@ Public Class ClipboardWatcher
 
 		MyBase.WndProc(m)
 	End Sub
-	<System.Runtime.InteropServices.DllImport("user32")> Private Shared Function SetClipboardViewer(ByVal hWnd As IntPtr) As IntPtr
+	' The clipboard-viewer chain (user32) does not exist on X11: a timer polls the clipboard text instead,
+	' starting with the text there now, as the chain too reports the clipboard to a new viewer.
+	Private Shared Function SetClipboardViewer(ByVal hWnd As IntPtr) As IntPtr
+		Dim poll As New Timer With {.Interval = 500, .Enabled = True}
+		AddHandler poll.Tick, AddressOf DirectCast(FromHandle(hWnd), ClipboardWatcher).Poll
+		Return IntPtr.Zero
 	End Function
+	Private last As String = ""
+	''' <summary>
+	''' Raises Changed when the clipboard text differs from the text seen last.
+	''' </summary>
+	Public Sub Poll()
+		If Clipboard.GetText() <> last Then
+			last = Clipboard.GetText()
+			RaiseEvent Changed(Me, EventArgs.Empty)
+		End If
+	End Sub
 
 End Class

@@ -111,6 +111,7 @@ Public Class ClipboardWatcherform
 		ItemsListView.Items.RemoveAt(index)
 		clipboard.RemoveAt(index)
 		clipboard_formats.RemoveAt(index)
+		watcher.Poll()
 		ignorier_change = False
 	End Sub
 
@@ -119,10 +120,11 @@ Public Class ClipboardWatcherform
 	End Sub
 
 	Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteButton.Click
-		For i = 0 To ItemsListView.SelectedIndices.Count - 1
-			clipboard.Remove(ItemsListView.SelectedIndices.Item(i))
-			ItemsListView.Items.RemoveAt(ItemsListView.SelectedIndices.Item(i))
-			clipboard_formats.RemoveAt(i)
-		Next
+		Do While ItemsListView.SelectedIndices.Count > 0
+			Dim index As Integer = ItemsListView.SelectedIndices.Item(0)
+			clipboard.RemoveAt(index)
+			ItemsListView.Items.RemoveAt(index)
+			clipboard_formats.RemoveAt(index)
+		Loop
 	End Sub
 End Class

@@ -1,5 +1,5 @@
 Imports System.IO
-Imports System.Data.OleDb
+Imports OleDbSqlite
 Public Class CodeGallery
     Inherits AdvancedDockableForm
 
@@ -131,12 +131,12 @@ Public Class CodeGallery
     End Sub
 
     ''' <summary>
-    ''' Handles EditButton. With no selection, SelectedIndices(0) throws and the empty Catch skips
+    ''' Handles EditButton. With no selection, SelectedItems(0) throws and the empty Catch skips
     ''' straight to RefreshEntries, which always runs.
     ''' </summary>
     Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EditButton.Click
         Try
-            Dim tmpindex As Integer = EntriesListView.SelectedIndices(0)
+            Dim tmpindex As Integer = publicdt.Rows.IndexOf(publicdt.Select("ID = '" & EntriesListView.SelectedItems(0).Tag & "'")(0))
             Dim ei As New CodeGalleryEditor
             Dim item As New CodeGalleryItem
             item.Description = publicdt.Rows(tmpindex).ItemArray(1).ToString
@@ -165,7 +165,7 @@ Public Class CodeGallery
             cmd1.Parameters.AddWithValue("@Lexer", If(item.Language, ""))
             cmd1.Parameters.AddWithValue("@Category", If(item.Category, ""))
             cmd1.Parameters.AddWithValue("@Title", If(item.Title, ""))
-            cmd1.Parameters.AddWithValue("@ID", CStr(tmpindex))
+            cmd1.Parameters.AddWithValue("@ID", CStr(publicdt.Rows(tmpindex)(0)))
 
             Dim UpdateData As Integer = cmd1.ExecuteNonQuery()
             cn.Close()
@@ -215,9 +215,8 @@ Public Class CodeGallery
                 ad.Fill(dt)
 
                 cmd1.CommandText = "INSERT INTO Items(ID , Description, Content, Lexer, Category, Title) VALUES (?, ?, ?, ?, ?, ?)"
-                ' The new ID is the current number of list items, as text. If that ID already
-                ' exists, the insert throws and the empty Catch drops the entry without a message.
-                cmd1.Parameters.AddWithValue("@ID", CStr(EntriesListView.Items.Count))
+                ' The new ID is one above the highest stored ID, as text, so it stays free after a delete.
+                cmd1.Parameters.AddWithValue("@ID", CStr(dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0)) + 1).DefaultIfEmpty(0).Max()))
                 cmd1.Parameters.AddWithValue("@Description", If(ni.Description, ""))
                 cmd1.Parameters.AddWithValue("@Content", If(ni.Code, ""))
                 cmd1.Parameters.AddWithValue("@Lexer", If(ni.Language, ""))
@@ -332,7 +331,7 @@ Public Class CodeGallery
             ChangeInfoPanelEnabledState(True)
         End If
 
-        Dim tmp As Integer = EntriesListView.SelectedIndices(0)
+        Dim tmp As Integer = publicdt.Rows.IndexOf(publicdt.Select("ID = '" & EntriesListView.SelectedItems(0).Tag & "'")(0))
         ' Content is decoded the same way as the title before it is shown.
         EditorScintilla.Text = Web.HttpUtility.UrlDecode(publicdt.Rows(tmp).ItemArray(2).ToString)
 

@@ -1,3 +1,4 @@
+Imports OleDb = OleDbSqlite
 Public Class CodeGallery_addCategorie
     Dim sprache As String = ""
     Dim ID As String = ""

@@ -224,13 +224,6 @@ Public Class DocumentDockableForm
     End Sub
     Private Sub LoadTab(ByVal Titel As String, ByVal Extension As String, ByVal Text As String, Optional ByVal IsOnline As Boolean = False, Optional ByVal OnlinePath As String = "", Optional ByVal filePath As String = "")
 
-        ' LoadTab can run on the worker thread started by OpenFileAsync, so showing the form is
-        ' marshalled onto the dock panel's thread.
-        Dim ShowForm As New ShowForm(Sub()
-                                         MyBase.Show(_parent, Docking.DockState.Document)
-                                     End Sub)
-
-        _parent.Invoke(ShowForm)
         ' Editor must be assigned before SetupScintilla runs, because SetupScintilla tells the two
         ' controls apart by comparing against the Editor property.
         Editor = New Scintilla
@@ -293,6 +286,13 @@ Public Class DocumentDockableForm
                                                 End Sub
         ExtensionInternal = Extension
 
+        ' LoadTab can run on the worker thread started by OpenFileAsync, so showing the form is
+        ' marshalled onto the dock panel's thread. It comes last: OnShown adds the editors made above.
+        Dim ShowForm As New ShowForm(Sub()
+                                         MyBase.Show(_parent, Docking.DockState.Document)
+                                     End Sub)
+
+        _parent.Invoke(ShowForm)
     End Sub
     Private Sub Editor_Scroll(ByVal sender As Object, ByVal e As Object)
         LinesToHighlightNumber = (Editor.Lines.VisibleCount / 2)
@@ -394,7 +394,7 @@ Public Class DocumentDockableForm
     ''' and No discards. Online documents close without asking.
     ''' </summary>
     Private Sub DocumentDockableForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim SaveFunc As New _Save(AddressOf MainFrm.Save)
+        Dim SaveFunc As New _Save(AddressOf Save)
         If TextEdited Then
             If Not IsOnline Then
                 Dim result As DialogResult = MessageBox.Show(String.Format(My.Resources.MainFrm_CloseDocument_Text, DirectCast(sender, AdvancedDockableForm).TabText), My.Resources.MainFrm_CloseDocument_Caption, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3)
@@ -462,11 +462,10 @@ Public Class DocumentDockableForm
 #End Region
 
     ''' <summary>
-    ''' This method also handles Shown, so it runs on every Shown as well as on the direct call in
-    ''' OpenFile. The first lexer whose extension list contains the file's extension is applied to
+    ''' Each caller runs this once after making the tab (OpenFile does it itself). The first lexer whose extension list contains the file's extension is applied to
     ''' both editors.
     ''' </summary>
-    Public Overloads Sub Show() Handles Me.Shown
+    Public Overloads Sub Show()
         Me.Activate()
         MainFrm.RefreshStatusbar(Editor)
         MainFrm.GetSyntax(Editor)
@@ -810,7 +809,19 @@ Public Class DocumentDockableForm
     ''' With MAPVK_VK_TO_CHAR, MapVirtualKeyW gives the unshifted character of a virtual key, or 0
     ''' when the key has none.
     ''' </summary>
-    Private Declare Function MapVirtualKeyW Lib "user32.dll" (ByVal uCode As UInt32, ByVal uMapType As UInt32) As UInt32
+    ''' <remarks>Managed stand-in for user32's MapVirtualKeyW (MAPVK_VK_TO_CHAR, US layout): letters give their
+    ''' capital, digits and space themselves, the OEM keys their unshifted sign, every other key 0.</remarks>
+    Private Shared Function MapVirtualKeyW(ByVal uCode As UInt32, ByVal uMapType As UInt32) As UInt32
+        Dim oem As Keys() = {Keys.OemSemicolon, Keys.Oemplus, Keys.Oemcomma, Keys.OemMinus, Keys.OemPeriod, Keys.OemQuestion, Keys.Oemtilde, Keys.OemOpenBrackets, Keys.OemPipe, Keys.OemCloseBrackets, Keys.OemQuotes}
+        Select Case CType(uCode, Keys)
+            Case Keys.A To Keys.Z, Keys.D0 To Keys.D9, Keys.Space
+                Return uCode
+            Case Keys.NumPad0 To Keys.NumPad9
+                Return uCode - Keys.NumPad0 + AscW("0"c)
+        End Select
+        If Array.IndexOf(oem, CType(uCode, Keys)) >= 0 Then Return AscW(";=,-./`[\]'"(Array.IndexOf(oem, CType(uCode, Keys))))
+        Return 0
+    End Function
     Private Const MAPVK_VK_TO_CHAR As UInteger = &H2
 
     Private Shared Function KeyToChar(ByVal key As Keys) As Char

@@ -27,6 +27,8 @@ Public Class EngineLoad
     End Sub
 
     Sub Download(ByVal Engine As Engine)
+        ' The callers call this again after the dialog, which has downloaded on Shown already.
+        If Engine2 <> 0 Then Exit Sub
         Try
             If Engine = Engine.GeckoFX Then
                 Engine2 = 1

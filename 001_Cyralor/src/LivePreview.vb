@@ -155,8 +155,8 @@ Partial Public Class LivePreview
         _text = _text.Insert(pos, vbCrLf & "<base href=""" & path & """ />" & vbCrLf)
         PreviewBrowser.Navigate("about:blank")
         PreviewBrowser.Refresh(WebBrowserRefreshOption.Completely)
-        ' The text is written straight into the blank document rather than loaded from a file.
-        PreviewBrowser.Document.Write(_text)
+        ' The text is handed to the browser as its document rather than loaded from a file.
+        PreviewBrowser.DocumentText = _text
         PreviewBrowser.Invalidate(True)
     End Sub
     ''' <summary>

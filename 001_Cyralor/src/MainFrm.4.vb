@@ -112,8 +112,8 @@ Partial Public Class MainFrm
     End Function
 
     Private Sub ReloadBackups()
-        If Directory.Exists(Application.StartupPath & "\Temp\") Then
-            For Each dosya As String In My.Computer.FileSystem.GetFiles(Application.StartupPath & "\Temp\")
+        If Directory.Exists(Path.Combine(DataPath, "Temp")) Then
+            For Each dosya As String In My.Computer.FileSystem.GetFiles(Path.Combine(DataPath, "Temp"))
                 Dim curfilename As String = ""
                 Try
                     ' This strips the last extension, so "...\Temp\page.html" becomes
@@ -485,7 +485,7 @@ Partial Public Class MainFrm
                                 ' active form not found in the list gives -1 + 1 = 0.
                                 Dim currentfileindex As Integer = DockPanel.Documents.ToList.IndexOf(AktuelleForm) + 1
                                 If currentfileindex >= DockPanel.Documents.Count Then currentfileindex = 0
-                                DockPanel.Contents(currentfileindex).DockHandler.Activate()
+                                DockPanel.Documents(currentfileindex).DockHandler.Activate()
                             End If
                         Case Keys.W
                             If DockPanel.DocumentsCount > 0 Then
@@ -557,7 +557,7 @@ Partial Public Class MainFrm
     End Sub
 
     Private Sub SitemapExplorerMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SitemapExplorerMenuItem.Click
-        SitemapExplorer.Show()
+        SitemapExplorer.Show(DockPanel)
     End Sub
 
 End Class

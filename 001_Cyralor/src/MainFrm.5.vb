@@ -156,7 +156,7 @@ Partial Public Class MainFrm
         Dim count As Integer = 0
         ' Lines are only read while the ContinueSession setting is true, which matches the check
         ' the caller makes before calling this.
-        If File.Exists(Path.Combine(DataPath, "Last.dat")) = True AndAlso INI.INI_Abrufen("Programm", "ContinueSession", "True", INI_Pfad) = True Then
+        If File.Exists(Path.Combine(DataPath, "last.dat")) = True AndAlso INI.INI_Abrufen("Programm", "ContinueSession", "True", INI_Pfad) = True Then
             Dim r As New StreamReader(Path.Combine(DataPath, "last.dat"), System.Text.Encoding.Default, True)
 
             Dim dat As String = r.ReadToEnd

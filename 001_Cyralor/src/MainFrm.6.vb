@@ -71,12 +71,12 @@ Partial Public Class MainFrm
 	' Save the content of all open documents for restoring
 	Private Sub BackupBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BackupBackgroundWorker.DoWork
 		If Not IO.Directory.Exists(IO.Path.Combine(DataPath, "Temp")) Then
-			IO.Directory.CreateDirectory(Application.StartupPath & "\Temp")
+			IO.Directory.CreateDirectory(IO.Path.Combine(DataPath, "Temp"))
 		End If
 
-		For Each i As AdvancedDockableForm In Me.DockPanel.Contents
-			' Every docked content must have a Scintilla as its first control, or the cast throws.
-			If DirectCast(DirectCast(i, AdvancedDockableForm).Controls(0), Scintilla) IsNot Nothing Then
+		For Each i As AdvancedDockableForm In Me.DockPanel.Contents.OfType(Of AdvancedDockableForm)()
+			' Only contents whose first control is an editor are backed up.
+			If TypeOf i.Controls(0) Is Scintilla Then
 				Dim con As String = DirectCast(DirectCast(i, AdvancedDockableForm).Controls(0), Scintilla).Text
 				If i Is Nothing Then
 					con = Editor.Text
@@ -86,8 +86,8 @@ Partial Public Class MainFrm
 				' gets a new file, while unchanged content overwrites its own file (append is
 				' False).
 				Dim ausgabedatei As IO.StreamWriter = New IO.StreamWriter(
-					IO.Path.Combine(DataPath, "Temp") & DirectCast(i, AdvancedDockableForm).Text & "." &
-					MD5StringHash(DirectCast(DirectCast(i, AdvancedDockableForm).Controls(0), Scintilla).Text).Replace("."c, "|"c), False,
+					IO.Path.Combine(DataPath, "Temp", DirectCast(i, AdvancedDockableForm).Text & "." &
+					MD5StringHash(DirectCast(DirectCast(i, AdvancedDockableForm).Controls(0), Scintilla).Text).Replace("."c, "|"c)), False,
 					System.Text.Encoding.Default)
 				ausgabedatei.Write(con)
 				ausgabedatei.Flush()
@@ -447,7 +447,7 @@ Partial Public Class MainFrm
 		Dim ForceEng As Boolean = INI.INI_Abrufen("Programm", "ForceEnglish", "False", INI_Pfad)
 
 		If ForceEng = True Then
-			Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("en-us")
+			Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo("en-us")
 		End If
 
 		InitializeComponent()

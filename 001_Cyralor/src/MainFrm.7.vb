@@ -96,6 +96,7 @@ Partial Public Class MainFrm
         ActiveMacro = DirectCast(DirectCast(sender, MenuItem).Parent, MenuItem).Tag
         MacroIsPlaying = True
         MacroPlayer.PlayMacro(ActiveMacro)
+        MacroIsPlaying = False
 
     End Sub
     Public Sub DeleteMacroMenuItemClicked(sender As Object, e As EventArgs)

@@ -665,7 +665,7 @@ Partial Class MainFrm
         DockPaneStripToolWindowGradient1.InactiveTabGradient = TabGradient7
         DockPaneStripSkin1.ToolWindowGradient = DockPaneStripToolWindowGradient1
         DockPanelSkin1.DockPaneStripSkin = DockPaneStripSkin1
-        Me.DockPanel.Skin = DockPanelSkin1
+        Me.DockPanel.Theme = New WeifenLuo.WinFormsUI.Docking.SkinTheme(DockPanelSkin1)
         Me.DockPanel.TabStop = True
         '
         'NonClientToolStrip

@@ -140,7 +140,7 @@ Public Class SkinLoader
         Skin.DockPaneStripSkin = DPANEL
         ' The skin is assigned only after every part has been filled in, so the panel never gets a
         ' half-built skin.
-        DockPanel.Skin = Skin
+        DockPanel.Theme = New SkinTheme(Skin)
 
         ' True only when the theme file exists.
         Return True

@@ -62,7 +62,7 @@ Public Class AdvancedBugTracker
 
             ' The current time's text form contains ":" and often "/", which are not allowed
             ' in file names, so both are replaced with "_".
-            Dim LogPath As String = System.IO.Path.Combine(Me.LogSavePath, "logs") & "\" & (System.DateTime.Now.ToString & ".log").Replace(":", "_").Replace("/", "_")
+            Dim LogPath As String = System.IO.Path.Combine(Me.LogSavePath, "logs", (System.DateTime.Now.ToString & ".log").Replace(":", "_").Replace("/", "_"))
             ' CreateNew throws if a log with the same second-resolution name exists; the empty
             ' Catch then skips the log.
             Dim fs As IO.Stream = New IO.FileStream(LogPath, IO.FileMode.CreateNew)

@@ -54,7 +54,7 @@ Namespace My
                     Dim sFile As String = e.CommandLine(n)
                     ' With ContinueSession on, a path whose text appears in last.dat is skipped.
                     ' CBool throws if the INI value is not a valid Boolean.
-                    If CBool(INI.INI_Abrufen("Programm", "ContinueSession", "True", MainFrm.INI_Pfad)) AndAlso File.Exists(My.Application.Info.DirectoryPath & "\last.dat") AndAlso File.ReadAllText(My.Application.Info.DirectoryPath & "\last.dat").Contains(sFile) Then Continue For
+                    If CBool(INI.INI_Abrufen("Programm", "ContinueSession", "True", MainFrm.INI_Pfad)) AndAlso File.Exists(Path.Combine(MainFrm.DataPath, "last.dat")) AndAlso File.ReadAllText(Path.Combine(MainFrm.DataPath, "last.dat")).Contains(sFile) Then Continue For
                     ' Paths that do not exist are ignored without a message.
                     If File.Exists(sFile) Then
                         Dim frmDoc As New DocumentDockableForm(MainFrm.DockPanel)

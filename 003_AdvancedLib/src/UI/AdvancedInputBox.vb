@@ -58,8 +58,8 @@ Friend Class AdvancedInputBoxInternal
             End If
 
         Next
-        ' A message that never exceeds the width is kept as one line.
-        If messageslt.Count = 0 Then messageslt.Add(message)
+        ' The rest after the last break (or a message that never exceeds the width) is the last line.
+        If b < message.Length Then messageslt.Add(message.Substring(b))
         message = ""
         For Each s In messageslt
             message &= s & vbNewLine

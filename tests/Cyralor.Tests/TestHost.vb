@@ -1,0 +1,47 @@
+Imports Cyralor
+
+' WinForms tests share one UI: they run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Shared by the tests: the program's main window as My.Application makes it, and waiting on the
+''' message loop.
+''' </summary>
+Public Module TestHost
+    ''' <summary> The program's default MainFrm, shown once and kept for the following tests. </summary>
+    Public Function Main() As MainFrm
+        ' Under the test runner DataPath is cut from the runner's own data folder; it must exist.
+        IO.Directory.CreateDirectory(MainFrm.DataPath)
+        Dim frm As MainFrm = Cyralor.My.MyProject.Forms.MainFrm
+        If Not frm.Visible Then
+            frm.Show()
+            WaitFor(Function() False, 1)
+        End If
+        Return frm
+    End Function
+
+    ''' <summary> Does act with the first open form of that type once a dialog's loop shows it. </summary>
+    Public Sub WhenShown(typeName As String, act As Action(Of Form))
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = typeName)
+                                   If f IsNot Nothing Then
+                                       timer.Stop()
+                                       act(f)
+                                   End If
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Public Sub WaitFor(done As Func(Of Boolean), Optional seconds As Double = 10)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While Not done() AndAlso sw.Elapsed.TotalSeconds < seconds
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    Public Function Find(Of T As Control)(parent As Control, name As String) As T
+        Return DirectCast(parent.Controls.Find(name, True)(0), T)
+    End Function
+End Module
