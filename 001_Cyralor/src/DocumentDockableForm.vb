@@ -573,21 +573,19 @@ Public Class DocumentDockableForm
                 writer.Flush()
             End Using
             Path = SaveFileDialog.FileName
+            RaiseEvent EditorSaved(Editor, Me)
         End If
-        RaiseEvent EditorSaved(Editor, Me)
 
     End Sub
     Public Delegate Sub _Save()
     Public Sub SaveAsync()
         Dim SaveFunc As New _Save(AddressOf Save)
         SaveFunc.Invoke
-
-        RaiseEvent EditorSaved(Editor, Me)
     End Sub
     ''' <summary>
     ''' With a local path, the text is written in the chosen encoding. Without one, a local document
     ''' goes through SaveAs and an online one is uploaded after confirmation. EditorSaved is raised
-    ''' in every case.
+    ''' only when the text was written.
     ''' </summary>
     Public Sub Save()
         If Not Path.Trim = "" Then
@@ -599,6 +597,7 @@ Public Class DocumentDockableForm
 
             MainFrm.SaveFileButton.Enabled = False
             TextEdited = False
+            RaiseEvent EditorSaved(Editor, Me)
         Else
             If Not IsOnline Then
                 Dim Saveasfunc As New _SaveAs(AddressOf SaveAs)
@@ -607,14 +606,14 @@ Public Class DocumentDockableForm
             Else
                 If MessageBox.Show(My.Resources.MainFrm_SaveUploadChanges_Text, My.Resources.MainFrm_SaveUploadChanges_Caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                     ' The upload is always UTF-8 without a byte order mark, whatever
-                    ' ChoosedEncoding says. The remote file name is the last "/" segment, e.g.
-                    ' "/www/index.html" gives "index.html".
-                    FTPClient.UploadFile(System.Text.UTF8Encoding.UTF8.GetBytes(Editor.Text), OnlinePath, OnlinePath.Split("/")(OnlinePath.Split("/").Length - 1), False)
+                    ' ChoosedEncoding says. The remote folder and file name are split at the last
+                    ' "/", e.g. "/www/index.html" gives "/www/" and "index.html".
+                    FTPClient.UploadFile(System.Text.UTF8Encoding.UTF8.GetBytes(Editor.Text), OnlinePath.Remove(OnlinePath.LastIndexOf("/") + 1), OnlinePath.Split("/")(OnlinePath.Split("/").Length - 1), False)
+                    RaiseEvent EditorSaved(Editor, Me)
                 End If
             End If
 
         End If
-        RaiseEvent EditorSaved(Editor, Me)
 
     End Sub
 #Region "special actions"

@@ -311,11 +311,10 @@ Public Class FTPClient
                     Next
 
                     UploadFile(System.IO.File.ReadAllBytes(strItem),
-                               ServerTextBox.Text, New IO.FileInfo(strItem).Name, Not known)
+                               ServerPathTextBox.Text, New IO.FileInfo(strItem).Name, Not known)
                 Else 'Dir
                     UploadDirectory(strItem, "")
                 End If
-                RefreshOnlineFiles()
             Next
         End If
     End Sub
@@ -393,9 +392,9 @@ Public Class FTPClient
             End While
             ' Checked again because DeleteQueue may have emptied the list during the wait.
             If CommandQueue.Count = 0 Then Exit Sub
-            ' Takes the most recently added command.
-            Dim cmd = CommandQueue(CommandQueue.Count - 1)
-            CommandQueue.RemoveAt(CommandQueue.Count - 1)
+            ' Takes the oldest command, the one in the first queue row.
+            Dim cmd = CommandQueue(0)
+            CommandQueue.RemoveAt(0)
             Try
                 ' The previous directory is remembered so the browser's working directory is
                 ' restored after the transfer is started.
@@ -410,13 +409,13 @@ Public Class FTPClient
                     Client.AsyncUploadFile(cmd.LocalName, cmd.Contence, AddressOf FinishNetworkCommand, cmd.BinaryMode)
                 ElseIf cmd.CommandType = NetworkCommandType.Download Then
                     Client.AsyncDownloadFile(cmd.ServerName, Sub(file As Byte())
-                                                                  ' The file is written on the UI thread. A target
-                                                                  ' rejected by GetLocalTargetPath is skipped without
-                                                                  ' an error.
+                                                                  ' The file is written on the UI thread. A failed
+                                                                  ' download or a target rejected by GetLocalTargetPath
+                                                                  ' is skipped without an error.
                                                                   Me.Invoke(Sub()
                                                                                 Dim cmd2 As NetworkCommand = cmd
                                                                                 Dim targetPath As String = GetLocalTargetPath(cmd2.LocalPath, cmd2.LocalName)
-                                                                                If targetPath IsNot Nothing Then
+                                                                                If targetPath IsNot Nothing AndAlso file IsNot Nothing Then
                                                                                     System.IO.File.WriteAllBytes(targetPath, file)
                                                                                 End If
                                                                             End Sub)
@@ -425,7 +424,13 @@ Public Class FTPClient
                                                                   FinishNetworkCommand()
                                                               End Sub)
                 End If
+                ' The transfer uses the same connection, so the folder is changed back and the
+                ' listing refreshed only once it has finished.
+                While waitForDownloadUpload
+                    Thread.Sleep(1)
+                End While
                 Client.ChangeWorkingDirectory(LastDir)
+                If cmd.CommandType = NetworkCommandType.Upload Then RefreshOnlineFiles()
             Catch ex As Exception
             End Try
         End While
@@ -475,10 +480,10 @@ Public Class FTPClient
     'Ordner Hochladen
     Private Function UploadDirectory(ByVal _path As String, ByVal _previousdirectories As String) As Boolean
         Try
-            ' Creates a remote folder named after the local one and enters it. Files are only
-            ' queued here, and subfolders recurse.
-            Client.MakeDirectory(My.Computer.FileSystem.GetDirectoryInfo(_path).Name.Replace("//", "/"))
-            Client.ChangeWorkingDirectory(My.Computer.FileSystem.GetDirectoryInfo(_path).Name.Replace("//", "/"))
+            ' Creates a remote folder named after the local one below the server path and the
+            ' folders above it. Files are only queued into it here, and subfolders recurse.
+            Dim ServerFolder As String = (ServerPathTextBox.Text & _previousdirectories & "/" & My.Computer.FileSystem.GetDirectoryInfo(_path).Name).Replace("//", "/")
+            Client.MakeDirectory(ServerFolder)
 
             For Each file As String In System.IO.Directory.GetFiles(_path)
                 Dim fileinfo As New IO.FileInfo(file)
@@ -490,7 +495,7 @@ Public Class FTPClient
                         Exit For
                     End If
                 Next
-                UploadFile(System.IO.File.ReadAllBytes(file), ServerTextBox.Text, New IO.FileInfo(file).Name, Not known)
+                UploadFile(System.IO.File.ReadAllBytes(file), ServerFolder, New IO.FileInfo(file).Name, Not known)
             Next
             For Each folder As String In System.IO.Directory.GetDirectories(_path)
                 UploadDirectory(folder, _previousdirectories & "/" & My.Computer.FileSystem.GetDirectoryInfo(_path).Name)
@@ -515,7 +520,7 @@ Public Class FTPClient
     Private Sub LocalListview_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles LocalListview.DragDrop
         Dim FormatsAvailible As String() = e.Data.GetFormats(True)
         '
-        If FormatsAvailible.Contains("FileNameW") Then
+        If FormatsAvailible.Contains("FileName") Then
             Dim file As String = CType(e.Data.GetData("FileName"), String)
             ' Only the last "/" segment is used as the local name. An existing local file is never
             ' overwritten.
@@ -538,7 +543,7 @@ Public Class FTPClient
     End Sub
     Private Sub LocalListview_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles LocalListview.ItemDrag
         Dim file As String = System.IO.Path.Combine(LocalPathTextBox.Text, CType(e.Item, ListViewItem).Text)
-        LocalListview.DoDragDrop(New DataObject("FileName", file), DragDropEffects.Copy)
+        LocalListview.DoDragDrop(New DataObject(DataFormats.FileDrop, New String() {file}), DragDropEffects.Copy)
     End Sub
 
     'Eventslogging
@@ -565,12 +570,6 @@ Public Class FTPClient
             CType(CType(NetworkCommandsQueueListView._embeddedControls(0), AdvancedLib.UI.AdvancedListView.EmbeddedControl).Control, ProgressBar).Refresh()
         Catch ex As Exception
         End Try
-    End Sub
-
-    Private Sub Client_AsyncUploadFileFinished(ByVal Success As Boolean) Handles Client.AsyncUploadFileFinished
-        ' The remote listing is refreshed after each upload, off the handler's thread.
-        Dim connectthread As New Thread(AddressOf RefreshOnlineFiles)
-        connectthread.Start()
     End Sub
 
     Private Sub Client_AsyncUploadProgressChanged(ByVal Progress As Integer) Handles Client.AsyncUploadProgressChanged
@@ -620,7 +619,8 @@ Public Class FTPClient
     Private Sub LoadDrives()
         For Each drive As System.IO.DriveInfo In System.IO.DriveInfo.GetDrives
             If drive.IsReady Then
-                Dim node As New TreeNode(drive.Name)
+                ' A root such as "/" is shown as "\", the separator the pane builds its paths with.
+                Dim node As New TreeNode(drive.Name.Replace("/", "\"))
                 ' The drive name, such as "C:\", is both the node's image key and its icon key in
                 ' the list.
                 node.ImageKey = drive.Name
@@ -731,7 +731,7 @@ Public Class FTPClient
                     Try
                         ' Folders that deny access throw here. They are shown without an expand
                         ' glyph.
-                        If System.IO.Directory.GetDirectories(node.Nodes(node.Nodes.Count - 1).FullPath).Length > 0 Then
+                        If System.IO.Directory.GetDirectories(node.Nodes(node.Nodes.Count - 1).FullPath.Replace("\\", "\")).Length > 0 Then
                             node.Nodes(node.Nodes.Count - 1).Nodes.Add(" ")
                         End If
                     Catch ex As Exception

@@ -239,19 +239,19 @@ Public Class LanguageManager
             'Fill the AutoComplete-Tab with data:
             AutoCompleteTextBox.Text = Languages.Item(AdvancedListView1.SelectedIndices(0)).File.AutoComplete_List
 
-            'Fill the rules list with data:
-            RefreshRules()
-
             'Fill the Lexer-Combobox:
             'Find the language:
             For i As Integer = 0 To LexerComboBox.Items.Count - 1
                 ' Items were upper-cased when loaded, so both sides are compared in lower case. If
                 ' nothing matches, the previous selection stays.
-                If LexerComboBox.Items.Item(i).ToString.ToLower = Languages.Item(AdvancedListView1.SelectedIndices(0)).File.Lexing_Language.ToLower() Then
+                If LexerComboBox.Items.Item(i).ToString.ToLower = LCase(Languages.Item(AdvancedListView1.SelectedIndices(0)).File.Lexing_Language) Then
                     LexerComboBox.SelectedIndex = i
                     Exit For
                 End If
             Next
+
+            'Fill the rules list with data:
+            RefreshRules()
         Else
             'Disable all controls:
             TabControl1.Enabled = False

@@ -12,10 +12,17 @@ Public Class MacroPlayer
 #End Region
 #Region "Declarations"
   Private Shared _MacroIsPlaying As Boolean
-  Public Declare Function SendMessage Lib "User32.dll" _
-    (ByVal hWnd As IntPtr, ByVal uMsg As Integer, _
+  ''' <summary>
+  ''' Managed stand-in for user32's SendMessage: hands the message to the WndProc of the control
+  ''' that owns hWnd and returns its result.
+  ''' </summary>
+  Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal uMsg As Integer, _
    ByVal wParam As Integer, ByVal lParam As String) _
     As Integer
+    Dim args As Object() = {Message.Create(hWnd, uMsg, New IntPtr(wParam), New IntPtr(CInt(lParam)))}
+    GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Control.FromHandle(hWnd), args)
+    Return CType(args(0), Message).Result.ToInt32()
+  End Function
 #End Region
 
 #Region "Properties"
@@ -53,6 +60,7 @@ Public Class MacroPlayer
       Dim MTMController As New SendMacroMultiTimeMacro(AddressOf SendMacroMessages)
       ' Invoke runs on the calling thread and returns only after every message has been sent.
       MTMController.Invoke(MacroMultiTimeMacro)
+      _MacroIsPlaying = False
       Exit Sub
     Catch ex As Exception
       _MacroIsPlaying = False

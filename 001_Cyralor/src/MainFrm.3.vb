@@ -168,8 +168,8 @@ Partial Public Class MainFrm
     End Function
     Public ReadOnly Property AktuellerTab As Form
         Get
-            If DockPanel.ActiveContent IsNot Nothing Then
-                Return DockPanel.ActiveContent
+            If If(DockPanel.ActiveContent, DockPanel.ActiveDocument) IsNot Nothing Then
+                Return If(DockPanel.ActiveContent, DockPanel.ActiveDocument)
             Else
                 Return Nothing
             End If
@@ -180,15 +180,16 @@ Partial Public Class MainFrm
         Get
             Dim i As Integer
             ' i is 1 only when the active content is a document tab. Tool windows such as the
-            ' console give Nothing.
-            If DockPanel.ActiveContent IsNot Nothing AndAlso TypeOf (DockPanel.ActiveContent) Is DocumentDockableForm Then
+            ' console give Nothing. Under Mono the dock panel does not follow the focus (its
+            ' ActiveContent stays Nothing), so the active document stands in.
+            If If(DockPanel.ActiveContent, DockPanel.ActiveDocument) IsNot Nothing AndAlso TypeOf (If(DockPanel.ActiveContent, DockPanel.ActiveDocument)) Is DocumentDockableForm Then
                 i = 1
             Else : i = 0
             End If
 
 
             If i <> 0 Then
-                Return DockPanel.ActiveContent
+                Return If(DockPanel.ActiveContent, DockPanel.ActiveDocument)
             Else
                 Return Nothing
             End If

@@ -105,9 +105,9 @@ Public Class FTP
         FTPSocket = New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
 
         Try
-            ' Socket timeouts are in milliseconds.
-            FTPSocket.ReceiveTimeout = 20
-            FTPSocket.SendTimeout = 20
+            ' Socket timeouts are in milliseconds; a server may take longer than a few to answer PASS.
+            FTPSocket.ReceiveTimeout = 2000
+            FTPSocket.SendTimeout = 2000
 
             FTPSocket.Connect(Server, 21)
 

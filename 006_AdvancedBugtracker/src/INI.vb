@@ -65,8 +65,8 @@ Public Class INI
         Dim n As Integer
         Dim Puffer As String
 
-        ' The buffer holds 1024 characters, so longer values come back cut to fit.
-        Puffer = Space$(1024)
+        ' The buffer holds 65536 characters (a recorded macro takes 32 per typed key), so longer values come back cut to fit.
+        Puffer = Space$(65536)
         n = GetPrivateProfileString(Sectionname, Keyname, Standard, Puffer, Puffer.Length, Speicherort)
 
         ' n counts the characters copied without the terminating null, so the substring drops the

@@ -27,7 +27,7 @@ Public Class Scintilla
     Public ReadOnly Property Margins As New NumberedList(Of Margin)
     Public ReadOnly Property Lexing As New Lexing
     Public ReadOnly Property NativeInterface As New NativeInterface(Me)
-    Public ReadOnly Property AutoComplete As New AutoComplete
+    Public ReadOnly Property AutoComplete As New AutoComplete(Me)
     Public ReadOnly Property Caret As New Caret(Me)
     Public ReadOnly Property ConfigurationManager As New Configuration.ConfigurationManager(Me)
     Public ReadOnly Property Clipboard As New EditorClipboard(Me)
@@ -162,7 +162,8 @@ Public Class Scintilla
     End Sub
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
-        If keyData = (Keys.Control Or Keys.Z) Then
+        If AutoComplete.Key(keyData) Then
+        ElseIf keyData = (Keys.Control Or Keys.Z) Then
             UndoRedo.Undo()
         ElseIf keyData = (Keys.Control Or Keys.Y) Then
             UndoRedo.Redo()
@@ -557,8 +558,45 @@ Public Class NativeInterface
     End Function
 End Class
 
-''' <summary>Keeps its settings; a text box shows no completion list.</summary>
+''' <summary>
+''' Keeps its settings. Show puts the List in a small list box under the caret; Up/Down choose, Enter,
+''' Tab or a double click put the chosen word in place of the word at the caret, Escape hides it.
+''' </summary>
 Public Class AutoComplete
+    Private ReadOnly owner As Scintilla
+    Private ReadOnly box As New ListBox With {.Visible = False, .Size = New Size(160, 100), .IntegralHeight = False}
+    Private shownFor As String
+
+    Friend Sub New(owner As Scintilla)
+        Me.owner = owner
+        owner.Controls.Add(box)
+        AddHandler box.DoubleClick, Sub() Key(Keys.Enter)
+    End Sub
+
+    ''' <summary>Handles a key while the list shows; True when it took the key.</summary>
+    Friend Function Key(keyData As Keys) As Boolean
+        If Not box.Visible Then Return False
+        Select Case keyData
+            Case Keys.Down, Keys.Up
+                box.SelectedIndex = Math.Max(0, Math.Min(box.Items.Count - 1, box.SelectedIndex + If(keyData = Keys.Down, 1, -1)))
+            Case Keys.Enter, Keys.Tab
+                Dim t = owner.Text, s = owner.CurrentPos, e = s
+                While s > 0 AndAlso (Char.IsLetterOrDigit(t(s - 1)) OrElse t(s - 1) = "_"c)
+                    s -= 1
+                End While
+                While e < t.Length AndAlso (Char.IsLetterOrDigit(t(e)) OrElse t(e) = "_"c)
+                    e += 1
+                End While
+                If box.SelectedItem IsNot Nothing Then owner.Replace(s, e - s, box.SelectedItem.ToString)
+                Cancel()
+                owner.Focus()
+            Case Keys.Escape
+                Cancel()
+            Case Else
+                Return False
+        End Select
+        Return True
+    End Function
     Public Property List As List(Of String)
     Public Property StopCharacters As String
     Public Property AutoHide As Boolean
@@ -573,9 +611,20 @@ Public Class AutoComplete
     End Property
 
     Public Sub Show()
+        Dim word = owner.GetWordFromPosition(owner.CurrentPos)
+        If box.Visible AndAlso word = shownFor Then Return
+        shownFor = word
+        box.Items.Clear()
+        box.Items.AddRange(List.ToArray())
+        box.SelectedIndex = Math.Max(0, List.FindIndex(Function(w) w.StartsWith(word, Not IsCaseSensitive, Nothing)))
+        Dim p = owner.GetPositionFromCharIndex(owner.CurrentPos)
+        box.Location = New Point(p.X, p.Y + owner.Font.Height)
+        box.Show()
+        box.BringToFront()
     End Sub
 
     Public Sub Cancel()
+        box.Hide()
     End Sub
 End Class
 
