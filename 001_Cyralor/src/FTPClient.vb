@@ -138,6 +138,9 @@ Public Class FTPClient
 #Region "Listviews+Treeviews"
     'RefreshServer
     Private Function RefreshOnlineFiles() As Boolean
+        ' Callers on other threads are run on the form's thread: Mono's X11 controls crash when
+        ' used from two threads.
+        If InvokeRequired Then Return CBool(Invoke(New Func(Of Boolean)(AddressOf RefreshOnlineFiles)))
         ServerListview.LargeImageList = FileIconsImageList
         ServerListview.SmallImageList = FileIconsImageList
 
@@ -554,6 +557,10 @@ Public Class FTPClient
     End Sub
 
     Private Sub PrintEvent(ByVal Message As String, ByVal Color As Color)
+        If InvokeRequired Then
+            Invoke(Sub() PrintEvent(Message, Color))
+            Exit Sub
+        End If
         ' The start of the new text is remembered, so only the appended range gets the color.
         Dim SelectionStart As Integer = EventsTextbox.TextLength
         EventsTextbox.AppendText(Message)
@@ -634,6 +641,10 @@ Public Class FTPClient
 
     'Dateiverwaltung
     Private Sub RefreshLocalFiles(ByVal Path As String, Optional ByVal node As TreeNode = Nothing)
+        If InvokeRequired Then
+            Invoke(Sub() RefreshLocalFiles(Path, node))
+            Exit Sub
+        End If
         ' All views share one image list, so an icon added for either pane is usable in both.
         LocalListview.StateImageList = FileIconsImageList
         LocalListview.LargeImageList = FileIconsImageList
@@ -660,11 +671,14 @@ Public Class FTPClient
         If Not Path.EndsWith("\") Then
             Path = Path & "\"
         End If
+        ' A root of "\" alone is not listed by Mono; the full path "/" is.
+        Path = System.IO.Path.GetFullPath(Path)
 
         'Dateien
         Dim LocalFilesList As New List(Of ListViewItem)
-        For Each FileName As String In System.IO.Directory.GetFiles(Path)
-            Dim file As New System.IO.FileInfo(FileName)
+        ' The entries keep the data read with the listing, so a name Mono cannot open again (one
+        ' holding a "\") still lists.
+        For Each file As System.IO.FileInfo In New System.IO.DirectoryInfo(Path).GetFiles()
             Dim item As New ListViewItem(file.Name)
             ' CInt rounds half to even. For example, 2560 bytes is 2.5 and shows "2 kB", while
             ' 3584 bytes is 3.5 and shows "4 kB".

@@ -190,8 +190,8 @@ Public Class LanguageManager
                 Languages.Add(New ConfigurationFile With {.File = New ScintillaNET.Configuration.Configuration(), .Path = System.IO.Path.Combine(System.IO.Path.Combine(Application.StartupPath, "languages"), newname & ".xml")})
                 Dim obj As New Xml.Serialization.XmlSerializer(GetType(ScintillaNET.Configuration.Configuration))
                 Languages.Item(Languages.Count - 1).File.PublicName = newname
-                ' Language is stored in lower case, while PublicName keeps the name as typed.
-                Languages.Item(Languages.Count - 1).File.Language = newname.ToLower
+                ' Language is the file's name, which the editor looks up as <Language>.xml in the folder.
+                Languages.Item(Languages.Count - 1).File.Language = newname
                 Dim fs As New System.IO.FileStream(System.IO.Path.Combine(System.IO.Path.Combine(Application.StartupPath, "languages"), newname & ".xml"), IO.FileMode.Create)
                 obj.Serialize(fs, Languages.Item(Languages.Count - 1).File)
                 fs.Close()

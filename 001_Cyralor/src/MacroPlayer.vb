@@ -46,7 +46,6 @@ Public Class MacroPlayer
   ''' sends nothing.
   ''' </summary>
   Public Shared Sub PlayMacroMultipleTimes(ByVal Source As Macro, ByVal Count As Integer)
-    System.Threading.Thread.CurrentThread.TrySetApartmentState(ApartmentState.STA)
     ' A new list per call, so messages from an earlier playback are not sent again.
     MacroMultiTimeMacro = New Macro(New List(Of Message), "")
     _MacroIsPlaying = True

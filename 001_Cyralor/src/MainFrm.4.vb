@@ -548,7 +548,7 @@ Partial Public Class MainFrm
             docstoclose.Add(doc)
         Next
         For Each item As Form In docstoclose
-            If Not CType(item, AdvancedDockableForm).Controls(0) Is DockPanel.ActiveContent.DockHandler.Form.Controls(0) Then CType(item, Form).Close()
+            If Not CType(item, AdvancedDockableForm).Controls(0) Is AktuellerTab.Controls(0) Then CType(item, Form).Close()
         Next
     End Sub
 

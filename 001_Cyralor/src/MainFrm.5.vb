@@ -344,7 +344,7 @@ Partial Public Class MainFrm
     End Sub
 
     Private Sub FindButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FindButton.Click
-        If Not Editor() Is Nothing Then Editor.FindForm.Show()
+        If Not Editor() Is Nothing Then Editor.FindReplace.ShowFind()
     End Sub
 
     Private Sub FirebugButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirebugButton.Click

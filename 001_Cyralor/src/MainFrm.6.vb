@@ -86,7 +86,7 @@ Partial Public Class MainFrm
 				' gets a new file, while unchanged content overwrites its own file (append is
 				' False).
 				Dim ausgabedatei As IO.StreamWriter = New IO.StreamWriter(
-					IO.Path.Combine(DataPath, "Temp", DirectCast(i, AdvancedDockableForm).Text & "." &
+					IO.Path.Combine(DataPath, "Temp", DirectCast(i, AdvancedDockableForm).TabText & "." &
 					MD5StringHash(DirectCast(DirectCast(i, AdvancedDockableForm).Controls(0), Scintilla).Text).Replace("."c, "|"c)), False,
 					System.Text.Encoding.Default)
 				ausgabedatei.Write(con)
@@ -283,8 +283,7 @@ Partial Public Class MainFrm
 							.InsertText(.Selection.Range.StartingLine.StartPosition, .Lexing.LineCommentPrefix)
 						End If
 					End If
-				ElseIf Not .Selection.Range.StartingLine Is .Selection.Range.EndingLine AndAlso
-					   Not .Lexing.LineCommentPrefix Is "" AndAlso .Lexing.StreamCommentPrefix Is "" AndAlso .Lexing.StreamCommentSufix Is "" Then
+				ElseIf Not .Lexing.StreamCommentPrefix Is "" Then
 					.UndoRedo.BeginUndoAction()
 					.InsertText(startPosition, .Lexing.StreamCommentPrefix)
 					.InsertText(endPosition + .Lexing.StreamCommentPrefix.Length, .Lexing.StreamCommentSufix)
@@ -316,10 +315,9 @@ Partial Public Class MainFrm
 		For l As Integer = Me.Editor.Selection.Range.StartingLine.Number To Me.Editor.Selection.Range.EndingLine.Number
 			onlyOneLine = True
 			If Me.Editor.Lines(l).Text.StartsWith(Editor.Lexing.LineCommentPrefix) Then
-				' Cuts the last two characters of the line text, then the prefix from the front.
-				' With "//", a 7-character text keeps characters 2 to 4. Only lines whose prefix
-				' sits at column 0 are touched, so indented comments stay.
-				Me.Editor.Lines(l).Text = Me.Editor.Lines(l).Text.Remove(Me.Editor.Lines(l).Text.Length - 2).Remove(0, Me.editor.Lexing.LineCommentPrefix.Length)
+				' Cuts the line end, then the prefix from the front. Only lines whose prefix sits at
+				' column 0 are touched, so indented comments stay.
+				Me.Editor.Lines(l).Text = Me.Editor.Lines(l).Text.TrimEnd(ControlChars.Cr, ControlChars.Lf).Remove(0, Me.editor.Lexing.LineCommentPrefix.Length)
 			End If
 		Next
 		If onlyOneLine = False Then

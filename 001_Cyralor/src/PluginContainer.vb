@@ -56,7 +56,10 @@ Public Class PluginContainer
                     pasm = compres.CompiledAssembly
                 End If
             ElseIf item.EndsWith(".dll") Then
-                pasm = Reflection.Assembly.LoadFile(item)
+                Try
+                    pasm = Reflection.Assembly.LoadFile(item)
+                Catch ex As BadImageFormatException
+                End Try
             End If
             If Not pasm Is Nothing Then
 

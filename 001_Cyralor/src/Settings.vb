@@ -79,7 +79,7 @@ Public Class Settings
         ' The value is still loaded and saved when the box is disabled.
         UseWin7FeaturesCheckBox.Enabled = MainFrm.IsWin7
 
-        UseWin7FeaturesCheckBox.Checked = INI_Abrufen("Programm", "TaskbarFunctions", True, MainFrm.INI_Pfad)
+        UseWin7FeaturesCheckBox.Checked = INI_Abrufen("Programm", "TaskbarFunctions", False, MainFrm.INI_Pfad)
         ContinueSessionCheckBox.Checked = INI_Abrufen("Programm", "ContinueSession", True, MainFrm.INI_Pfad)
         BetaCheckCheckBox.Checked = INI_Abrufen("Programm", "BetaCheck", False, MainFrm.INI_Pfad)
 

@@ -3,13 +3,13 @@ Imports Microsoft.Win32
 Public Class RegistryFunctions
 
     ''' <summary>
-    ''' Writes under HKCU, so the entry applies to all file types for the current user only. A
-    ''' missing shell key or any other failure returns False.
+    ''' Writes under HKCU, so the entry applies to all file types for the current user only. The
+    ''' shell key is made when missing; any failure returns False.
     ''' </summary>
     Public Shared Function AddToExplorerContextMenu(ByVal [extension] As String, ByVal text As String, ByVal command As String) As Boolean
         Try
             Dim [structure] As RegistryKey = Registry.CurrentUser
-            Dim structure2 As RegistryKey = [structure].OpenSubKey("Software\Classes\*\shell\", True)
+            Dim structure2 As RegistryKey = [structure].CreateSubKey("Software\Classes\*\shell\")
             ' The key name is fixed, so repeated calls overwrite one shared entry.
             Dim shell As RegistryKey = structure2.CreateSubKey("cyralor", RegistryKeyPermissionCheck.ReadWriteSubTree)
             ' The empty value name sets the default value, which Explorer shows as the menu text.

@@ -3,6 +3,9 @@ Imports Cyralor
 Public Class MainFrm
 
     Private Sub MainFrm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' On Linux the paths are joined with "/", and the root "/" gives "//" that is collapsed
+        ' where FullPath is read.
+        TreeView1.PathSeparator = Path.DirectorySeparatorChar
         Dim Drives As DriveInfo() = DriveInfo.GetDrives()
         For Each Drive As DriveInfo In Drives
             Dim Node As New TreeNode(Drive.Name)
@@ -32,7 +35,7 @@ Public Class MainFrm
     End Function
 
     Private Sub LoadFiles(ByRef Node As TreeNode)
-        For Each file As String In Directory.GetFiles(Node.FullPath)
+        For Each file As String In Directory.GetFiles(Node.FullPath.Replace("//", "/"))
             Try
                 Dim fi As New FileInfo(file)
                 Dim ext As String = fi.Extension
@@ -52,7 +55,7 @@ Public Class MainFrm
             End Try
         Next
 
-        For Each dir As String In Directory.GetDirectories(Node.FullPath)
+        For Each dir As String In Directory.GetDirectories(Node.FullPath.Replace("//", "/"))
             Try
                 Dim _Node As New TreeNode(New DirectoryInfo(dir).Name)
                 _Node.ImageKey = dir
@@ -84,7 +87,7 @@ Public Class MainFrm
     Private Sub TreeView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TreeView1.DoubleClick
         If TreeView1.SelectedNode IsNot Nothing Then
             If CBool(TreeView1.SelectedNode.Tag) = True Then
-                Dim fp As String = TreeView1.SelectedNode.FullPath
+                Dim fp As String = TreeView1.SelectedNode.FullPath.Replace("//", "/")
                 Dim doc As New DocumentDockableForm
                 doc.OpenFile(fp)
             End If
@@ -95,7 +98,7 @@ Public Class MainFrm
         If e.KeyCode = Keys.Enter Then
             If TreeView1.SelectedNode IsNot Nothing Then
                 If CBool(TreeView1.SelectedNode.Tag) = True Then
-                    Dim fp As String = TreeView1.SelectedNode.FullPath
+                    Dim fp As String = TreeView1.SelectedNode.FullPath.Replace("//", "/")
                     Dim doc As New DocumentDockableForm
                     doc.OpenFile(fp)
                 End If

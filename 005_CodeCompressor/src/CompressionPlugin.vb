@@ -41,7 +41,7 @@ Public Class CompressionPlugin
         PluginContainer.AddItemToExtensionContextMenuItem(HTMLMenuItem, Me)
         PluginContainer.AddItemToExtensionContextMenuItem(JavaScriptMenuItem, Me)
         PluginContainer.AddItemToEditorContextMenu(New MenuItem("-"))
-        PluginContainer.AddItemToEditorContextMenu(HTMLMenuItem.Parent)
+        PluginContainer.AddItemToEditorContextMenu(CType(HTMLMenuItem.Parent, MenuItem).CloneMenu())
     End Sub
 
     Private Sub HTMLMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles HTMLMenuItem.Click
@@ -50,8 +50,8 @@ Public Class CompressionPlugin
             ' Runs before the line breaks are removed, because with Multiline the ^ anchor matches
             ' at every line start and so strips each line's indentation.
             s = Regex.Replace(s, "^\s*", String.Empty, RegexOptions.Multiline Or RegexOptions.Compiled)
-            ' Only CRLF pairs are removed, so a lone LF stays in the text.
-            s = Regex.Replace(s, "\r\n", String.Empty, RegexOptions.Multiline Or RegexOptions.Compiled)
+            ' The editor here holds LF line breaks, so lone LFs are removed as well as CRLF pairs.
+            s = Regex.Replace(s, "\r?\n", String.Empty, RegexOptions.Multiline Or RegexOptions.Compiled)
             ' Runs after the line breaks are removed, because . does not match a newline; a
             ' comment spanning CRLF lines only matches once they are joined.
             s = Regex.Replace(s, "<!--*.*?-->", String.Empty, RegexOptions.Multiline Or RegexOptions.Compiled)
@@ -80,8 +80,8 @@ Public Class CompressionPlugin
                     If i = s.Length Then Exit For
                     Select Case s(i)
                         Case "/"c
-                            ' A lone "/" at the end of the text is kept.
-                            If i + 1 >= s.Length Then Continue For
+                            ' A lone "/" at the end of the text, or one inside a string, is kept.
+                            If i + 1 >= s.Length Or inSingleQuotationmark Or inDoubleQuotationmark Then Continue For
                             Select Case s(i + 1)
                                 Case "/"c
                                     If inSingleQuotationmark = False And inDoubleQuotationmark = False Then

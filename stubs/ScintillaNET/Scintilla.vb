@@ -773,6 +773,21 @@ Public Class FindReplace
         Dim i = If(searchRange.Start <= e, t.IndexOf(searchString, searchRange.Start, e - searchRange.Start, StringComparison.OrdinalIgnoreCase), -1)
         Return If(i < 0, Nothing, New Range(i, i + searchString.Length, owner))
     End Function
+
+    ''' <summary>A small find window: Enter or "Find next" selects the next match after the caret, from the top after the end.</summary>
+    Public Sub ShowFind()
+        Dim box As New TextBox With {.Dock = DockStyle.Fill, .Text = owner.SelectedText}
+        Dim go As New Button With {.Text = "Find next", .Dock = DockStyle.Right}
+        Dim f As New Form With {.Text = "Find", .ClientSize = New Size(300, 26), .FormBorderStyle = FormBorderStyle.FixedToolWindow, .AcceptButton = go, .Owner = CType(owner.TopLevelControl, Form), .StartPosition = FormStartPosition.CenterParent}
+        f.Controls.Add(box)
+        f.Controls.Add(go)
+        AddHandler go.Click, Sub()
+                                 Dim r = If(FindNext(box.Text, False, 0, New Range(owner.CurrentPos, owner.TextLength, owner)), FindNext(box.Text, False, 0, New Range(0, owner.TextLength, owner)))
+                                 If r IsNot Nothing Then owner.Select(r.Start, r.End - r.Start)
+                                 owner.ScrollToCaret()
+                             End Sub
+        f.Show()
+    End Sub
 End Class
 
 Public Enum LineWrappingMode

@@ -1,17 +1,285 @@
 Imports Cyralor
+Imports System.IO
 
+''' <summary> File, Edit and View jobs on documents, run through MainFrm's own menu items and handlers. </summary>
 Public Class DocumentTests
-    <Fact>
-    Public Sub Probe()
+    Private Shared ReadOnly Dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "cyralor-doc-tests")).FullName
+
+    ''' <summary> Documents left from earlier runs (restored backups) would take the active place. </summary>
+    Private Shared Function Clean() As MainFrm
         Dim frm As MainFrm = TestHost.Main()
+        For Each d In frm.DockPanel.Documents.OfType(Of DocumentDockableForm).ToList()
+            d.Dispose()
+        Next
+        Return frm
+    End Function
+
+    Private Shared Function Doc(frm As MainFrm) As DocumentDockableForm
+        Return DirectCast(frm.DockPanel.ActiveDocument, DocumentDockableForm)
+    End Function
+
+    ''' <summary> Opens a new file with this text through the program's own open path. </summary>
+    Private Shared Function Opened(frm As MainFrm, name As String, text As String) As DocumentDockableForm
+        Dim file As String = Path.Combine(Dir, name)
+        IO.File.WriteAllText(file, text)
+        Dim d As New DocumentDockableForm(frm.DockPanel)
+        d.OpenFile(file)
+        Return d
+    End Function
+
+    ''' <summary> The first change only starts the change tracking, so the edit is typed in two steps. </summary>
+    Private Shared Sub Edit(d As DocumentDockableForm, text As String)
+        d.Editor.InsertText(text.Substring(0, 1))
+        d.Editor.InsertText(text.Substring(1))
+    End Sub
+
+    Private Shared Sub Click(f As Control, text As String)
+        For Each c As Control In f.Controls
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then DirectCast(c, Button).PerformClick() : Return
+            Click(c, text)
+        Next
+    End Sub
+
+    Private Shared Sub Answer(text As String)
+        TestHost.WhenShown("MessageBoxForm", Sub(f) Click(f, text))
+    End Sub
+
+    <Fact>
+    Public Sub NewMakesBlankAndTemplateDocuments()
+        Dim frm As MainFrm = Clean()
         frm.NewFileButton.PerformClick()
-        TestHost.WaitFor(Function() False, 1)
-        System.Console.Error.WriteLine("AC1 " & (frm.DockPanel.ActiveContent Is Nothing) & " AD " & (frm.DockPanel.ActiveDocument Is Nothing))
-        DirectCast(frm.DockPanel.ActiveDocument, DocumentDockableForm).Editor.Focus()
-        TestHost.WaitFor(Function() False, 1)
-        System.Console.Error.WriteLine("AC2 " & (frm.DockPanel.ActiveContent Is Nothing) & " AD " & (frm.DockPanel.ActiveDocument Is Nothing))
-        frm.NonClientToolStrip.Focus()
-        TestHost.WaitFor(Function() False, 1)
-        System.Console.Error.WriteLine("AC3 " & (frm.DockPanel.ActiveContent Is Nothing) & " AD " & (frm.DockPanel.ActiveDocument Is Nothing))
+        Assert.Equal("", Doc(frm).Editor.Text)
+        Doc(frm).Close()
+        Dim template As NewDocument = Cyralor.My.MyProject.Forms.NewDocument
+        template.Show()
+        template.NameTextBox.Text = "site"
+        template.DocumentTypeComboBox.SelectedItem = "HTML"
+        template.CreateButton.PerformClick()
+        Assert.Equal("site.html", Doc(frm).TabText)
+        Assert.Equal(Cyralor.My.Resources.html, Doc(frm).Editor.Text)
+        Assert.Equal("html", Doc(frm).Editor.ConfigurationManager.Language)
+        Doc(frm).Close()
+    End Sub
+
+    <Fact>
+    Public Sub OpenPicksTheLexerBringsAnOpenFileToFrontAndTakesDrops()
+        Dim frm As MainFrm = Clean()
+        Dim page = Opened(frm, "page.html", "<p>x</p>")
+        Assert.Equal("html", page.Editor.ConfigurationManager.Language)
+        Dim notes = Opened(frm, "notes.txt", "a")
+        Dim count As Integer = frm.DockPanel.DocumentsCount
+        Assert.False(New DocumentDockableForm(frm.DockPanel).OpenFile(page.Path))
+        Assert.Same(page, Doc(frm))
+        Assert.Equal(count, frm.DockPanel.DocumentsCount)
+        notes.Close()
+        Dim data As New DataObject(DataFormats.FileDrop, New String() {notes.Path})
+        frm.DockPanel_DragDrop(frm.DockPanel, New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Dim dropped = frm.DockPanel.Documents.OfType(Of DocumentDockableForm).Single(Function(x) x.Path = notes.Path)
+        dropped.Close()
+        page.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsCancelledKeepsTheDocumentChanged()
+        Dim frm As MainFrm = Clean()
+        frm.NewFileButton.PerformClick()
+        Dim d = Doc(frm)
+        Edit(d, "text")
+        TestHost.WhenShown("DialogForm", Sub(f) Click(f, "Cancel"))
+        frm.SaveAsMenuItem.PerformClick()
+        Assert.True(d.TextEdited)
+        Answer("No")
+        d.Close()
+    End Sub
+
+    <Theory>
+    <InlineData(DocumentDockableForm.TextEncoding.UTF8, "EF-BB-BF-C3-A4")>
+    <InlineData(DocumentDockableForm.TextEncoding.UTF8withoutBOM, "C3-A4")>
+    <InlineData(DocumentDockableForm.TextEncoding.ANSI, "E4")>
+    Public Sub SaveWritesTheChosenEncodingAndReadsItBack(encoding As DocumentDockableForm.TextEncoding, bytes As String)
+        Dim frm As MainFrm = Clean()
+        Dim d = Opened(frm, "enc.txt", "")
+        d.Editor.Text = "ä"
+        d.ChoosedEncoding = encoding
+        frm.SaveFileMenuItem.PerformClick()
+        Assert.Equal(bytes, BitConverter.ToString(File.ReadAllBytes(d.Path)))
+        Assert.False(d.TextEdited)
+        d.Close()
+        If encoding <> DocumentDockableForm.TextEncoding.ANSI Then Assert.Equal("ä", Opened(frm, "enc.txt", IO.File.ReadAllText(d.Path)).Editor.Text) : Doc(frm).Close()
+    End Sub
+
+    ''' <summary> The file is written in SaveEncryptedMenuItem's format: a "#CyraLor" line, then the encrypted text. </summary>
+    <Theory>
+    <InlineData("4711", "secret text")>
+    <InlineData("1234", "")>
+    Public Sub EncryptedFileOpensOnlyWithItsPassword(password As String, expected As String)
+        Dim frm As MainFrm = Clean()
+        Dim file As String = Path.Combine(Dir, "secret.txt")
+        IO.File.WriteAllText(file, "#CyraLor" & vbNewLine & Cyralor.My.MyProject.Forms.ShareDocument.EncryptString("secret text", "4711"))
+        TestHost.WhenShown("AdvancedInputBoxInternal", Sub(f)
+                                                          f.Controls.Find("TextBox1", True)(0).Text = password
+                                                          Click(f, "OK")
+                                                      End Sub)
+        Dim d As New DocumentDockableForm(frm.DockPanel)
+        d.OpenFile(file)
+        Assert.Equal(expected = "", d.Editor Is Nothing OrElse d.Editor.Text <> "secret text")
+        If frm.DockPanel.Documents.Contains(d) Then d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub RenameMovesTheFile()
+        Dim frm As MainFrm = Clean()
+        Dim d = Opened(frm, "old.txt", "x")
+        File.Delete(Path.Combine(Dir, "new.txt"))
+        TestHost.WhenShown("AdvancedInputBoxInternal", Sub(f)
+                                                          f.Controls.Find("TextBox1", True)(0).Text = "new.txt"
+                                                          Click(f, "OK")
+                                                      End Sub)
+        frm.RenameMenuItem.PerformClick()
+        Assert.True(File.Exists(Path.Combine(Dir, "new.txt")))
+        Assert.False(File.Exists(Path.Combine(Dir, "old.txt")))
+        d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ClosingAChangedDocumentAsksAndYesSavesIt()
+        Dim frm As MainFrm = Clean()
+        Dim d = Opened(frm, "close.txt", "")
+        Dim other = Opened(frm, "other.txt", "o")
+        Edit(d, "kept")
+        Answer("Cancel")
+        frm.CloseDocumentMenuItem.PerformClick()
+        Assert.False(d.IsDisposed)
+        Answer("Yes")
+        d.Close()
+        Assert.True(d.IsDisposed)
+        Assert.Equal("kept", File.ReadAllText(Path.Combine(Dir, "close.txt")))
+        Assert.Equal("o", File.ReadAllText(Path.Combine(Dir, "other.txt")))
+        Opened(frm, "third.txt", "")
+        frm.CloseWindowsToCurrentMenuItem.PerformClick()
+        Assert.Equal(New Object() {other}, frm.DockPanel.Documents.ToArray())
+        frm.CloseWindowsMenuItem.PerformClick()
+        Assert.Equal(0, frm.DockPanel.DocumentsCount)
+    End Sub
+
+    <Fact>
+    Public Sub PrintDocumentPrintsTheTextAndExportHtmlEncodesIt()
+        Dim frm As MainFrm = Clean()
+        Dim d = Opened(frm, "print.txt", String.Join(vbCrLf, Enumerable.Range(1, 120)))
+        ' Mono prints only with an installed printer, so the document's own events are raised on a bitmap.
+        Dim print = d.Editor.Printing.PrintDocument, raise = Sub(name As String, e As EventArgs) GetType(Printing.PrintDocument).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(print, {e})
+        raise("OnBeginPrint", New Printing.PrintEventArgs())
+        Dim pages As Integer = 0, more As Boolean = True
+        While more
+            Dim e As New Printing.PrintPageEventArgs(Graphics.FromImage(New Bitmap(850, 1100)), New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings())
+            raise("OnPrintPage", e)
+            more = e.HasMorePages
+            pages += 1
+        End While
+        Assert.InRange(pages, 2, 4)
+        d.Editor.Text = "<b>&"
+        Assert.Contains("&lt;b&gt;&amp;", d.Editor.ExportHtml())
+        Answer("No")
+        d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EditMenuUndoesCutsPastesSelectsAndInserts()
+        Dim frm As MainFrm = Clean()
+        Dim d = Opened(frm, "edit.html", "")
+        Edit(d, "ab")
+        frm.UndoMenuItem.PerformClick()
+        Assert.Equal("a", d.Editor.Text)
+        frm.RedoMenuItem.PerformClick()
+        Assert.Equal("ab", d.Editor.Text)
+        frm.MarkAllMenuItem.PerformClick()
+        frm.CutMenuItem.PerformClick()
+        Assert.Equal("", d.Editor.Text)
+        frm.PasteMenuItem.PerformClick()
+        Assert.Equal("ab", d.Editor.Text)
+        d.Editor.Selection.Range = New ScintillaNET.Range(1, 2, d.Editor)
+        frm.EditorDeleteMenuItem.PerformClick()
+        Assert.Equal("a", d.Editor.Text)
+        d.Editor.CurrentPos = 0
+        frm.AndMenuItem.PerformClick()
+        Assert.Equal("&amp;a", d.Editor.Text)
+        Answer("No")
+        d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CommentAndUncommentUseTheLexersPrefixesOnEveryLine()
+        Dim frm As MainFrm = Clean()
+        Dim d = Opened(frm, "run.bat", "echo a" & vbLf & "echo b")
+        frm.MarkAllMenuItem.PerformClick()
+        frm.SetCommentMenuItem.PerformClick()
+        Assert.Equal("REM echo a" & vbLf & "REM echo b", d.Editor.Text)
+        frm.MarkAllMenuItem.PerformClick()
+        frm.RemoveCommentMenuItem.PerformClick()
+        Assert.Equal("echo a" & vbLf & "echo b", d.Editor.Text)
+        frm.SetSyntax("HTML")
+        frm.MarkAllMenuItem.PerformClick()
+        frm.SetCommentMenuItem.PerformClick()
+        Assert.Equal("<!--echo a" & vbLf & "echo b-->", d.Editor.Text)
+        Answer("No")
+        d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub FindButtonShowsAFindWindowThatSelectsTheNextMatch()
+        Dim frm As MainFrm = Clean()
+        Dim d = Opened(frm, "find.txt", "one two one")
+        d.Editor.CurrentPos = 1
+        frm.FindButton.PerformClick()
+        Dim find As Form = Application.OpenForms.Cast(Of Form).Last()
+        Assert.Equal("Find", find.Text)
+        find.Controls.OfType(Of TextBox).First().Text = "ONE"
+        Click(find, "Find next")
+        Assert.Equal(8, d.Editor.Selection.Start)
+        Click(find, "Find next")
+        Assert.Equal(0, d.Editor.Selection.Start)
+        find.Close()
+        d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ViewJobsFollowTheActiveDocument()
+        Dim frm As MainFrm = Clean()
+        Dim d = Opened(frm, "view.txt", "ab" & vbCrLf & "cd")
+        Assert.Equal("text", d.Editor.ConfigurationManager.Language)
+        frm.SyntaxMenu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = "CSS").PerformClick()
+        Assert.Equal("css", d.Editor.ConfigurationManager.Language)
+        d.Editor.CurrentPos = 5
+        frm.RefreshStatusbar(d.Editor)
+        Assert.EndsWith(" 2", frm.CurrentLineStatusLabel.Text)
+        Assert.EndsWith(" 2", frm.CurrentColumnStatusLabel.Text)
+        Assert.EndsWith(" 2", frm.LinesStatusLabel.Text)
+        Dim wrap As Boolean = frm.Linewrap
+        frm.LinebreakMenuItem.PerformClick()
+        Assert.Equal(Not wrap, d.Editor.WordWrap)
+        frm.LinebreakMenuItem.PerformClick()
+        frm.ShowWhitespaceMenuItem.PerformClick()
+        Assert.Equal(If(frm.Whitespace, ScintillaNET.WhitespaceMode.VisibleAlways, ScintillaNET.WhitespaceMode.Invisible), d.Editor.Whitespace.Mode)
+        frm.ShowWhitespaceMenuItem.PerformClick()
+        frm.CompactViewMenuItem.PerformClick()
+        Assert.False(frm.StatusStrip1.Visible)
+        frm.CompactViewMenuItem.PerformClick()
+        Assert.True(frm.StatusStrip1.Visible)
+        d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LastSessionReopensAsDocumentsAndRecentFiles()
+        Dim frm As MainFrm = Clean()
+        Dim a As String = Path.Combine(Dir, "s1.html"), b As String = Path.Combine(Dir, "s2.txt")
+        File.WriteAllText(a, "1")
+        File.WriteAllText(b, "2")
+        File.WriteAllText(Path.Combine(MainFrm.DataPath, "last.dat"), a & vbCrLf & b)
+        AdvancedBugtracker.INI.INI_Speichern("Programm", "ContinueSession", "True", MainFrm.INI_Pfad)
+        Assert.Equal(2, frm.LoadLastDat())
+        Assert.Equal({a, b}, frm.DockPanel.Documents.OfType(Of DocumentDockableForm).Select(Function(x) x.Path))
+        Assert.Contains(frm.FileMenuItem.MenuItems.Cast(Of MenuItem), Function(m) m.Text = a)
+        frm.CloseWindowsMenuItem.PerformClick()
+        File.Delete(Path.Combine(MainFrm.DataPath, "last.dat"))
     End Sub
 End Class

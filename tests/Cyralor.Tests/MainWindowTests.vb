@@ -18,11 +18,12 @@ Public Class MainWindowTests
     <Fact>
     Public Sub WindowBoundsAreKeptInSettingsAcrossStarts()
         Dim frm As MainFrm = TestHost.Main()
-        ' The edited document's question at closing is answered No.
-        TestHost.WhenShown("MessageBoxForm", Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "No").PerformClick())
         frm.WindowState = FormWindowState.Normal
         frm.Bounds = New Rectangle(40, 30, 820, 610)
-        frm.Close()
+        ' Edited documents' questions at closing are answered No.
+        Using TestHost.Answer("No")
+            frm.Close()
+        End Using
         Assert.Equal("820", AdvancedBugtracker.INI.INI_Abrufen("Programm", "SizeX", "", MainFrm.INI_Pfad))
         Dim again As MainFrm = TestHost.Main()
         Assert.NotSame(frm, again)

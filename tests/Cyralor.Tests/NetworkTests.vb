@@ -45,26 +45,7 @@ Public Class NetworkTests
         Me.web = web
     End Sub
 
-    ' Does act with the first open form of that type once a dialog's loop shows it.
-    Private Shared Sub WhenShown(typeName As String, act As Action(Of Form))
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = typeName)
-                                   If f IsNot Nothing Then
-                                       timer.Stop()
-                                       act(f)
-                                   End If
-                               End Sub
-        timer.Start()
-    End Sub
 
-    Private Shared Sub WaitFor(done As Func(Of Boolean))
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        While Not done() AndAlso sw.Elapsed.TotalSeconds < 20
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
 
     ' Uploads the encrypted text as ShareDocument.UploadDocument does; returns the server's answer.
     Private Shared Function Upload(encrypted As String) As String

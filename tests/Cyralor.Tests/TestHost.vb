@@ -20,18 +20,33 @@ Public Module TestHost
         Return frm
     End Function
 
-    ''' <summary> Does act with the first open form of that type once a dialog's loop shows it. </summary>
-    Public Sub WhenShown(typeName As String, act As Action(Of Form))
+    ''' <summary>
+    ''' Does act with the first open form of that type once a dialog's loop shows it, within the
+    ''' given seconds; disposing the returned timer (Using) ends the wait with the test.
+    ''' </summary>
+    Public Function WhenShown(typeName As String, act As Action(Of Form), Optional seconds As Double = 10) As Timer
         Dim timer As New Timer With {.Interval = 200}
+        Dim until As Date = Date.Now.AddSeconds(seconds)
         AddHandler timer.Tick, Sub()
                                    Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = typeName)
-                                   If f IsNot Nothing Then
-                                       timer.Stop()
-                                       act(f)
-                                   End If
+                                   If f IsNot Nothing OrElse Date.Now > until Then timer.Stop()
+                                   If f IsNot Nothing Then act(f)
                                End Sub
         timer.Start()
-    End Sub
+        Return timer
+    End Function
+
+    ''' <summary> Clicks the named button of every message box until the returned timer is disposed. </summary>
+    Public Function Answer(buttonText As String) As Timer
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "MessageBoxForm").ToArray()
+                                       f.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = buttonText)?.PerformClick()
+                                   Next
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
 
     Public Sub WaitFor(done As Func(Of Boolean), Optional seconds As Double = 10)
         Dim sw As Stopwatch = Stopwatch.StartNew()

@@ -23,36 +23,9 @@ Public Class ToolWindowTests
         answer.Dispose()
     End Sub
 
-    ' The program's default MainFrm, which the windows reach as MainFrm.
-    Private Shared Function Main() As MainFrm
-        Dim forms As Object = GetType(MainFrm).Assembly.GetType("Cyralor.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Return DirectCast(forms.GetType().GetProperty("MainFrm").GetValue(forms), MainFrm)
-    End Function
 
-    ' Does act with the first open form of that type once a dialog's loop shows it.
-    Private Shared Sub WhenShown(typeName As String, act As Action(Of Form))
-        Dim timer As New Timer With {.Interval = 200}
-        AddHandler timer.Tick, Sub()
-                                   Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = typeName)
-                                   If f IsNot Nothing Then
-                                       timer.Stop()
-                                       act(f)
-                                   End If
-                               End Sub
-        timer.Start()
-    End Sub
 
-    Private Shared Sub WaitFor(done As Func(Of Boolean), Optional seconds As Double = 10)
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        While Not done() AndAlso sw.Elapsed.TotalSeconds < seconds
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
 
-    Private Shared Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return DirectCast(parent.Controls.Find(name, True)(0), T)
-    End Function
 
     Private Shared Sub Raise(target As Object, method As String, e As EventArgs)
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})

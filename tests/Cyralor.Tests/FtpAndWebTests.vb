@@ -1,0 +1,344 @@
+Imports System.IO
+Imports System.Net
+Imports System.Reflection
+Imports Cyralor
+
+''' <summary>
+''' Starts vsftpd on 127.0.0.1:21 for the local user cyraftp (.ci/run makes it) with a fresh home
+''' folder, and python's http.server with a three-page site; www.cyralor.test points at this
+''' machine through /etc/hosts (.ci/run adds it).
+''' </summary>
+Public Class LocalServers
+    Implements IDisposable
+    Public Const User As String = "cyraftp", Password As String = "cyraftp-pw", Site As String = "http://www.cyralor.test:18089"
+    Public ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "cyralor-ftp-" & Guid.NewGuid().ToString("N"))
+    Public ReadOnly Pages As String = Root & "-site"
+    Private ReadOnly ftp, http As Process
+
+    Public Sub New()
+        Directory.CreateDirectory(Pages)
+        Directory.CreateDirectory(Root)
+        Directory.CreateDirectory("/var/run/vsftpd/empty")
+        Process.Start("chown", User & " " & Root).WaitForExit()
+        File.WriteAllText(Path.Combine(Pages, "index.html"), "<a href=""/about.html"">About</a> <a href=""./contact.html"">Contact</a>")
+        File.WriteAllText(Path.Combine(Pages, "about.html"), "<a href=""/index.html"">Home</a>")
+        File.WriteAllText(Path.Combine(Pages, "contact.html"), "<a href=""/about.html"">About</a>")
+        File.WriteAllText(Pages & ".conf", "listen=YES" & vbLf & "listen_address=127.0.0.1" & vbLf & "anonymous_enable=NO" & vbLf & "local_enable=YES" & vbLf & "write_enable=YES" & vbLf & "local_umask=022" & vbLf &
+                          "dirmessage_enable=NO" & vbLf & "delay_failed_login=0" & vbLf & "seccomp_sandbox=NO" & vbLf & "isolate=NO" & vbLf & "isolate_network=NO" & vbLf & "pam_service_name=vsftpd" & vbLf & "local_root=" & Root & vbLf)
+        ftp = Process.Start("vsftpd", Pages & ".conf")
+        http = Process.Start(New ProcessStartInfo("python3", "-m http.server --bind 127.0.0.1 18089 -d " & Pages) With {.UseShellExecute = False, .RedirectStandardError = True})
+        For Each port As Integer In {21, 18089}
+            For i As Integer = 1 To 100
+                Try
+                    Using New Sockets.TcpClient("127.0.0.1", port)
+                    End Using
+                    Exit For
+                Catch
+                    Threading.Thread.Sleep(100)
+                End Try
+            Next
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each p As Process In {ftp, http}
+            p.Kill()
+            p.WaitForExit()
+        Next
+        Directory.Delete(Root, True)
+        Directory.Delete(Pages, True)
+        File.Delete(Pages & ".conf")
+    End Sub
+End Class
+
+''' <summary>
+''' FTP client, AdvancedLib's FTP and OnlineIO, sitemap explorer and link checker against the local
+''' servers. While a test runs, message boxes are answered Yes, input boxes and the permissions
+''' dialog with Reply.
+''' </summary>
+Public Class FtpAndWebTests
+    Implements IClassFixture(Of LocalServers), IDisposable
+    Private ReadOnly servers As LocalServers
+    Private ReadOnly answer As New Timer With {.Interval = 100}
+    Private ReadOnly local As String = Path.Combine(Path.GetTempPath(), "cyralor-local-" & Guid.NewGuid().ToString("N"))
+    Private Reply As String = ""
+
+    Public Sub New(servers As LocalServers)
+        Me.servers = servers
+        Directory.CreateDirectory(local)
+        AddHandler answer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                        Select Case f.GetType().Name
+                                            Case "MessageBoxForm"
+                                                f.DialogResult = DialogResult.Yes
+                                            Case "AdvancedInputBoxInternal"
+                                                TestHost.Find(Of TextBox)(f, "TextBox1").Text = Reply
+                                                TestHost.Find(Of Button)(f, "OK_Button").PerformClick()
+                                            Case "ChangePermissions"
+                                                CType(f, ChangePermissions).NumericValueTextbox.Text = Reply
+                                                CType(f, ChangePermissions).Button1.PerformClick()
+                                        End Select
+                                    Next
+                                End Sub
+        answer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each c As FTPClient In TestHost.Main().DockPanel.Contents.OfType(Of FTPClient).ToArray()
+            TestHost.WaitFor(Function() c.NetworkCommandsQueueListView.Items.Count = 0)
+            c.Close()
+        Next
+        answer.Dispose()
+        Directory.Delete(local, True)
+    End Sub
+
+    ' A file in the FTP user's folder, owned by that user.
+    Private Function Put(name As String, text As String) As String
+        Dim file As String = Path.Combine(servers.Root, name)
+        IO.File.WriteAllText(file, text)
+        Process.Start("chown", LocalServers.User & " " & file).WaitForExit()
+        Return file
+    End Function
+
+    ' The program's FTP client, logged in and listing the user's folder.
+    Private Function Client() As FTPClient
+        TestHost.Main().FTPClientMenuItem.PerformClick()
+        Dim c As FTPClient = Cyralor.My.MyProject.Forms.FTPClient
+        If c.ServerListview.Items.Count = 0 Then
+            c.ServerTextBox.Text = "127.0.0.1"
+            c.UserNameTextbox.Text = LocalServers.User
+            c.PasswordTextbox.Text = LocalServers.Password
+            c.CheckBox1.Checked = True
+            c.Button1.PerformClick()
+            TestHost.WaitFor(Function() c.ServerListview.Items.ContainsKey(".."))
+        End If
+        Return Refreshed(c)
+    End Function
+
+    ' Lists the server folder again through the path box, as Enter there does.
+    Private Function Refreshed(c As FTPClient) As FTPClient
+        c.ServerListview.Items.Clear()
+        Call_(c, "ServerPathTextBox_KeyDown", c.ServerPathTextBox, New KeyEventArgs(Keys.Enter))
+        TestHost.WaitFor(Function() c.ServerListview.Items.ContainsKey(".."))
+        Return c
+    End Function
+
+    Private Shared Sub Call_(target As Object, method As String, ParamArray args As Object())
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
+    End Sub
+
+    Private Shared Sub [Select](view As ListView, name As String)
+        For Each item As ListViewItem In view.Items
+            item.Selected = item.Text = name
+        Next
+    End Sub
+
+    ' Lists a local folder in the client's local pane, as Enter in its path box does.
+    Private Sub ShowLocal(c As FTPClient, name As String)
+        c.LocalPathTextBox.Text = local
+        Call_(c, "LocalPathTextBox_KeyDown", c.LocalPathTextBox, New KeyEventArgs(Keys.Enter))
+        TestHost.WaitFor(Function() c.LocalListview.Items.ContainsKey(name) OrElse c.LocalListview.Items.Cast(Of ListViewItem).Any(Function(i) i.Text = name))
+    End Sub
+
+    <Fact>
+    Public Sub FtpClientLogsInListsChangesFoldersAndKeepsTheLogin()
+        Put("hello.txt", "hi")
+        Directory.CreateDirectory(Path.Combine(servers.Root, "sub"))
+        Dim c As FTPClient = Client()
+        Assert.True(c.ServerListview.Items.ContainsKey("hello.txt"))
+        Dim saved As String = AdvancedBugtracker.INI.INI_Abrufen("FTP-Client", "Password", "", MainFrm.INI_Pfad)
+        Assert.NotEqual(LocalServers.Password, saved)
+        Assert.Equal(LocalServers.Password, New ShareDocument().DecryptString(saved, "PW"))
+        [Select](c.ServerListview, "sub")
+        Call_(c, "ServerListview_DoubleClick", c.ServerListview, EventArgs.Empty)
+        Assert.Equal(servers.Root & "/sub", c.ServerPathTextBox.Text)
+        c.ServerPathTextBox.Text = servers.Root
+        Refreshed(c)
+        Assert.Equal(servers.Root, c.ServerPathTextBox.Text)
+    End Sub
+
+    <Fact>
+    Public Sub FtpClientUploadsAndDownloadsTheSameBytesThroughTheQueue()
+        Dim bytes As Byte() = Enumerable.Range(0, 3000).Select(Function(i) CByte(i Mod 256)).ToArray()
+        File.WriteAllBytes(Path.Combine(local, "data.bin"), bytes)
+        Dim c As FTPClient = Client()
+        ShowLocal(c, "data.bin")
+        [Select](c.LocalListview, "data.bin")
+        c.LocalUploadMenuitem.PerformClick()
+        TestHost.WaitFor(Function() c.NetworkCommandsQueueListView.Items.Count = 0 AndAlso c.ServerListview.Items.ContainsKey("data.bin"))
+        Assert.Equal(bytes, File.ReadAllBytes(Path.Combine(servers.Root, "data.bin")))
+        File.Delete(Path.Combine(local, "data.bin"))
+        [Select](c.ServerListview, "data.bin")
+        c.DownloadFileMenuItem.PerformClick()
+        TestHost.WaitFor(Function() c.NetworkCommandsQueueListView.Items.Count = 0)
+        Assert.Equal(bytes, File.ReadAllBytes(Path.Combine(local, "data.bin")))
+    End Sub
+
+    <Fact>
+    Public Sub FtpClientQueueGoesOnAfterAFailedDownloadInTheOrderAdded()
+        Dim c As FTPClient = Client()
+        c.AddDownload(local, New AdvancedLib.IOElement With {.Name = "missing.bin", .Path = servers.Root})
+        c.AddUpload(servers.Root, "after.txt", Text.Encoding.ASCII.GetBytes("after"))
+        Assert.Equal("missing.bin", c.NetworkCommandsQueueListView.Items(0).Text)
+        TestHost.WaitFor(Function() c.NetworkCommandsQueueListView.Items.Count = 0)
+        Assert.Equal("after", File.ReadAllText(Path.Combine(servers.Root, "after.txt")))
+        Assert.False(File.Exists(Path.Combine(local, "missing.bin")))
+    End Sub
+
+    <Fact>
+    Public Sub FtpClientUploadsADroppedFileAndAFolder()
+        File.WriteAllText(Path.Combine(local, "dropped.txt"), "dropped")
+        Directory.CreateDirectory(Path.Combine(local, "folder"))
+        File.WriteAllText(Path.Combine(local, "folder", "in.txt"), "inner")
+        Dim c As FTPClient = Client()
+        Call_(c, "ServerListview_DragDrop", c.ServerListview, New DragEventArgs(New DataObject(DataFormats.FileDrop, {Path.Combine(local, "dropped.txt")}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        ShowLocal(c, "folder")
+        [Select](c.LocalListview, "folder")
+        c.LocalUploadMenuitem.PerformClick()
+        TestHost.WaitFor(Function() c.NetworkCommandsQueueListView.Items.Count = 0 AndAlso File.Exists(Path.Combine(servers.Root, "folder", "in.txt")))
+        Assert.Equal("dropped", File.ReadAllText(Path.Combine(servers.Root, "dropped.txt")))
+        Assert.Equal("inner", File.ReadAllText(Path.Combine(servers.Root, "folder", "in.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub FtpClientMakesRenamesChmodsAndDeletesOnTheServer()
+        Put("old.txt", "x")
+        Dim c As FTPClient = Client()
+        Reply = "made"
+        c.ServerMakeDirectoyMenuitem.PerformClick()
+        Assert.True(Directory.Exists(Path.Combine(servers.Root, "made")))
+        [Select](c.ServerListview, "old.txt")
+        Reply = "new.txt"
+        c.ServerRenameMenuitem.PerformClick()
+        Assert.True(File.Exists(Path.Combine(servers.Root, "new.txt")))
+        [Select](c.ServerListview, "new.txt")
+        Reply = "600"
+        c.ServerChangePermissionsMenuitem.PerformClick()
+        Assert.Equal("600", c.ServerListview.Items("new.txt").SubItems(4).Text)
+        [Select](c.ServerListview, "new.txt")
+        c.ServerDeleteMenuitem.PerformClick()
+        Assert.False(File.Exists(Path.Combine(servers.Root, "new.txt")))
+        Assert.False(c.ServerListview.Items.ContainsKey("new.txt"))
+    End Sub
+
+    <Fact>
+    Public Sub FtpClientOpensARemoteFileAndSavesItBack()
+        Dim file As String = Put("page.html", "<p>old</p>")
+        Dim c As FTPClient = Client()
+        [Select](c.ServerListview, "page.html")
+        c.ServerEditMenuitem.PerformClick()
+        Dim doc As DocumentDockableForm = TestHost.Main().DockPanel.Contents.OfType(Of DocumentDockableForm).Last()
+        Assert.Equal("<p>old</p>", doc.Editor.Text)
+        doc.Editor.Text = "<p>new</p>"
+        doc.Save()
+        TestHost.WaitFor(Function() IO.File.ReadAllText(file) = "<p>new</p>")
+        Assert.Equal("<p>new</p>", IO.File.ReadAllText(file))
+        doc.Close()
+        TestHost.WaitFor(Function() doc.IsDisposed, 2)
+    End Sub
+
+    <Fact>
+    Public Sub FtpClientLocalPaneMakesRenamesAndDeletesFolders()
+        File.WriteAllText(Path.Combine(local, "seed.txt"), "")
+        Dim c As FTPClient = Client()
+        ShowLocal(c, "seed.txt")
+        Reply = "made"
+        c.LocalMakeDirectoyMenuitem.PerformClick()
+        Assert.True(Directory.Exists(Path.Combine(local, "made")))
+        [Select](c.LocalListview, "made")
+        Reply = "renamed"
+        c.LocalRenameMenuitem.PerformClick()
+        Assert.True(Directory.Exists(Path.Combine(local, "renamed")))
+        [Select](c.LocalListview, "renamed")
+        c.LocalDeleteMenuitem.PerformClick()
+        Assert.False(Directory.Exists(Path.Combine(local, "renamed")))
+        Assert.Contains(c.LocalListview.Items.Cast(Of ListViewItem), Function(i) i.Text = "seed.txt")
+    End Sub
+
+    <Fact>
+    Public Sub FtpLibraryTransfersAndManagesFiles()
+        Dim ftp As New AdvancedLib.FTP With {.Server = "127.0.0.1", .Username = LocalServers.User, .Password = LocalServers.Password}
+        Assert.True(ftp.Connect())
+        Assert.True(ftp.Login())
+        Assert.True(ftp.MakeDirectory("lib"))
+        Assert.True(ftp.ChangeWorkingDirectory("lib"))
+        Assert.True(ftp.UploadFile("a.bin", {1, 2, 3, 0, 255}, True))
+        Assert.True(ftp.RenameFile("a.bin", "b.bin"))
+        Assert.True(ftp.ChangePermission("b.bin", "600"))
+        ftp.EnterPassiveMode()
+        Dim listed As AdvancedLib.IOElement = ftp.ListFiles().Single()
+        Assert.Equal({"b.bin", "600", "5"}, {listed.Name, listed.Rigths.ToString(), listed.Size.ToString()})
+        Assert.Equal(New Byte() {1, 2, 3, 0, 255}, ftp.DownloadFile("b.bin"))
+        Assert.Null(ftp.DownloadFile("missing.bin"))
+        Assert.True(ftp.DeleteFile("b.bin"))
+        Assert.True(ftp.ChangeWorkingDirectory(".."))
+        Assert.True(ftp.RemoveDirectory("lib"))
+        Assert.False(Directory.Exists(Path.Combine(servers.Root, "lib")))
+        ftp.Disconnect()
+    End Sub
+
+    <Fact>
+    Public Sub FtpLibraryRefusesAWrongPassword()
+        Dim ftp As New AdvancedLib.FTP With {.Server = "127.0.0.1", .Username = LocalServers.User, .Password = "wrong"}
+        Assert.True(ftp.Connect())
+        Assert.False(ftp.Login())
+        Assert.False(ftp.LoggedIn)
+    End Sub
+
+    <Fact>
+    Public Sub OnlineIOTransfersAndManagesFiles()
+        Dim login As New NetworkCredential(LocalServers.User, LocalServers.Password)
+        Dim url As String = "ftp://127.0.0.1/"
+        Assert.True(AdvancedLib.IO.OnlineIO.CreateDirectory(url & "io", login))
+        Assert.True(AdvancedLib.IO.OnlineIO.UploadFile(url & "io/a.txt", Text.Encoding.ASCII.GetBytes("online"), login))
+        Assert.NotNull(AdvancedLib.IO.OnlineIO.Rename(url & "io/a.txt", login, "b.txt"))
+        Dim files = CType(AdvancedLib.IO.OnlineIO.GetDirectories(url & "io", login, 1), List(Of AdvancedLib.IO.AdvancedFile))
+        Assert.Equal("b.txt", files.Single().Name)
+        Assert.Equal("online", AdvancedLib.IO.OnlineIO.DownloadFile(url & "io/b.txt", login))
+        Assert.Null(AdvancedLib.IO.OnlineIO.DownloadFile(url & "io/missing.txt", login))
+        Assert.True(AdvancedLib.IO.OnlineIO.DeleteFile(url & "io/b.txt", login))
+        Assert.True(AdvancedLib.IO.OnlineIO.RemoveDirectory(url & "io", login))
+        Assert.False(Directory.Exists(Path.Combine(servers.Root, "io")))
+    End Sub
+
+    <Fact>
+    Public Sub SitemapExplorerWritesTheSitesPagesAndUploadsThem()
+        TestHost.Main().SitemapExplorerMenuItem.PerformClick()
+        Dim s As SitemapExplorer = Cyralor.My.MyProject.Forms.SitemapExplorer
+        Dim target As String = Path.Combine(local, "sitemap.xml")
+        s.UrlTextBox.Text = LocalServers.Site.Replace("http://www.", "")
+        s.RadioButton2.Checked = True
+        s.PathTextBox.Text = target
+        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy AndAlso File.Exists(target))
+        Assert.Equal({"/about.html", "/contact.html", "/index.html"}.Select(Function(p) LocalServers.Site & p), Locs(target))
+        s.RadioButton1.Checked = True
+        s.ServerTextBox.Text = "ftp://127.0.0.1/"
+        s.SitemapNameTextBox.Text = "sitemap.xml"
+        s.UsernameTextBox.Text = LocalServers.User
+        s.PasswordTextBox.Text = LocalServers.Password
+        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy AndAlso File.Exists(Path.Combine(servers.Root, "sitemap.xml")))
+        Assert.Equal(Locs(target), Locs(Path.Combine(servers.Root, "sitemap.xml")))
+        s.Close()
+    End Sub
+
+    Private Shared Function Locs(sitemap As String) As String()
+        Dim doc As New Xml.XmlDocument()
+        doc.Load(sitemap)
+        Return doc.GetElementsByTagName("loc").Cast(Of Xml.XmlNode).Select(Function(x) x.InnerText).OrderBy(Function(x) x).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub LinkCheckerListsTheBrokenLinkOnly()
+        Dim main As MainFrm = TestHost.Main()
+        Dim doc As New DocumentDockableForm(main.DockPanel, "links.html", ".html", "<a href=""" & LocalServers.Site & "/about.html"">ok</a> <a href=""" & LocalServers.Site & "/gone.html"">broken</a>")
+        doc.Show(main.DockPanel, WeifenLuo.WinFormsUI.Docking.DockState.Document)
+        doc.Activate()
+        main.LinkcheckerMenuItem.PerformClick()
+        Dim result As ListBox = main.DockPanel.Contents.OfType(Of Control).SelectMany(Function(f) f.Controls.OfType(Of ListBox)).Last()
+        Assert.Equal({LocalServers.Site & "/gone.html"}, result.Items.Cast(Of String))
+        CType(result.Parent, Form).Close()
+        doc.Close()
+    End Sub
+End Class

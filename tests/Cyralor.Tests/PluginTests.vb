@@ -1,0 +1,105 @@
+Imports System.IO
+Imports System.Reflection
+Imports Cyralor
+
+''' <summary>
+''' The two built plugins, loaded by the main window's PluginContainer from the plugins folder beside
+''' the running exe (the test runner's), with a native dll next to them; each test unloads them again.
+''' </summary>
+Public Class PluginTests
+    Implements IDisposable
+
+    Private Shared Function Load() As MainFrm
+        Dim frm As MainFrm = TestHost.Main()
+        Dim folder As String = Path.Combine(Application.StartupPath, "plugins")
+        Dim built As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "001_Cyralor", "src", "bin", "Release", "plugins")
+        Dim files As New List(Of String) From {Path.Combine(folder, "native.dll")}
+        File.WriteAllText(files(0), "MZ, no .NET assembly")
+        For Each dll As String In Directory.GetFiles(built, "*.dll")
+            files.Add(Path.Combine(folder, Path.GetFileName(dll)))
+            File.Copy(dll, files.Last(), True)
+        Next
+        frm.PluginContainer.LoadPlugins()
+        files.ForEach(AddressOf File.Delete)
+        Return frm
+    End Function
+
+    Private Shared Function Entry(frm As MainFrm, name As String) As PlgMenuItem
+        Return frm.ExtensionsMenuItem.MenuItems.OfType(Of PlgMenuItem).Single(Function(m) m.Text = name)
+    End Function
+
+    Private Shared Function Explorer(frm As MainFrm) As Form
+        Entry(frm, "File explorer").PerformClick()
+        Return frm.DockPanel.Contents.OfType(Of Form).Last(Function(f) f.GetType().Assembly.GetName().Name = "FileExplorer")
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim frm As MainFrm = TestHost.Main()
+        frm.PluginContainer.Close()
+        frm.PluginContainer.LoadedPlugins.Clear()
+        For Each item As PlgMenuItem In frm.ExtensionsMenuItem.MenuItems.OfType(Of PlgMenuItem).ToList()
+            frm.ExtensionsMenuItem.MenuItems.Remove(item)
+        Next
+        ' CodeCompressor's separator and copy of its entry in the editor's context menu.
+        frm.Editor_Contextmenu.MenuItems.RemoveAt(frm.Editor_Contextmenu.MenuItems.Count - 1)
+        frm.Editor_Contextmenu.MenuItems.RemoveAt(frm.Editor_Contextmenu.MenuItems.Count - 1)
+    End Sub
+
+    <Fact>
+    Public Sub EachPluginDllGetsAnExtensionsEntryThatRunsIt()
+        Dim frm As MainFrm = Load()
+        Assert.Equal({"Compress code", "File explorer"}, frm.ExtensionsMenuItem.MenuItems.OfType(Of PlgMenuItem).Select(Function(m) m.Text).OrderBy(Function(t) t))
+        ' Started added the compressor's two commands under its entry.
+        Assert.Equal(2, Entry(frm, "Compress code").MenuItems.Count)
+        Dim panel As Form = Explorer(frm)
+        Assert.Equal(WeifenLuo.WinFormsUI.Docking.DockState.DockLeft, DirectCast(panel, WeifenLuo.WinFormsUI.Docking.DockContent).DockState)
+        frm.PluginContainer.Close()
+        Assert.True(panel.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub FileExplorerOpensAListedFileInANewDocument()
+        Dim frm As MainFrm = Load()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "cyralor-test-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "a.txt"), "hello")
+        Dim tree As TreeView = TestHost.Find(Of TreeView)(Explorer(frm), "TreeView1")
+        Dim node As TreeNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "/")
+        For Each part As String In folder.Split({"/"c}, StringSplitOptions.RemoveEmptyEntries).Concat({"a.txt"})
+            node.Expand()
+            node = node.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = part)
+        Next
+        tree.SelectedNode = node
+        tree.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tree, {New KeyEventArgs(Keys.Enter)})
+        Dim doc As DocumentDockableForm = frm.DockPanel.Documents.OfType(Of DocumentDockableForm).Single(Function(d) d.Path = Path.Combine(folder, "a.txt"))
+        Assert.Equal("hello", doc.Editor.Text)
+        doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CodeCompressorRewritesTheActiveDocument()
+        Dim frm As MainFrm = Load()
+        frm.NewFileButton.PerformClick()
+        Dim doc As DocumentDockableForm = DirectCast(frm.DockPanel.ActiveDocument, DocumentDockableForm)
+        Dim commands As Menu.MenuItemCollection = Entry(frm, "Compress code").MenuItems
+        doc.Editor.Text = "<html>" & vbCrLf & "  <!-- note -->" & vbCrLf & "  <body>" & vbLf & "    <p>Hi</p>" & vbLf & "  </body>" & vbLf & "</html>"
+        commands(0).PerformClick()
+        Assert.Equal("<html><body><p>Hi</p></body></html>", doc.Editor.Text)
+        doc.Editor.Text = "// greet" & vbLf & "var url = ""http://x.org/a"";  /* sum */" & vbLf & "function f ( a , b ) {" & vbLf & "    return a + b;" & vbLf & "}"
+        commands(1).PerformClick()
+        ' The spaces inside the comments are kept.
+        Assert.Equal(" var url=""http://x.org/a""; function f(a,b){return a+b;}", doc.Editor.Text)
+        TestHost.WhenShown("MessageBoxForm", Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "No").PerformClick())
+        doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UseInterfaceCallsAPluginsMembersByName()
+        Dim frm As MainFrm = Load()
+        Dim asm As Assembly = frm.PluginContainer.LoadedPlugins.Single(Function(p) p.ax.MetaInformation.Name = "Compress code").ax.GetType().Assembly
+        Assert.True([Interface].useInterface.CallSub(asm, "Main", "CodeCompressor.CompressionPlugin"))
+        Assert.Equal("Compress code", DirectCast([Interface].useInterface.CallFunction(asm, "get_MetaInformation", "CodeCompressor.CompressionPlugin"), [Interface].Copyright).Name)
+        Assert.False([Interface].useInterface.CallSub(asm, "Main", "CodeCompressor.Missing"))
+        Assert.Null([Interface].useInterface.CallFunction(asm, "Missing", "CodeCompressor.CompressionPlugin"))
+    End Sub
+End Class
