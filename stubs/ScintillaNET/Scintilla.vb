@@ -19,6 +19,7 @@ Public Class Scintilla
     ''' <summary>Raised once after the selection has changed, when the control next handles its messages.</summary>
     Public Shadows Event SelectionChanged As EventHandler
     Private selectionPending As Boolean
+    Private lastSelection As New Point(-1, -1)
 
     Public ReadOnly Property Selection As New Selection(Me)
     Public Shadows ReadOnly Property Lines As New LineCollection(Me)
@@ -51,6 +52,9 @@ Public Class Scintilla
         selectionPending = True
         BeginInvoke(New MethodInvoker(Sub()
                                            selectionPending = False
+                                           ' Moves that end where they began (as inside an edit) are not reported.
+                                           If lastSelection = New Point(Selection.Start, Selection.End) Then Return
+                                           lastSelection = New Point(Selection.Start, Selection.End)
                                            RaiseEvent SelectionChanged(Me, EventArgs.Empty)
                                        End Sub))
     End Sub
@@ -151,13 +155,23 @@ Public Class Scintilla
             last = now
             If removed.Length > 0 Then RaiseEvent TextDeleted(Me, New TextModifiedEventArgs(p, removed, -goneLines))
             If added.Length > 0 Then RaiseEvent TextInserted(Me, New TextModifiedEventArgs(p, added, newLines))
-            RaiseEvent DocumentChange(Me, EventArgs.Empty)
         End If
         MyBase.OnTextChanged(e)
     End Sub
 
+    ''' <summary>The control gets its document when its window is made, as Scintilla does.</summary>
+    Protected Overrides Sub OnHandleCreated(e As EventArgs)
+        MyBase.OnHandleCreated(e)
+        RaiseEvent DocumentChange(Me, EventArgs.Empty)
+    End Sub
+
+    Private lastFirstVisible As Integer
+    ''' <summary>Raised when the first visible line has changed (Mono also reports range changes).</summary>
     Protected Overrides Sub OnVScroll(e As EventArgs)
-        RaiseEvent Scroll(Me, e)
+        If Lines.FirstVisible.Number <> lastFirstVisible Then
+            lastFirstVisible = Lines.FirstVisible.Number
+            RaiseEvent Scroll(Me, e)
+        End If
         MyBase.OnVScroll(e)
     End Sub
 

@@ -53,7 +53,7 @@ End Class
 
 ''' <summary>
 ''' FTP client, AdvancedLib's FTP and OnlineIO, sitemap explorer and link checker against the local
-''' servers. While a test runs, message boxes are answered Yes, input boxes and the permissions
+''' servers. While a test runs, message boxes are answered Yes (No when a document closes), input boxes and the permissions
 ''' dialog with Reply.
 ''' </summary>
 Public Class FtpAndWebTests
@@ -61,7 +61,7 @@ Public Class FtpAndWebTests
     Private ReadOnly servers As LocalServers
     Private ReadOnly answer As New Timer With {.Interval = 100}
     Private ReadOnly local As String = Path.Combine(Path.GetTempPath(), "cyralor-local-" & Guid.NewGuid().ToString("N"))
-    Private Reply As String = ""
+    Private Reply As String = "", Yes As DialogResult = DialogResult.Yes
 
     Public Sub New(servers As LocalServers)
         Me.servers = servers
@@ -70,7 +70,7 @@ Public Class FtpAndWebTests
                                     For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                                         Select Case f.GetType().Name
                                             Case "MessageBoxForm"
-                                                f.DialogResult = DialogResult.Yes
+                                                f.DialogResult = Yes
                                             Case "AdvancedInputBoxInternal"
                                                 TestHost.Find(Of TextBox)(f, "TextBox1").Text = Reply
                                                 TestHost.Find(Of Button)(f, "OK_Button").PerformClick()
@@ -233,6 +233,7 @@ Public Class FtpAndWebTests
         doc.Save()
         TestHost.WaitFor(Function() IO.File.ReadAllText(file) = "<p>new</p>")
         Assert.Equal("<p>new</p>", IO.File.ReadAllText(file))
+        Yes = DialogResult.No
         doc.Close()
         TestHost.WaitFor(Function() doc.IsDisposed, 2)
     End Sub
@@ -339,6 +340,7 @@ Public Class FtpAndWebTests
         Dim result As ListBox = main.DockPanel.Contents.OfType(Of Control).SelectMany(Function(f) f.Controls.OfType(Of ListBox)).Last()
         Assert.Equal({LocalServers.Site & "/gone.html"}, result.Items.Cast(Of String))
         CType(result.Parent, Form).Close()
+        Yes = DialogResult.No
         doc.Close()
     End Sub
 End Class

@@ -99,8 +99,12 @@ Public Class LanguageAndMacroTests
         Dim culture = Threading.Thread.CurrentThread.CurrentUICulture
         Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("de-DE")
         frm.Close()
-        TestHost.Main()
+        Dim again As MainFrm = TestHost.Main()
         Assert.Equal("en-US", Threading.Thread.CurrentThread.CurrentUICulture.Name)
+        ' The new start opens its command line, here the test assembly, as a document.
+        For Each d In again.DockPanel.Documents.OfType(Of DocumentDockableForm).ToArray()
+            Close(d)
+        Next
         Threading.Thread.CurrentThread.CurrentUICulture = culture
         AdvancedBugtracker.INI.INI_Speichern("Programm", "ForceEnglish", "False", MainFrm.INI_Pfad)
         AdvancedBugtracker.INI.INI_Speichern("Programm", "ContinueSession", "True", MainFrm.INI_Pfad)
