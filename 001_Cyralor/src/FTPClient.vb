@@ -372,7 +372,7 @@ Public Class FTPClient
 
         Dim li As New ListViewItem(cmd.LocalName)
         li.Tag = cmd
-        li.SubItems.Add(cmd.ServerPath & cmd.ServerName)
+        li.SubItems.Add((cmd.ServerPath & "/" & cmd.ServerName).Replace("//", "/"))
         li.SubItems.Add(Math.Round(File.Size / 1024, 2).ToString & "kb")
         li.SubItems.Add(My.Resources.FTPClient_NetworkCommandQueue_Download)
         NetworkCommandsQueueListView.Items.Add(li)
@@ -569,20 +569,17 @@ Public Class FTPClient
         EventsTextbox.SelectionColor = Color
     End Sub
     'ProgBar
-    Private Sub Client_AsyncDownloadProgressChanged(ByVal Progress As Integer) Handles Client.AsyncDownloadProgressChanged
+    Private Sub Client_AsyncProgressChanged(ByVal Progress As Integer) Handles Client.AsyncDownloadProgressChanged, Client.AsyncUploadProgressChanged
         Try
             ' ProgressBar accepts 0 to 100 by default. A missing bar or an out-of-range value is
-            ' ignored.
-            CType(CType(NetworkCommandsQueueListView._embeddedControls(0), AdvancedLib.UI.AdvancedListView.EmbeddedControl).Control, ProgressBar).Value = Progress
-            CType(CType(NetworkCommandsQueueListView._embeddedControls(0), AdvancedLib.UI.AdvancedListView.EmbeddedControl).Control, ProgressBar).Refresh()
-        Catch ex As Exception
-        End Try
-    End Sub
-
-    Private Sub Client_AsyncUploadProgressChanged(ByVal Progress As Integer) Handles Client.AsyncUploadProgressChanged
-        Try
-            CType(CType(NetworkCommandsQueueListView._embeddedControls(0), AdvancedLib.UI.AdvancedListView.EmbeddedControl).Control, ProgressBar).Value = Progress
-            CType(CType(NetworkCommandsQueueListView._embeddedControls(0), AdvancedLib.UI.AdvancedListView.EmbeddedControl).Control, ProgressBar).Refresh()
+            ' ignored. The transfer thread raises this for every piece sent or read: the bar is
+            ' set on the form's thread (Mono's X11 controls crash when painted from two threads),
+            ' and only when the percentage changes.
+            Dim bar As ProgressBar = CType(CType(NetworkCommandsQueueListView._embeddedControls(0), AdvancedLib.UI.AdvancedListView.EmbeddedControl).Control, ProgressBar)
+            If bar.Value <> Progress Then Invoke(Sub()
+                                                     bar.Value = Progress
+                                                     bar.Refresh()
+                                                 End Sub)
         Catch ex As Exception
         End Try
     End Sub

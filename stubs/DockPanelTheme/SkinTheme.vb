@@ -82,16 +82,19 @@ Public Class SkinTheme
         Protected Overrides Sub EnsureTabVisible(content As IDockContent)
         End Sub
 
+        Private followPending As Boolean
         Protected Overrides Sub OnRefreshChanges()
             Invalidate()
-            AddHandler Application.Idle, AddressOf FollowActiveTab
+            If followPending OrElse Not IsHandleCreated Then Return
+            followPending = True
+            BeginInvoke(New MethodInvoker(AddressOf FollowActiveTab))
         End Sub
 
         ' The library finds the active pane and document by following the focus with a Windows
         ' hook, which it leaves out on Mono; once a pane's tab has changed it works them out anew
         ' (and raises ActiveDocumentChanged) from the panes' active tabs.
-        Private Sub FollowActiveTab(sender As Object, e As EventArgs)
-            RemoveHandler Application.Idle, AddressOf FollowActiveTab
+        Private Sub FollowActiveTab()
+            followPending = False
             If DockPane.DockPanel Is Nothing Then Return
             Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
             Dim focus = GetType(DockPanel).GetProperty("FocusManager", flags).GetValue(DockPane.DockPanel, Nothing)

@@ -134,7 +134,8 @@ Public Class LanguageAndMacroTests
     Public Sub RecordedMacroIsSavedLoadedAgainAndPlayed()
         Dim frm As MainFrm = TestHost.Main()
         frm.NewFileButton.PerformClick()
-        ' Under Mono the dock panel's active document, where a macro plays, may stay on an earlier tab.
+        ' The dock panel takes the new tab as its active document, where a macro plays.
+        TestHost.WaitFor(Function() frm.DockPanel.ActiveDocument Is frm.DockPanel.Documents.Last())
         Dim first = Doc(frm)
         first.Editor.Text = ""
         ' Longer than 32 keys: the recorded keys then take more than 1024 characters in macros.ini.

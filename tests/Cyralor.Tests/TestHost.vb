@@ -8,10 +8,17 @@ Imports Cyralor
 ''' message loop.
 ''' </summary>
 Public Module TestHost
+    Private ReadOnly DataFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "cyralor-tests-" & Guid.NewGuid().ToString("N"))
+
     ''' <summary> The program's default MainFrm, shown once and kept for the following tests. </summary>
     Public Function Main() As MainFrm
-        ' Under the test runner DataPath is cut from the runner's own data folder; it must exist.
-        IO.Directory.CreateDirectory(MainFrm.DataPath)
+        ' Under the test runner DataPath would be cut from the runner's own data folder: the tests
+        ' keep the program's data (settings, session, backups) in a folder of their own.
+        If Not MainFrm.DataPath.StartsWith(DataFolder) Then
+            MainFrm.DataPath = DataFolder
+            MainFrm.INI_Pfad = IO.Path.Combine(DataFolder, "settings.ini")
+            IO.Directory.CreateDirectory(DataFolder)
+        End If
         Dim frm As MainFrm = Cyralor.My.MyProject.Forms.MainFrm
         If Not frm.Visible Then
             frm.Show()
