@@ -213,12 +213,13 @@ Public Class ToolWindowTests
     <Fact>
     Public Sub PreviewShowsTheTitleOfTheDocumentAndFollowsEdits()
         Dim gecko As Boolean = MainFrm.GeckoInstalled
-        Dim oldForm As DocumentDockableForm = MainFrm.OldForm
         MainFrm.GeckoInstalled = True
-        Dim doc As New DocumentDockableForm(Nothing)
-        Dim editor As New ScintillaNET.Scintilla With {.Text = "<html><head><title>First page</title></head><body>one</body></html>"}
-        doc.Controls.Add(editor)
-        MainFrm.OldForm = doc
+        Dim frm As MainFrm = TestHost.Main()
+        frm.NewFileButton.PerformClick()
+        WaitFor(Function() frm.DockPanel.ActiveDocument Is frm.DockPanel.Documents.Last())
+        Dim doc As DocumentDockableForm = frm.AktuelleForm
+        Dim editor As ScintillaNET.Scintilla = doc.Editor
+        editor.Text = "<html><head><title>First page</title></head><body>one</body></html>"
         Dim preview As New LivePreview
         preview.Show()
         Dim strip As StatusStrip = Find(Of StatusStrip)(preview, "StatusStrip1")
@@ -235,6 +236,10 @@ Public Class ToolWindowTests
         Assert.EndsWith("Second page", title.Text)
         preview.Close()
         MainFrm.GeckoInstalled = gecko
-        MainFrm.OldForm = oldForm
+        answer.Stop()
+        Using TestHost.Answer("No")
+            doc.Close()
+        End Using
+        answer.Start()
     End Sub
 End Class
