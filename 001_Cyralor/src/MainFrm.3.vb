@@ -168,8 +168,11 @@ Partial Public Class MainFrm
     End Function
     Public ReadOnly Property AktuellerTab As Form
         Get
-            If If(DockPanel.ActiveContent, DockPanel.ActiveDocument) IsNot Nothing Then
-                Return If(DockPanel.ActiveContent, DockPanel.ActiveDocument)
+            ' Under Mono the dock panel does not follow the focus (its ActiveContent stays Nothing),
+            ' so the active document stands in.
+            Dim content As IDockContent = If(DockPanel.ActiveContent, DockPanel.ActiveDocument)
+            If content IsNot Nothing Then
+                Return content
             Else
                 Return Nothing
             End If
@@ -180,16 +183,16 @@ Partial Public Class MainFrm
         Get
             Dim i As Integer
             ' i is 1 only when the active content is a document tab. Tool windows such as the
-            ' console give Nothing. Under Mono the dock panel does not follow the focus (its
-            ' ActiveContent stays Nothing), so the active document stands in.
-            If If(DockPanel.ActiveContent, DockPanel.ActiveDocument) IsNot Nothing AndAlso TypeOf (If(DockPanel.ActiveContent, DockPanel.ActiveDocument)) Is DocumentDockableForm Then
+            ' console give Nothing. As in AktuellerTab, the active document stands in under Mono.
+            Dim content As IDockContent = If(DockPanel.ActiveContent, DockPanel.ActiveDocument)
+            If content IsNot Nothing AndAlso TypeOf (content) Is DocumentDockableForm Then
                 i = 1
             Else : i = 0
             End If
 
 
             If i <> 0 Then
-                Return If(DockPanel.ActiveContent, DockPanel.ActiveDocument)
+                Return content
             Else
                 Return Nothing
             End If
