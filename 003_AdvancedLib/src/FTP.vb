@@ -614,9 +614,10 @@ Public Class FTP
 
                 PassiveSocket.Close()
 
-                sReturnString = ReadAnswer()
+                ' A late read of the 150 reply may already hold the 226 that ends the transfer.
+                If sReturnString.Contains(vbLf & "226") = False Then sReturnString = ReadAnswer()
 
-                If sReturnString.Trim.StartsWith("226") = True Then
+                If sReturnString.Trim.StartsWith("226") = True OrElse sReturnString.Contains(vbLf & "226") Then
 
                     Return FileBuffer.ToArray()
 

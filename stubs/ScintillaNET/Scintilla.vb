@@ -750,23 +750,31 @@ End Class
 
 ''' <summary>Prints the text line by line in the editor's font, as many pages as it takes.</summary>
 Public Class EditorPrinting
-    Public ReadOnly Property PrintDocument As New Drawing.Printing.PrintDocument
-    Private nextLine As Integer
+    Private ReadOnly owner As Scintilla
 
     Friend Sub New(owner As Scintilla)
-        AddHandler PrintDocument.BeginPrint, Sub() nextLine = 0
-        AddHandler PrintDocument.PrintPage,
-            Sub(s As Object, e As Drawing.Printing.PrintPageEventArgs)
-                Dim lines = owner.Text.Replace(vbCr, "").Split(ControlChars.Lf)
-                Dim font As New Font(owner.Font.FontFamily, 10), y As Single = e.MarginBounds.Top
-                While nextLine < lines.Length AndAlso y + font.GetHeight(e.Graphics) <= e.MarginBounds.Bottom
-                    e.Graphics.DrawString(lines(nextLine), font, Brushes.Black, e.MarginBounds.Left, y)
-                    y += font.GetHeight(e.Graphics)
-                    nextLine += 1
-                End While
-                e.HasMorePages = nextLine < lines.Length
-            End Sub
+        Me.owner = owner
     End Sub
+
+    ''' <summary>A new document each time: Mono's print preview leaves its own controller on the document it showed.</summary>
+    Public ReadOnly Property PrintDocument As Drawing.Printing.PrintDocument
+        Get
+            Dim doc As New Drawing.Printing.PrintDocument, nextLine As Integer
+            AddHandler doc.BeginPrint, Sub() nextLine = 0
+            AddHandler doc.PrintPage,
+                Sub(s As Object, e As Drawing.Printing.PrintPageEventArgs)
+                    Dim lines = owner.Text.Replace(vbCr, "").Split(ControlChars.Lf)
+                    Dim font As New Font(owner.Font.FontFamily, 10), y As Single = e.MarginBounds.Top
+                    While nextLine < lines.Length AndAlso y + font.GetHeight(e.Graphics) <= e.MarginBounds.Bottom
+                        e.Graphics.DrawString(lines(nextLine), font, Brushes.Black, e.MarginBounds.Left, y)
+                        y += font.GetHeight(e.Graphics)
+                        nextLine += 1
+                    End While
+                    e.HasMorePages = nextLine < lines.Length
+                End Sub
+            Return doc
+        End Get
+    End Property
 End Class
 
 Public Class Commands

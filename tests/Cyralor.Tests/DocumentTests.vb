@@ -162,21 +162,31 @@ Public Class DocumentTests
         Assert.Equal(0, frm.DockPanel.DocumentsCount)
     End Sub
 
+    ''' <summary> .ci/run makes cups-pdf the default printer, writing each job as a PDF into this folder. </summary>
+    Private Const PrintedFolder As String = "/var/spool/cups-pdf/cyralor"
+
     <Fact>
-    Public Sub PrintDocumentPrintsTheTextAndExportHtmlEncodesIt()
+    Public Sub PrintAfterAPreviewSendsTheTextToThePrinterAndExportHtmlEncodesIt()
         Dim frm As MainFrm = Clean()
         Dim d = Opened(frm, "print.txt", String.Join(vbCrLf, Enumerable.Range(1, 120)))
-        ' Mono prints only with an installed printer, so the document's own events are raised on a bitmap.
-        Dim print = d.Editor.Printing.PrintDocument, raise = Sub(name As String, e As EventArgs) GetType(Printing.PrintDocument).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(print, {e})
-        raise("OnBeginPrint", New Printing.PrintEventArgs())
-        Dim pages As Integer = 0, more As Boolean = True
-        While more
-            Dim e As New Printing.PrintPageEventArgs(Graphics.FromImage(New Bitmap(850, 1100)), New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New Printing.PageSettings())
-            raise("OnPrintPage", e)
-            more = e.HasMorePages
-            pages += 1
-        End While
-        Assert.InRange(pages, 2, 4)
+        Dim before As Integer = If(Directory.Exists(PrintedFolder), Directory.GetFiles(PrintedFolder).Length, 0)
+        Using TestHost.WhenShown("PrintPreviewDialog", Sub(f) f.Close())
+            frm.PrintPreviewMenuItem.PerformClick()
+        End Using
+        Using TestHost.WhenShown("DialogForm", Sub(f) CType(f.AcceptButton, Button).PerformClick())
+            frm.PrintDialogMenuItem.PerformClick()
+        End Using
+        ' The PDF is read again until the printer has written all of it.
+        Dim text As String = ""
+        TestHost.WaitFor(Function()
+                             If Not Directory.Exists(PrintedFolder) OrElse Directory.GetFiles(PrintedFolder).Length = before Then Return False
+                             Dim pdf As String = Directory.GetFiles(PrintedFolder).OrderBy(Function(f) File.GetLastWriteTime(f)).Last()
+                             text = Process.Start(New ProcessStartInfo("pdftotext", pdf & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}).StandardOutput.ReadToEnd()
+                             Return text.Contains("120")
+                         End Function, 60)
+        Assert.Contains("120", text)
+        ' pdftotext ends each page with a form feed.
+        Assert.InRange(text.Count(Function(c) c = ControlChars.FormFeed), 2, 4)
         d.Editor.Text = "<b>&"
         Assert.Contains("&lt;b&gt;&amp;", d.Editor.ExportHtml())
         Answer("No")

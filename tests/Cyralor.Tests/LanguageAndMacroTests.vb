@@ -98,7 +98,10 @@ Public Class LanguageAndMacroTests
         Assert.Equal("False", AdvancedBugtracker.INI.INI_Abrufen("Programm", "ContinueSession", "", MainFrm.INI_Pfad))
         Dim culture = Threading.Thread.CurrentThread.CurrentUICulture
         Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("de-DE")
-        frm.Close()
+        ' Documents that earlier tests left edited are not saved.
+        Using TestHost.Answer("No")
+            frm.Close()
+        End Using
         Dim again As MainFrm = TestHost.Main()
         Assert.Equal("en-US", Threading.Thread.CurrentThread.CurrentUICulture.Name)
         ' The new start opens its command line, here the test assembly, as a document.
