@@ -34,6 +34,9 @@ Public Class ClipboardWatcher
 	''' Raises Changed when the clipboard text differs from the text seen last.
 	''' </summary>
 	Public Sub Poll()
+		' After the program's own copy Mono reads another program's text as a serialized object and
+		' fails, unless the string format's mark is taken off (as the editor's paste does).
+		GetType(DataFormats.Format).GetField("is_serializable", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.SetValue(DataFormats.GetFormat(DataFormats.StringFormat), False)
 		If Clipboard.GetText() <> last Then
 			last = Clipboard.GetText()
 			RaiseEvent Changed(Me, EventArgs.Empty)

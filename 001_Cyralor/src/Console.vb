@@ -16,6 +16,14 @@ Public Class Console
         Interpreter.BeginErrorReadLine()
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a console opened again in the dock keeps its output box one line tall until it is
+    ''' laid out once more.
+    ''' </summary>
+    Private Sub Console_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+        PerformLayout()
+    End Sub
+
     Private Sub Interpreter_DataReceived(ByVal sender As Object, ByVal e As DataReceivedEventArgs) Handles Interpreter.OutputDataReceived, Interpreter.ErrorDataReceived
         ' Nothing marks the end of the stream.
         If e.Data IsNot Nothing AndAlso Not IsDisposed Then BeginInvoke(Sub() OutputTextBox.AppendText(e.Data & vbNewLine))

@@ -834,10 +834,11 @@ Public Class DocumentDockableForm
             If MainFrm.IntelliSenseMenuItem.Checked Then
                 Dim completestring As String = DirectCast(sender, Scintilla).GetWordFromPosition(DirectCast(sender, Scintilla).CurrentPos)
                 Dim ch As Char = KeyToChar(e.KeyCode)
-                ' The leading space makes this match a list entry that begins with the typed word.
+                ' The leading spaces make this match a list entry, the first included, that begins
+                ' with the typed word.
                 ' The list is hidden when no word is at the caret or when the key's character is a
                 ' double quote.
-                If DirectCast(sender, Scintilla).AutoComplete.ListString.Contains(" " & completestring) AndAlso completestring.Length > 0 AndAlso ch <> Chr(34) Then
+                If (" " & DirectCast(sender, Scintilla).AutoComplete.ListString).Contains(" " & completestring) AndAlso completestring.Length > 0 AndAlso ch <> Chr(34) Then
                     DirectCast(sender, Scintilla).AutoComplete.Show()
                 Else
                     DirectCast(sender, Scintilla).AutoComplete.Cancel()

@@ -131,7 +131,8 @@ Partial Public Class MainFrm
                 ' title is checked in both the German and English form. Otherwise a new tab is
                 ' opened for the backup.
                 If AktuellerTab Is Nothing OrElse (Not AktuellerTab.Text = "Leeres Dokument" And Not AktuellerTab.Text = "Empty document") Then
-                    Dim newdoc As New DocumentDockableForm(DockPanel, curfilename, My.Computer.FileSystem.GetFileInfo(dosya).Extension, openfile.ReadToEnd, False, "", "")
+                    Dim newdoc As New DocumentDockableForm(DockPanel, curfilename, Path.GetExtension(curfilename), openfile.ReadToEnd, False, "", "")
+                    newdoc.TabText = Path.GetFileName(curfilename)
                     newdoc.Show()
                     openfile.Dispose()
                 Else
@@ -140,10 +141,10 @@ Partial Public Class MainFrm
 
                     'Rename empty document to temp file name
                     AktuellerTab.Text = My.Computer.FileSystem.GetFileInfo(dosya).Name
+                    CType(AktuellerTab, DocumentDockableForm).TabText = Path.GetFileName(curfilename)
                 End If
-                ' The path is set on the active form, which relies on the document just shown or
-                ' reused being the active one.
-                CType(AktuelleForm, DocumentDockableForm).Path = dosya
+                ' The backup files are deleted after loading, so a restored document has no path
+                ' and its first Save asks where to save it.
             Next
         End If
     End Sub

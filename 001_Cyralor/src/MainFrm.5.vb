@@ -388,7 +388,10 @@ Partial Public Class MainFrm
             Dim fi As New FileInfo(CType(DockPanel.ActiveDocument, DocumentDockableForm).Path)
             ' Appending "" turns a Nothing result from the input box into an empty string before
             ' Path.Combine.
-            Rename(CType(DockPanel.ActiveDocument, DocumentDockableForm).Path, Path.Combine(fi.Directory.FullName, AdvancedInputBox.Show("Bitte geben sie den neuen Namen der Datei an", "Datei umbenennen", Me.Icon, fi.Name) & ""))
+            Dim newpath As String = Path.Combine(fi.Directory.FullName, AdvancedInputBox.Show("Bitte geben sie den neuen Namen der Datei an", "Datei umbenennen", Me.Icon, fi.Name) & "")
+            Rename(CType(DockPanel.ActiveDocument, DocumentDockableForm).Path, newpath)
+            ' The document now stands for the renamed file.
+            CType(DockPanel.ActiveDocument, DocumentDockableForm).Path = newpath
         End If
     End Sub
 

@@ -32,6 +32,9 @@ Public Class NewDocument
                 DocDoc.Show()
                 NameTextBox.Text = Nothing
                 DocumentTypeComboBox.SelectedItem = Nothing
+                ' Closing first ends the dialog opened by Ctrl+Shift+N; Mono leaves the main window
+                ' disabled when a modal form is only disposed.
+                Me.Close()
                 Me.Dispose()
             End With
         Else
@@ -47,6 +50,7 @@ Public Class NewDocument
 
     Private Sub neuesDokument_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
+            Me.Close()
             Me.Dispose()
         End If
     End Sub

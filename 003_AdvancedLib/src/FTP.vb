@@ -607,8 +607,8 @@ Public Class FTP
                     ReadTotal += read
 
                     ' Progress is the share of the size reported by SIZE; for example 512 of 2048
-                    ' bytes gives 25.
-                    RaiseEvent AsyncDownloadProgressChanged((ReadTotal / FileSize) * 100)
+                    ' bytes gives 25. An empty file is complete at once.
+                    RaiseEvent AsyncDownloadProgressChanged(If(FileSize = 0, 100, (ReadTotal / FileSize) * 100))
 
                 End While
 

@@ -99,8 +99,14 @@ Public Class CompressionPlugin
                                     i = i - 1
                             End Select
                         Case """"c
-                            If inSingleLineComment = False And inMultiLineComment = False And inSingleQuotationmark = False Then
-                                inDoubleQuotationmark = Not inDoubleQuotationmark
+                            ' As with single quotes, a double quote inside a comment is deleted.
+                            If inSingleLineComment = False And inMultiLineComment = False Then
+                                If inSingleQuotationmark = False Then
+                                    inDoubleQuotationmark = Not inDoubleQuotationmark
+                                End If
+                            Else
+                                s = s.Remove(i, 1)
+                                i = i - 1
                             End If
                         Case "'"c
                             ' A quote inside a comment is deleted with the comment; outside one it
@@ -129,7 +135,11 @@ Public Class CompressionPlugin
                             End If
                         Case " "c
                             ' Of a run of spaces only the last is kept, so "a   b" becomes "a b".
-                            If inSingleQuotationmark = False And inDoubleQuotationmark = False Then
+                            ' Inside a comment every space is deleted.
+                            If inSingleLineComment Or inMultiLineComment Then
+                                s = s.Remove(i, 1)
+                                i = i - 1
+                            ElseIf inSingleQuotationmark = False And inDoubleQuotationmark = False Then
                                 If i + 1 < s.Length AndAlso s(i + 1) = " " Then
                                     s = s.Remove(i, 1)
                                     i = i - 1
@@ -158,7 +168,7 @@ Public Class CompressionPlugin
                         Case "-"c
                             RemoveWhitespaceNextToSpecialChar(s, inSingleQuotationmark, inDoubleQuotationmark, inSingleLineComment Or inMultiLineComment, i)
                         Case "*"c
-                            If i + 1 < s.Length AndAlso s(i + 1) = "/" Then
+                            If i + 1 < s.Length AndAlso s(i + 1) = "/" AndAlso Not inSingleQuotationmark AndAlso Not inDoubleQuotationmark Then
                                 inMultiLineComment = False
                                 s = s.Remove(i, 2)
                                 i = i - 1

@@ -86,6 +86,16 @@ Public Class Scintilla
         End Set
     End Property
 
+    ''' <summary>
+    ''' Pastes the clipboard's plain text: Mono's RTF paste leaves the caret one character short.
+    ''' After the program's own copy Mono keeps the string format marked as serialized and would read
+    ''' another program's text as a serialized object, which fails: the mark is taken off first.
+    ''' </summary>
+    Public Shadows Sub Paste()
+        GetType(DataFormats.Format).GetField("is_serializable", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.SetValue(DataFormats.GetFormat(DataFormats.StringFormat), False)
+        MyBase.Paste(DataFormats.GetFormat(DataFormats.UnicodeText))
+    End Sub
+
     ''' <summary>Inserts at the position; a caret after it moves along with the text.</summary>
     Public Sub InsertText(position As Integer, text As String)
         Dim s = SelectionStart, l = SelectedText.Length
@@ -181,6 +191,8 @@ Public Class Scintilla
             UndoRedo.Undo()
         ElseIf keyData = (Keys.Control Or Keys.Y) Then
             UndoRedo.Redo()
+        ElseIf keyData = (Keys.Control Or Keys.V) OrElse keyData = (Keys.Shift Or Keys.Insert) Then
+            Paste()
         Else
             Return MyBase.ProcessCmdKey(msg, keyData)
         End If

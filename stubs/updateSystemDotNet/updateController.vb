@@ -1,7 +1,8 @@
 ' Stands in for updateSystem.NET's updateController component. The update check is real: updateUrl
 ' serves the newest version as plain text (e.g. "1.0.0.1"), compared with releaseInfo.Version (the
-' program's own version when empty). There is no update dialog or installer here: the dialogs
-' answer Cancel and applyUpdate does nothing.
+' program's own version when empty). showUpdateDialog asks with a message box naming the found
+' version. There is no download or installer here: downloadUpdatesDialog answers Cancel without
+' downloading, so applyUpdate (which does nothing) is not reached.
 Imports System.ComponentModel
 Imports System.Net
 Imports System.Threading
@@ -63,18 +64,20 @@ Public Class updateController
 
     Public Event updateFound As EventHandler(Of appEventArgs.updateFoundEventArgs)
     Public Event updateInstallerStarted As EventHandler(Of appEventArgs.updateInstallerStartedEventArgs)
+    Private current, found As String
 
     ' Fetches updateUrl on a background thread and raises updateFound on the caller's thread.
     Public Sub checkForUpdatesAsync()
         Dim context = If(SynchronizationContext.Current, New SynchronizationContext())
-        Dim current = If(String.IsNullOrEmpty(releaseInfo.Version), Application.ProductVersion, releaseInfo.Version)
+        current = If(String.IsNullOrEmpty(releaseInfo.Version), Application.ProductVersion, releaseInfo.Version)
         Dim url = updateUrl
         ThreadPool.QueueUserWorkItem(
             Sub()
                 Dim args As New appEventArgs.updateFoundEventArgs
                 Try
                     Using client As New WebClient
-                        args.Result.UpdatesAvailable = New Version(client.DownloadString(url).Trim()) > New Version(current)
+                        found = client.DownloadString(url).Trim()
+                        args.Result.UpdatesAvailable = New Version(found) > New Version(current)
                     End Using
                 Catch
                 End Try
@@ -87,7 +90,7 @@ Public Class updateController
     End Sub
 
     Public Function showUpdateDialog() As DialogResult
-        Return DialogResult.Cancel
+        Return MessageBox.Show("Version " & found & " is available (installed: " & current & "). Update now?", "Update", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
     End Function
 
     Public Function downloadUpdatesDialog() As DialogResult

@@ -1,4 +1,4 @@
-Imports Cyralor
+﻿Imports Cyralor
 Imports System.IO
 
 ''' <summary> File, Edit and View jobs on documents, run through MainFrm's own menu items and handlers. </summary>
@@ -59,6 +59,38 @@ Public Class DocumentTests
         Assert.Equal(Cyralor.My.Resources.html, Doc(frm).Editor.Text)
         Assert.Equal("html", Doc(frm).Editor.ConfigurationManager.Language)
         Doc(frm).Close()
+    End Sub
+
+    <Fact>
+    Public Sub TemplateDialogOfCtrlShiftNGivesTheMainWindowBackItsInput()
+        Dim frm As MainFrm = Clean()
+        Using TestHost.WhenShown("NewDocument", Sub(f)
+                                                   DirectCast(f, NewDocument).NameTextBox.Text = "tool"
+                                                   DirectCast(f, NewDocument).DocumentTypeComboBox.SelectedItem = "PHP"
+                                                   DirectCast(f, NewDocument).CreateButton.PerformClick()
+                                               End Sub)
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.N)})
+        End Using
+        Assert.Equal("tool.php", Doc(frm).TabText)
+        Assert.True(frm.Enabled)
+        Doc(frm).Close()
+    End Sub
+
+    <Fact>
+    Public Sub BackupsOfAKilledRunComeBackUnderTheirOwnNamesAndAskWhereToSave()
+        Dim frm As MainFrm = Clean()
+        frm.NewFileButton.PerformClick()
+        Dim blank As String = Doc(frm).Text
+        Dim temp As String = Directory.CreateDirectory(Path.Combine(MainFrm.DataPath, "Temp")).FullName
+        File.WriteAllText(Path.Combine(temp, "c.js.0A1B"), "var c;")
+        File.WriteAllText(Path.Combine(temp, blank & ".2C3D"), "new text")
+        GetType(MainFrm).GetMethod("ReloadBackups", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing)
+        Directory.Delete(temp, True)
+        Dim docs = frm.DockPanel.Documents.OfType(Of DocumentDockableForm).ToList()
+        Assert.Equal({"c.js:var c;:", blank & ":new text:"}.OrderBy(Function(x) x), docs.Select(Function(x) x.TabText & ":" & x.Editor.Text & ":" & x.Path).OrderBy(Function(x) x))
+        Using TestHost.Answer("No")
+            frm.CloseWindowsMenuItem.PerformClick()
+        End Using
     End Sub
 
     <Fact>
@@ -138,6 +170,11 @@ Public Class DocumentTests
         frm.RenameMenuItem.PerformClick()
         Assert.True(File.Exists(Path.Combine(Dir, "new.txt")))
         Assert.False(File.Exists(Path.Combine(Dir, "old.txt")))
+        Assert.Equal("new.txt", d.TabText)
+        Edit(d, "y")
+        frm.SaveFileMenuItem.PerformClick()
+        Assert.Equal("yx", File.ReadAllText(Path.Combine(Dir, "new.txt")))
+        Assert.False(File.Exists(Path.Combine(Dir, "old.txt")))
         d.Close()
     End Sub
 
@@ -213,6 +250,32 @@ Public Class DocumentTests
         d.Editor.CurrentPos = 0
         frm.AndMenuItem.PerformClick()
         Assert.Equal("&amp;a", d.Editor.Text)
+        Answer("No")
+        d.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PasteAfterUndoAndRedoPutsTheCaretAfterThePastedText()
+        Dim frm As MainFrm = Clean()
+        Dim d = Opened(frm, "paste.txt", "")
+        For Each c As Char In "one two"
+            d.Editor.InsertText(c)
+        Next
+        For i As Integer = 1 To 3
+            frm.UndoMenuItem.PerformClick()
+        Next
+        frm.RedoMenuItem.PerformClick()
+        frm.MarkAllMenuItem.PerformClick()
+        frm.CopyMenuItem.PerformClick()
+        d.Editor.CurrentPos = d.Editor.TextLength
+        d.Editor.InsertText("|")
+        frm.PasteMenuItem.PerformClick()
+        frm.MarkAllMenuItem.PerformClick()
+        frm.CutMenuItem.PerformClick()
+        d.Editor.InsertText("[")
+        frm.PasteMenuItem.PerformClick()
+        d.Editor.InsertText("]")
+        Assert.Equal("[one t|one t]", d.Editor.Text)
         Answer("No")
         d.Close()
     End Sub

@@ -186,6 +186,19 @@ Public Class FtpAndWebTests
     End Sub
 
     <Fact>
+    Public Sub FtpClientDownloadsAnEmptyFileAndTheNextOne()
+        Put("empty.dat", "")
+        Put("next.txt", "next")
+        Dim c As FTPClient = Client()
+        c.LocalPathTextBox.Text = local
+        c.AddDownload(local, New AdvancedLib.IOElement With {.Name = "empty.dat", .Path = servers.Root})
+        c.AddDownload(local, New AdvancedLib.IOElement With {.Name = "next.txt", .Path = servers.Root})
+        TestHost.WaitFor(Function() c.NetworkCommandsQueueListView.Items.Count = 0)
+        Assert.Equal(0, New FileInfo(Path.Combine(local, "empty.dat")).Length)
+        Assert.Equal("next", File.ReadAllText(Path.Combine(local, "next.txt")))
+    End Sub
+
+    <Fact>
     Public Sub FtpClientUploadsADroppedFileAndAFolder()
         File.WriteAllText(Path.Combine(local, "dropped.txt"), "dropped")
         Directory.CreateDirectory(Path.Combine(local, "folder"))

@@ -85,6 +85,22 @@ Public Class LanguageAndMacroTests
     End Sub
 
     <Fact>
+    Public Sub IntelliSenseOffersTheFirstKeywordOfTheList()
+        Dim frm As MainFrm = TestHost.Main()
+        frm.IntelliSenseMenuItem.Checked = True
+        Dim file As String = Path.Combine(Path.GetTempPath(), "intellisense.js")
+        IO.File.WriteAllText(file, "")
+        Call New DocumentDockableForm(frm.DockPanel).OpenFile(file)
+        Dim d = Doc(frm)
+        Dim first As String = d.Editor.AutoComplete.List(0)
+        d.Editor.InsertText(first.Substring(0, 2))
+        d.Editor.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d.Editor, {New KeyEventArgs(Keys.R)})
+        Assert.Equal(first, d.Editor.Controls.OfType(Of ListBox).Single(Function(l) l.Visible).SelectedItem)
+        frm.IntelliSenseMenuItem.Checked = False
+        Close(d)
+    End Sub
+
+    <Fact>
     Public Sub SettingsAreSavedAndReadAtTheNextStart()
         Dim frm As MainFrm = TestHost.Main()
         AdvancedBugtracker.INI.INI_Speichern("Programm", "BetaCheck", "True", MainFrm.INI_Pfad)

@@ -87,8 +87,10 @@ Public Class PluginTests
         Assert.Equal("<html><body><p>Hi</p></body></html>", doc.Editor.Text)
         doc.Editor.Text = "// greet" & vbLf & "var url = ""http://x.org/a"";  /* sum */" & vbLf & "function f ( a , b ) {" & vbLf & "    return a + b;" & vbLf & "}"
         commands(1).PerformClick()
-        ' The spaces inside the comments are kept.
-        Assert.Equal(" var url=""http://x.org/a""; function f(a,b){return a+b;}", doc.Editor.Text)
+        Assert.Equal("var url=""http://x.org/a"";function f(a,b){return a+b;}", doc.Editor.Text)
+        doc.Editor.Text = "x = 1; // say ""hi""" & vbLf & "var s = 'a /* b */ c';"
+        commands(1).PerformClick()
+        Assert.Equal("x=1;var s='a /* b */ c';", doc.Editor.Text)
         TestHost.WhenShown("MessageBoxForm", Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "No").PerformClick())
         doc.Close()
     End Sub

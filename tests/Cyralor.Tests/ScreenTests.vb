@@ -37,6 +37,12 @@ Public Class ScreenTests
         Assert.StartsWith(Cyralor.My.Resources.Console_Load_BassOn, con.OutputTextBox.Text)
         Assert.Contains("> echo from-the-shell" & vbNewLine & "from-the-shell", con.OutputTextBox.Text)
         con.Close()
+        ' Opened again, the output box still fills the window above the input line.
+        frm.ConsoleMenuItem.PerformClick()
+        con = Cyralor.My.MyProject.Forms.Console
+        TestHost.WaitFor(Function() False, 0.5)
+        Assert.Equal(con.ClientSize.Height - con.InputTextBox.Height, con.OutputTextBox.Height)
+        con.Close()
     End Sub
 
     <Fact>

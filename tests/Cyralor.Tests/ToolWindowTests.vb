@@ -166,6 +166,27 @@ Public Class ToolWindowTests
     End Sub
 
     <Fact>
+    Public Sub TextCopiedInAnotherProgramAfterTheEditorsCopyIsRecordedAndPasted()
+        Dim frm As MainFrm = Main()
+        Dim watcher As New ClipboardWatcherform
+        watcher.Show()
+        frm.NewFileButton.PerformClick()
+        Dim d = DirectCast(frm.DockPanel.ActiveDocument, DocumentDockableForm)
+        d.Editor.InsertText("mine")
+        frm.MarkAllMenuItem.PerformClick()
+        frm.CopyMenuItem.PerformClick()
+        ClipboardWatcher.Singleton.Poll()
+        Process.Start("sh", "-c ""printf other | xclip -selection clipboard""").WaitForExit()
+        ClipboardWatcher.Singleton.Poll()
+        Assert.Equal("other", Find(Of ListView)(watcher, "ItemsListView").Items.Cast(Of ListViewItem).Last().Text)
+        frm.PasteMenuItem.PerformClick()
+        Assert.Equal("other", d.Editor.Text)
+        watcher.Close()
+        ' Disposed without the save question, which this class answers Yes.
+        d.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub PickedColourReachesTheMainWindowAsHexAndRgb()
         Dim frm As MainFrm = Main()
         Dim button As ToolStripButton = Friendly(frm, "ColorpickerButton")
