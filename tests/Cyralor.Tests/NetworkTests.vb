@@ -144,7 +144,8 @@ Public Class NetworkTests
     <Fact>
     Public Sub UpdateIsFoundOnlyForANewerVersion()
         Dim version As String = GetType(MainFrm).Assembly.GetName().Version.ToString()
-        For Each served As String In {version, "9.0.0.0"}
+        ' The served version ends equal, so the main window's own check at its start finds nothing.
+        For Each served As String In {"9.0.0.0", version}
             File.WriteAllText(Path.Combine(web.Data, "version.txt"), served)
             Dim controller As New updateSystemDotNet.updateController With {.updateUrl = "http://updates.example/download/Cyralor/update"}
             controller.releaseInfo.Version = version
