@@ -90,8 +90,8 @@ Public Class LanguageAndMacroTests
         frm.IntelliSenseMenuItem.Checked = True
         Dim file As String = Path.Combine(Path.GetTempPath(), "intellisense.js")
         IO.File.WriteAllText(file, "")
-        Call New DocumentDockableForm(frm.DockPanel).OpenFile(file)
-        Dim d = Doc(frm)
+        Dim d As New DocumentDockableForm(frm.DockPanel)
+        d.OpenFile(file)
         Dim first As String = d.Editor.AutoComplete.List(0)
         d.Editor.InsertText(first.Substring(0, 2))
         d.Editor.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d.Editor, {New KeyEventArgs(Keys.R)})
