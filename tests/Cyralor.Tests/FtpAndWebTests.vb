@@ -187,8 +187,9 @@ Public Class FtpAndWebTests
 
     <Fact>
     Public Sub FtpClientDownloadsAnEmptyFileAndTheNextOne()
-        Put("empty.dat", "")
-        Put("next.txt", "next")
+        ' Only read by the server, so the files stay the test's own.
+        File.WriteAllText(Path.Combine(servers.Root, "empty.dat"), "")
+        File.WriteAllText(Path.Combine(servers.Root, "next.txt"), "next")
         Dim c As FTPClient = Client()
         c.LocalPathTextBox.Text = local
         c.AddDownload(local, New AdvancedLib.IOElement With {.Name = "empty.dat", .Path = servers.Root})
