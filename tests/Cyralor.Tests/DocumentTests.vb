@@ -1,4 +1,4 @@
-﻿Imports Cyralor
+Imports Cyralor
 Imports System.IO
 
 ''' <summary> File, Edit and View jobs on documents, run through MainFrm's own menu items and handlers. </summary>

@@ -63,14 +63,20 @@ Public Class LanguageAndMacroTests
         Lexer.LoadLexers(frm)
     End Sub
 
+    ''' <summary> Turns IntelliSense on and opens a new empty file with this extension. </summary>
+    Private Shared Function OpenedWithIntelliSense(frm As MainFrm, extension As String) As DocumentDockableForm
+        frm.IntelliSenseMenuItem.Checked = True
+        Dim file As String = Path.Combine(Path.GetTempPath(), "intellisense" & extension)
+        IO.File.WriteAllText(file, "")
+        Dim d As New DocumentDockableForm(frm.DockPanel)
+        d.OpenFile(file)
+        Return d
+    End Function
+
     <Fact>
     Public Sub IntelliSenseListsTheLexerKeywordsAndPutsTheChosenOneIn()
         Dim frm As MainFrm = TestHost.Main()
-        frm.IntelliSenseMenuItem.Checked = True
-        Dim file As String = Path.Combine(Path.GetTempPath(), "intellisense.css")
-        IO.File.WriteAllText(file, "")
-        Call New DocumentDockableForm(frm.DockPanel).OpenFile(file)
-        Dim d = Doc(frm)
+        Dim d = OpenedWithIntelliSense(frm, ".css")
         d.Editor.InsertText("colo")
         d.Editor.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d.Editor, {New KeyEventArgs(Keys.O)})
         Dim list As ListBox = d.Editor.Controls.OfType(Of ListBox).Single()
@@ -87,11 +93,7 @@ Public Class LanguageAndMacroTests
     <Fact>
     Public Sub IntelliSenseOffersTheFirstKeywordOfTheList()
         Dim frm As MainFrm = TestHost.Main()
-        frm.IntelliSenseMenuItem.Checked = True
-        Dim file As String = Path.Combine(Path.GetTempPath(), "intellisense.js")
-        IO.File.WriteAllText(file, "")
-        Dim d As New DocumentDockableForm(frm.DockPanel)
-        d.OpenFile(file)
+        Dim d = OpenedWithIntelliSense(frm, ".js")
         Dim first As String = d.Editor.AutoComplete.List(0)
         d.Editor.InsertText(first.Substring(0, 2))
         d.Editor.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d.Editor, {New KeyEventArgs(Keys.R)})
