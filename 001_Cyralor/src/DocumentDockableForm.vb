@@ -67,11 +67,11 @@ Public Class DocumentDockableForm
     Private ExtensionInternal As String
 
     ''' <summary>
-    ''' Runs OpenFile on a new thread. LoadTab marshals showing the form onto the dock panel's
-    ''' thread.
+    ''' Returns at once: a new thread hands OpenFile to the dock panel's thread, where its dialog
+    ''' and the tab's controls belong.
     ''' </summary>
     Public Sub OpenFileAsync(Optional ByVal Path As String = "")
-        Dim MultithreadingThread = New Thread(Sub() OpenFile(Path))
+        Dim MultithreadingThread = New Thread(Sub() _parent.Invoke(New Func(Of String, Boolean)(AddressOf OpenFile), Path))
         MultithreadingThread.Start()
     End Sub
 
@@ -127,7 +127,7 @@ Public Class DocumentDockableForm
                     If MainFrm.UseTaskbarFunctions And MainFrm.IsWin7 Then
                         Try
                             Dim jmplink As New JumpListLink(Application.ExecutablePath, filepath)
-                            jmplink.Arguments = filepath
+                            jmplink.Arguments = """" & filepath & """"
                             MainFrm.RecentFiles.AddJumpListItems(jmplink)
                             MainFrm.jmplist.ClearAllUserTasks()
                             MainFrm.jmplist.Refresh()
@@ -286,8 +286,8 @@ Public Class DocumentDockableForm
                                                 End Sub
         ExtensionInternal = Extension
 
-        ' LoadTab can run on the worker thread started by OpenFileAsync, so showing the form is
-        ' marshalled onto the dock panel's thread. It comes last: OnShown adds the editors made above.
+        ' Showing the form is marshalled onto the dock panel's thread. It comes last: OnShown adds
+        ' the editors made above.
         Dim ShowForm As New ShowForm(Sub()
                                          MyBase.Show(_parent, Docking.DockState.Document)
                                      End Sub)
@@ -404,6 +404,11 @@ Public Class DocumentDockableForm
                 End If
                 If result = DialogResult.Yes Then
                     SaveFunc.Invoke()
+                    ' A cancelled Save as leaves the text unsaved, so the tab stays open.
+                    If TextEdited Then
+                        e.Cancel = True
+                        Exit Sub
+                    End If
                 End If
             End If
         End If
@@ -657,11 +662,12 @@ Public Class DocumentDockableForm
                         currentEditor.CurrentPos = pos
                         ' Scintilla positions count UTF-8 bytes, where ö, ä and ü take two bytes
                         ' each, while String.Remove counts characters. One is subtracted per such
-                        ' letter found in the text. For example, position 12 with two of them
-                        ' gives index 12 - 1 - 2 = 9.
+                        ' letter before that position. For example, position 12 with two of them
+                        ' before it gives index 12 - 1 - 2 = 9.
                         Dim number = currentEditor.Text.ToLower
                         Dim chnum As Integer = 0
                         For i As Integer = 0 To number.Length - 1
+                            If i + chnum >= pos - 1 Then Exit For
                             If number.Chars(i) = "ö" Or number.Chars(i) = "ä" Or number.Chars(i) = "ü" Then
                                 chnum += 1
 

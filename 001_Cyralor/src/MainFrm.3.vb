@@ -245,11 +245,11 @@ Partial Public Class MainFrm
         HexColorEnter.Text = Hexcode
         RGB.Text = RGB2 + " kopieren"
 
-        INI_Speichern("Programm", "SuccessClosed", "False", INI_Pfad)
         Macros = LoadMacrosFromINI()
         If INI_Abrufen("Programm", "SuccessClosed", "True", INI_Pfad) = "False" Then
             ReloadBackups()
         End If
+        INI_Speichern("Programm", "SuccessClosed", "False", INI_Pfad)
 
         PluginContainer.LoadPlugins()
 

@@ -517,7 +517,7 @@ Partial Public Class MainFrm
                             End If
                         Case Keys.S
                             If e.Shift = True Then
-                                If Not AktuelleForm.Editor Is Nothing Then
+                                If Not AktuelleForm Is Nothing AndAlso Not AktuelleForm.Editor Is Nothing Then
                                     SaveAs(AktuelleForm)
                                 End If
                             Else

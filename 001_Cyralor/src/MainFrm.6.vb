@@ -74,10 +74,11 @@ Partial Public Class MainFrm
 			IO.Directory.CreateDirectory(IO.Path.Combine(DataPath, "Temp"))
 		End If
 
-		For Each i As AdvancedDockableForm In Me.DockPanel.Contents.OfType(Of AdvancedDockableForm)()
+		' DoWork runs off the UI thread, so the open contents and each editor's text are read on it.
+		For Each i As AdvancedDockableForm In Invoke(New Func(Of List(Of AdvancedDockableForm))(Function() Me.DockPanel.Contents.OfType(Of AdvancedDockableForm)().ToList()))
 			' Only contents whose first control is an editor are backed up.
 			If TypeOf i.Controls(0) Is Scintilla Then
-				Dim con As String = DirectCast(DirectCast(i, AdvancedDockableForm).Controls(0), Scintilla).Text
+				Dim con As String = Invoke(New Func(Of String)(Function() DirectCast(DirectCast(i, AdvancedDockableForm).Controls(0), Scintilla).Text))
 				If i Is Nothing Then
 					con = Editor.Text
 				End If
@@ -87,7 +88,7 @@ Partial Public Class MainFrm
 				' False).
 				Dim ausgabedatei As IO.StreamWriter = New IO.StreamWriter(
 					IO.Path.Combine(DataPath, "Temp", DirectCast(i, AdvancedDockableForm).TabText & "." &
-					MD5StringHash(DirectCast(DirectCast(i, AdvancedDockableForm).Controls(0), Scintilla).Text).Replace("."c, "|"c)), False,
+					MD5StringHash(con).Replace("."c, "|"c)), False,
 					System.Text.Encoding.Default)
 				ausgabedatei.Write(con)
 				ausgabedatei.Flush()
@@ -186,7 +187,7 @@ Partial Public Class MainFrm
 		If Not TransparentMenu Then
 			Me.NonClientToolStrip.Renderer = New TSB.NCARendererForXP
 		Else
-			If Not (IsWin7() = Glass.IsAeroEnabled) Then
+			If Not (IsWin7() AndAlso Glass.IsAeroEnabled) Then
 				If Not Me.NonClientToolStrip.Renderer Is New TSB.NCARendererForXP() Then
 					Me.NonClientToolStrip.Renderer = New TSB.NCARendererForXP
 				End If

@@ -88,8 +88,8 @@ Partial Public Class MainFrm
     End Sub
     Private Sub RunMacroMultiTimesMenuItem_Click(sender As Object, e As EventArgs) Handles RunMacroMultiTimesMenuItem.Click
         Dim times As Integer
-        ' CInt throws if the input is not numeric.
-        times = CInt(AdvancedInputBox.Show(My.Resources.MainFrm_RunMacroMultiTimes_Message, My.Resources.MainFrm_RunMacroMultiTimes_Title, Icon, "1"))
+        ' A cancelled prompt gives "", which, like any answer that is not a whole number, plays nothing.
+        If Not Integer.TryParse(AdvancedInputBox.Show(My.Resources.MainFrm_RunMacroMultiTimes_Message, My.Resources.MainFrm_RunMacroMultiTimes_Title, Icon, "1"), times) Then Exit Sub
         MacroPlayer.PlayMacroMultipleTimes(ActiveMacro, times)
     End Sub
     Public Sub MacroMenuItemClicked(sender As Object, e As EventArgs)

@@ -91,6 +91,19 @@ Public Class DocumentTests
         Using TestHost.Answer("No")
             frm.CloseWindowsMenuItem.PerformClick()
         End Using
+        ' A start after a clean close leaves backups alone; after a killed run (its start left the flag False) they come back.
+        For Each killed As Boolean In {False, True}
+            Using TestHost.Answer("No")
+                frm.Close()
+            End Using
+            If killed Then AdvancedBugtracker.INI.INI_Speichern("Programm", "SuccessClosed", "False", MainFrm.INI_Pfad)
+            File.WriteAllText(Path.Combine(Directory.CreateDirectory(temp).FullName, "b.css.4E5F"), "b{}")
+            frm = TestHost.Main()
+            Assert.Equal(killed, frm.DockPanel.Documents.OfType(Of DocumentDockableForm).Any(Function(x) x.TabText = "b.css"))
+        Next
+        Using TestHost.Answer("No")
+            frm.CloseWindowsMenuItem.PerformClick()
+        End Using
     End Sub
 
     <Fact>
@@ -108,6 +121,14 @@ Public Class DocumentTests
         frm.DockPanel_DragDrop(frm.DockPanel, New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
         Dim dropped = frm.DockPanel.Documents.OfType(Of DocumentDockableForm).Single(Function(x) x.Path = notes.Path)
         dropped.Close()
+        ' OpenFileAsync returns at once and makes the tab on the dock panel's thread (its title is set there).
+        Dim later As New DocumentDockableForm(frm.DockPanel), threads As New List(Of Integer)
+        AddHandler later.TextChanged, Sub() threads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+        later.OpenFileAsync(notes.Path)
+        TestHost.WaitFor(Function() frm.DockPanel.Documents.Contains(later))
+        Assert.Equal("a", later.Editor.Text)
+        Assert.Equal({Threading.Thread.CurrentThread.ManagedThreadId}, threads.Distinct())
+        later.Close()
         page.Close()
     End Sub
 
@@ -122,6 +143,9 @@ Public Class DocumentTests
         Assert.True(d.TextEdited)
         Answer("No")
         d.Close()
+        ' With no document open, Ctrl+Shift+S does nothing.
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {New KeyEventArgs(Keys.Control Or Keys.Shift Or Keys.S)})
+        Assert.Equal(0, frm.DockPanel.DocumentsCount)
     End Sub
 
     <Theory>
@@ -197,6 +221,17 @@ Public Class DocumentTests
         Assert.Equal(New Object() {other}, frm.DockPanel.Documents.ToArray())
         frm.CloseWindowsMenuItem.PerformClick()
         Assert.Equal(0, frm.DockPanel.DocumentsCount)
+        ' Yes, then a cancelled Save as, keeps a new document open with its text.
+        frm.NewFileButton.PerformClick()
+        Dim fresh = Doc(frm)
+        Edit(fresh, "unsaved")
+        Answer("Yes")
+        TestHost.WhenShown("DialogForm", Sub(f) Click(f, "Cancel"))
+        fresh.Close()
+        Assert.False(fresh.IsDisposed)
+        Assert.Equal("unsaved", fresh.Editor.Text)
+        Answer("No")
+        fresh.Close()
     End Sub
 
     ''' <summary> .ci/run makes cups-pdf the default printer, writing each job as a PDF into this folder. </summary>
@@ -294,6 +329,22 @@ Public Class DocumentTests
         frm.MarkAllMenuItem.PerformClick()
         frm.SetCommentMenuItem.PerformClick()
         Assert.Equal("<!--echo a" & vbLf & "echo b-->", d.Editor.Text)
+        Answer("No")
+        d.Close()
+    End Sub
+
+    ''' <summary> In html the opening bracket key adds its closing bracket; the closing bracket key after a tag name adds the closing tag and takes that bracket out again before the key types its own. </summary>
+    <Fact>
+    Public Sub ClosingTagHelperKeepsTheTagWithUmlautsAfterTheCaret()
+        Dim frm As MainFrm = Clean()
+        Dim d = Opened(frm, "tag.html", "ä")
+        Dim keyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        d.Editor.CurrentPos = 0
+        keyDown.Invoke(d.Editor, {New KeyEventArgs(Keys.OemBackslash)})
+        d.Editor.InsertText("<p")
+        keyDown.Invoke(d.Editor, {New KeyEventArgs(Keys.Shift Or Keys.OemBackslash)})
+        d.Editor.InsertText(">")
+        Assert.Equal("<p></p>ä", d.Editor.Text)
         Answer("No")
         d.Close()
     End Sub

@@ -29,4 +29,12 @@ Public Class MainWindowTests
         Assert.NotSame(frm, again)
         Assert.Equal(New Size(820, 610), again.Size)
     End Sub
+
+    <Fact>
+    Public Sub RunSeveralTimesCancelledPlaysNothing()
+        Dim frm As MainFrm = TestHost.Main()
+        Using TestHost.WhenShown("AdvancedInputBoxInternal", Sub(f) TestHost.Find(Of Button)(f, "Cancel_Button").PerformClick())
+            frm.RunMacroMultiTimesMenuItem.PerformClick()
+        End Using
+    End Sub
 End Class

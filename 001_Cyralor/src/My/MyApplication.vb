@@ -61,9 +61,9 @@ Namespace My
                         frmDoc.OpenFile(sFile)
                         If MainFrm.UseTaskbarFunctions AndAlso MainFrm.IsWin7 Then
                             Dim jmplink As New Microsoft.WindowsAPICodePack.Taskbar.JumpListLink(My.Application.Info.DirectoryPath & "\Cyralor.exe", My.Computer.FileSystem.GetFileInfo(sFile).Name)
-                            ' The full path is the argument, so picking the item launches the
-                            ' program again and the file arrives through this handler.
-                            jmplink.Arguments = sFile
+                            ' The full path in quotes is the one argument, so picking the item
+                            ' launches the program again and the file arrives through this handler.
+                            jmplink.Arguments = """" & sFile & """"
                             Try
                                 MainFrm.RecentFiles.AddJumpListItems(jmplink)
                                 MainFrm.jmplist.ClearAllUserTasks()
