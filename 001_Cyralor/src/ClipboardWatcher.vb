@@ -37,10 +37,14 @@ Public Class ClipboardWatcher
 		' After the program's own copy Mono reads another program's text as a serialized object and
 		' fails, unless the string format's mark is taken off (as the editor's paste does).
 		GetType(DataFormats.Format).GetField("is_serializable", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.SetValue(DataFormats.GetFormat(DataFormats.StringFormat), False)
-		If Clipboard.GetText() <> last Then
-			last = Clipboard.GetText()
-			RaiseEvent Changed(Me, EventArgs.Empty)
-		End If
+		' Mono fails to read an image that another program copied; there is no text to record then.
+		Try
+			If Clipboard.GetText() <> last Then
+				last = Clipboard.GetText()
+				RaiseEvent Changed(Me, EventArgs.Empty)
+			End If
+		Catch ex As ExecutionEngineException
+		End Try
 	End Sub
 
 End Class

@@ -14,7 +14,6 @@ Public Class ClipboardWatcherform
 	Private ignorier_change As Boolean = False
 	Private number As Integer = 0
 	Private oldclipboard As Object = New Object()
-	Private oldtext As String = ""
 	Private Sub Changed() Handles watcher.Changed
 		If ignorier_change = False Then
 			' Only the first format reported decides how the entry is handled.
@@ -27,15 +26,6 @@ Public Class ClipboardWatcherform
 			If format = "Shell IDList Array" Then
 				format = "FileDrop"
 			End If
-			If format.ToLower.Contains("text") Or format.ToLower.Contains("string") Then
-				' Text is stored only when it differs from the last stored text.
-				If oldtext <> CStr(My.Computer.Clipboard.GetData(format)) Then
-					clipboard_formats.Add(format)
-					clipboard.Add(My.Computer.Clipboard.GetData(format))
-					oldtext = My.Computer.Clipboard.GetData(format)
-				End If
-			End If
-
 			Dim f() As String = My.Computer.Clipboard.GetDataObject.GetFormats
 			Dim m As Object = My.Computer.Clipboard.GetData(format)
 			Dim info As String = ""
@@ -52,7 +42,7 @@ Public Class ClipboardWatcherform
 						info &= s & "|"
 					Next
 				Case Else
-					If format.Contains("text") Then
+					If format.ToLower.Contains("text") Then
 						info = My.Computer.Clipboard.GetText
 						title = My.Computer.Clipboard.GetText
 						i.Text = My.Computer.Clipboard.GetText
@@ -75,15 +65,19 @@ Public Class ClipboardWatcherform
 					End If
 			End Select
 			' On an empty list the item is added here. The check below then compares it with
-			' itself and adds nothing.
+			' itself and adds nothing. Each row's data and format are stored with it.
 			If ItemsListView.Items.Count = 0 Then
 				i.SubItems.Add(My.Computer.Clock.LocalTime)
 				ItemsListView.Items.Add(i)
+				clipboard_formats.Add(format)
+				clipboard.Add(m)
 			End If
 			' A row is added only when its text or image key differs from the last row.
 			If ItemsListView.Items(ItemsListView.Items.Count - 1).Text <> i.Text Or ItemsListView.Items(ItemsListView.Items.Count - 1).ImageKey <> i.ImageKey Then
 				i.SubItems.Add(My.Computer.Clock.LocalTime)
 				ItemsListView.Items.Add(i)
+				clipboard_formats.Add(format)
+				clipboard.Add(m)
 			End If
 		End If
 	End Sub

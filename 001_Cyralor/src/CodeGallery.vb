@@ -74,9 +74,9 @@ Public Class CodeGallery
         cn.Open()
         olecon = cn
 
-        ' Every column is nvarchar(50), so IDs are stored as text and are passed as strings in the
-        ' commands below.
-        Dim oleCmd As New OleDbCommand("CREATE TABLE Items(ID nvarchar(50), Description nvarchar(50), Content nvarchar(50), Lexer nvarchar(50), Category nvarchar(50), Title nvarchar(50))", cn)
+        ' IDs are stored as text and are passed as strings in the commands below. Description,
+        ' content and title are memo fields, as they may be longer than 50 characters.
+        Dim oleCmd As New OleDbCommand("CREATE TABLE Items(ID nvarchar(50), Description longtext, Content longtext, Lexer nvarchar(50), Category nvarchar(50), Title longtext)", cn)
 
         Dim UpdateData As Integer = oleCmd.ExecuteNonQuery()
         ' With ID as the primary key, inserting an ID that already exists throws.
@@ -171,6 +171,8 @@ Public Class CodeGallery
             cn.Close()
 
             MessageBox.Show(My.Resources.CodeGallery_SaveButton_Success_Text, My.Resources.CodeGallery_RemoveEntryMenuItem_Success_Caption, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As OleDbException
+            MessageBox.Show(My.Resources.MainFrm_ThereWasAnError_Text, My.Resources.MainFrm_ThereWasAnError_Caption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Catch
         End Try
         RefreshEntries()
@@ -227,6 +229,8 @@ Public Class CodeGallery
                 cn.Close()
                 NewEntryCreated = True
                 RefreshEntries()
+            Catch ex As OleDbException
+                MessageBox.Show(My.Resources.MainFrm_ThereWasAnError_Text, My.Resources.MainFrm_ThereWasAnError_Caption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Catch
             End Try
         End If
@@ -257,7 +261,7 @@ Public Class CodeGallery
             Dim tmpindex As Integer = 0
 
             For i = 0 To publicdt.Rows.Count - 1
-                If CInt(publicdt.Rows(i)(0)) = EntriesListView.SelectedIndices(0) Then
+                If CInt(publicdt.Rows(i)(0)) = CInt(EntriesListView.SelectedItems(0).Tag) Then
                     tmpindex = CInt(publicdt.Rows(i)(0))
                     Exit For
                 End If

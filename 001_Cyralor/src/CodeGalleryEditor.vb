@@ -70,8 +70,8 @@ Public Class CodeGalleryEditor
         DescriptionTextBox.Text = Item.Description
         Dim Result As System.Windows.Forms.DialogResult = MyBase.ShowDialog()
 
-        ' Fields are copied back before the result is checked, so an item passed in for editing is
-        ' changed even when the dialog is cancelled.
+        ' A cancelled dialog leaves an item passed in for editing as it was.
+        If Result <> System.Windows.Forms.DialogResult.OK Then Return Nothing
         Item.Title = TitleTextBox.Text
         Item.Language = LanguageComboBox.SelectedItem.ToString
         Item.Category = CategoryComboBox.SelectedItem.ToString

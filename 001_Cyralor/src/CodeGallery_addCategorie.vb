@@ -12,6 +12,11 @@ Public Class CodeGallery_addCategorie
             connectionA.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + CodeGallery.DataBasePath + ";"
             commandA.Connection = connectionA
             connectionA.Open()
+            ' The language's stored categories, to which the new one is appended.
+            commandA.CommandText = "select Kategorie from Rubriken2 where ID = ?"
+            commandA.Parameters.AddWithValue("@ID", ID)
+            aktsprachen = commandA.ExecuteScalar()
+            commandA.Parameters.Clear()
             ' OLE DB parameters are positional, so the AddWithValue order must match the ? order.
             commandA.CommandText = "Update Rubriken2 SET Sprache = ?, Kategorie = ? where ID = ?"
             commandA.Parameters.AddWithValue("@Sprache", sprache)
@@ -22,9 +27,9 @@ Public Class CodeGallery_addCategorie
             connectionA.Close()
             success = True
         Catch ex As Exception
-            ' Only this exact German Jet message triggers widening; any other error just shows the
-            ' label.
-            If ex.Message = "Das Feld ist zu klein für die Datenmenge, die Sie hinzufügen wollten. Versuchen Sie, weniger Daten einzufügen." Then
+            ' Only Jet's error 3163 (the field is too small for the data), in any language, triggers
+            ' widening; any other error just shows the label.
+            If TryCast(ex, OleDb.OleDbException)?.Errors(0).SQLState = "3163" Then
                 Dim connectionB As New OleDb.OleDbConnection
                 Dim commandB As New OleDb.OleDbCommand
                 Dim bindingSourceB As New BindingSource

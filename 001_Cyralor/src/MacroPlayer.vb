@@ -17,9 +17,9 @@ Public Class MacroPlayer
   ''' that owns hWnd and returns its result.
   ''' </summary>
   Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal uMsg As Integer, _
-   ByVal wParam As Integer, ByVal lParam As String) _
+   ByVal wParam As Integer, ByVal lParam As Integer) _
     As Integer
-    Dim args As Object() = {Message.Create(hWnd, uMsg, New IntPtr(wParam), New IntPtr(CInt(lParam)))}
+    Dim args As Object() = {Message.Create(hWnd, uMsg, New IntPtr(wParam), New IntPtr(lParam))}
     GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Control.FromHandle(hWnd), args)
     Return CType(args(0), Message).Result.ToInt32()
   End Function

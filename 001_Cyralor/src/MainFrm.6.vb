@@ -421,8 +421,8 @@ Partial Public Class MainFrm
 					writer.Write(m.Msg)
 					' Each key message is stored as three Int32 values (Msg, LParam, WParam), 12
 					' bytes per message. Five messages give 60 bytes, or 80 Base64 characters. In
-					' a 64-bit process a pointer value outside Int32 range throws, and the empty
-					' Catch below ends the whole save.
+					' a 64-bit process a pointer value outside Int32 range throws, and the Catch
+					' below ends the whole save with an error message.
 					writer.Write(m.LParam.ToInt32())
 					writer.Write(m.WParam.ToInt32())
 				Next
@@ -434,6 +434,7 @@ Partial Public Class MainFrm
 
 			INI.INI_Speichern("macros", "names", names, IO.Path.Combine(DataPath, "macros.ini"))
 		Catch
+			MessageBox.Show(My.Resources.MainFrm_ThereWasAnError_Text, My.Resources.MainFrm_ThereWasAnError_Caption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 		End Try
 	End Sub
 

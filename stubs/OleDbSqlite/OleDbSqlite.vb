@@ -38,12 +38,54 @@ Public Class OleDbCommand
         End Get
     End Property
 
-    ' SQLite has no ADD PRIMARY KEY: a unique index keeps the IDs apart as Jet's key did.
+    ' SQLite has no ADD PRIMARY KEY: a unique index keeps the IDs apart as Jet's key did. SQLite keeps no
+    ' text width: a CHECK refuses a longer value with Jet's error 3163, and ALTER COLUMN copies the table
+    ' into one of the new width (without its indexes).
     Public Function ExecuteNonQuery() As Integer
         Command.Connection = Connection.Sqlite
         Command.CommandText = Regex.Replace(CommandText, "ALTER TABLE (\w+) ADD PRIMARY KEY \((\w+)\)", "CREATE UNIQUE INDEX $1_$2 ON $1($2)")
-        Return Command.ExecuteNonQuery()
+        If CommandText.StartsWith("CREATE TABLE") Then Command.CommandText = Regex.Replace(CommandText, "(\w+) (n?varchar)\((\d+)\)", "$1 $2($3) CHECK(length($1) <= $3)")
+        Dim alter As Match = Regex.Match(CommandText, "ALTER TABLE (\w+) ALTER COLUMN (\w+) (n?varchar)\((\d+)\)")
+        If alter.Success Then
+            Dim t As String = alter.Groups(1).Value, c As String = alter.Groups(2).Value
+            Dim create As String = CStr(New SqliteCommand("SELECT sql FROM sqlite_master WHERE type = 'table' AND name = '" & t & "'", Connection.Sqlite).ExecuteScalar())
+            create = Regex.Replace(create, "\b" & c & " \w+(\(\d+\))?( CHECK\(length\(\w+\) <= \d+\))?", c & " " & alter.Groups(3).Value & "(" & alter.Groups(4).Value & ") CHECK(length(" & c & ") <= " & alter.Groups(4).Value & ")")
+            Command.CommandText = "CREATE TABLE " & t & "_altered" & create.Substring(create.IndexOf("(")) & "; INSERT INTO " & t & "_altered SELECT * FROM " & t & "; DROP TABLE " & t & "; ALTER TABLE " & t & "_altered RENAME TO " & t
+        End If
+        Try
+            Return Command.ExecuteNonQuery()
+        Catch ex As SqliteException When ex.Message.Contains("CHECK constraint failed")
+            Throw New OleDbException("The field is too small to accept the amount of data you attempted to add. Try inserting or pasting less data.", "3163")
+        Catch ex As SqliteException
+            Throw New OleDbException(ex.Message, "")
+        End Try
     End Function
+
+    Public Function ExecuteScalar() As Object
+        Command.Connection = Connection.Sqlite
+        Command.CommandText = CommandText
+        Try
+            Return Command.ExecuteScalar()
+        Catch ex As SqliteException
+            Throw New OleDbException(ex.Message, "")
+        End Try
+    End Function
+End Class
+
+' Jet's errors: the Jet error number is the SQLState of the first entry of Errors.
+Public Class OleDbException
+    Inherits Exception
+    Public ReadOnly Errors As OleDbError()
+
+    Public Sub New(message As String, sqlState As String)
+        MyBase.New(message)
+        Errors = {New OleDbError With {.Message = message, .SQLState = sqlState}}
+    End Sub
+End Class
+
+Public Class OleDbError
+    Public Property Message As String
+    Public Property SQLState As String
 End Class
 
 Public Class OleDbDataAdapter

@@ -107,7 +107,37 @@ Public Class ToolWindowTests
         Find(Of Button)(gallery, "DeleteButton").PerformClick()
         Assert.Empty(Titles(gallery))
         Assert.Equal(0, gallery.publicdt.Rows.Count)
+
+        ' Title, description and code longer than 50 characters are kept whole.
+        Dim longTitle As String = "A page with four paragraphs, each with the same text"
+        Dim longCode As String = String.Join(vbLf, Enumerable.Repeat("<p>a paragraph of the page</p>", 4))
+        AddSnippet(gallery, longTitle, longCode)
+        Assert.Equal({longTitle, "about " & longTitle, longCode}, {"Title", "Description", "Content"}.Select(Function(c) CStr(Row(gallery, longTitle)(c))).ToArray())
         gallery.Close()
+
+        ' A gallery made before, whose text columns hold 50 characters: an edit too long for them
+        ' is not saved, and the user is told.
+        Dim oldPath As String = Path.Combine(Path.GetTempPath(), "cyralor-gallery-" & Guid.NewGuid().ToString("N") & ".mdb")
+        Dim cn As New OleDbSqlite.OleDbConnection With {.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & oldPath & ";"}
+        cn.Open()
+        Call New OleDbSqlite.OleDbCommand("CREATE TABLE Items(ID nvarchar(50), Description nvarchar(50), Content nvarchar(50), Lexer nvarchar(50), Category nvarchar(50), Title nvarchar(50))", cn).ExecuteNonQuery()
+        cn.Close()
+        Dim old As New CodeGallery With {.DataBasePath = oldPath}
+        old.Show()
+        AddSnippet(old, "Short", "<p></p>")
+        SelectEntry(old, "Short")
+        answer.Stop()
+        Dim said As String = Nothing
+        WhenShown("MessageBoxForm", Sub(f)
+                                        said = CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                                        f.Close()
+                                    End Sub)
+        WhenEditorShown("Short", longCode)
+        Find(Of Button)(old, "EditButton").PerformClick()
+        answer.Start()
+        Assert.Equal(Cyralor.My.Resources.MainFrm_ThereWasAnError_Text, said)
+        Assert.Equal("<p></p>", CStr(Row(old, "Short")("Content")))
+        old.Close()
     End Sub
 
     <Fact>
@@ -120,6 +150,15 @@ Public Class ToolWindowTests
         AddSnippet(gallery, "C", "c")
         Assert.Equal({"B", "C"}, Titles(gallery))
         Assert.Equal(2, gallery.publicdt.Rows.Cast(Of DataRow).Select(Function(r) r(0)).Distinct().Count())
+
+        ' Renaming B, whose ID is no longer its place in the list, renames B.
+        SelectEntry(gallery, "B")
+        WhenShown("AdvancedInputBoxInternal", Sub(f)
+                                                  Find(Of TextBox)(f, "TextBox1").Text = "B2"
+                                                  Find(Of Button)(f, "OK_Button").PerformClick()
+                                              End Sub)
+        gallery.GetType().GetMethod("RenameMenuItem_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(gallery, {Nothing, EventArgs.Empty})
+        Assert.Equal({"B2", "C"}, Titles(gallery))
         gallery.Close()
     End Sub
 
@@ -136,6 +175,33 @@ Public Class ToolWindowTests
         Assert.Equal("alpha code 2", CStr(Row(gallery, "Alpha")("Content")))
         Assert.Equal("zeta code", CStr(Row(gallery, "Zeta")("Content")))
         gallery.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CategoryIsAddedToTheLanguagesCategoriesWideningTheirColumn()
+        Main()
+        Dim cn As New OleDbSqlite.OleDbConnection With {.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Cyralor.My.MyProject.Forms.CodeGallery.DataBasePath & ";"}
+        cn.Open()
+        Call New OleDbSqlite.OleDbCommand("CREATE TABLE Rubriken2(ID nvarchar(50), Sprache nvarchar(50), Kategorie varchar(4))", cn).ExecuteNonQuery()
+        Dim insert As New OleDbSqlite.OleDbCommand("INSERT INTO Rubriken2(ID, Sprache, Kategorie) VALUES (?, ?, ?)", cn)
+        For Each value As String In {"1", "HTML", "A|"}
+            insert.Parameters.AddWithValue("@" & value, value)
+        Next
+        insert.ExecuteNonQuery()
+        cn.Close()
+        ' "A|BC|" is too long for the column: the first click widens it, the second saves.
+        WhenShown("CodeGallery_addCategorie", Sub(f)
+                                                  Find(Of TextBox)(f, "TextBox1").Text = "BC"
+                                                  Find(Of Button)(f, "Button1").PerformClick()
+                                                  Find(Of Button)(f, "Button1").PerformClick()
+                                                  If f.Visible Then f.Close()
+                                              End Sub)
+        Call New CodeGallery_addCategorie().showMe("HTML", "1")
+        Dim dt As New DataTable
+        cn.Open()
+        Call New OleDbSqlite.OleDbDataAdapter("select Kategorie from Rubriken2", cn).Fill(dt)
+        cn.Close()
+        Assert.Equal("A|BC|", CStr(dt.Rows(0)(0)))
     End Sub
 #End Region
 
@@ -162,6 +228,15 @@ Public Class ToolWindowTests
         Assert.Equal("third copy", Clipboard.GetText())
         WaitFor(Function() False, 1.5)
         Assert.Equal(before.Concat({"first copy"}), rows())
+
+        ' A file copy gets a row; the text copied after it is restored from its own row.
+        Clipboard.SetFileDropList(New Specialized.StringCollection From {Path.Combine(Path.GetTempPath(), "copied.txt")})
+        WaitFor(Function() rows().Length = before.Length + 2)
+        Clipboard.SetText("after the file")
+        WaitFor(Function() rows().LastOrDefault() = "after the file")
+        list.Items(list.Items.Count - 1).Selected = True
+        Raise(list, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal("after the file", Clipboard.GetText())
         watcher.Close()
     End Sub
 
@@ -181,6 +256,17 @@ Public Class ToolWindowTests
         Assert.Equal("other", Find(Of ListView)(watcher, "ItemsListView").Items.Cast(Of ListViewItem).Last().Text)
         frm.PasteMenuItem.PerformClick()
         Assert.Equal("other", d.Editor.Text)
+
+        ' An image copied in another program holds no text to record; text copied next is recorded.
+        Dim image As String = Path.Combine(Path.GetTempPath(), "cyralor-copied.png")
+        Using b As New Bitmap(4, 4)
+            b.Save(image, Imaging.ImageFormat.Png)
+        End Using
+        Process.Start("xclip", "-selection clipboard -t image/png -i " & image).WaitForExit()
+        ClipboardWatcher.Singleton.Poll()
+        Process.Start("sh", "-c ""printf again | xclip -selection clipboard""").WaitForExit()
+        ClipboardWatcher.Singleton.Poll()
+        Assert.Equal("again", Find(Of ListView)(watcher, "ItemsListView").Items.Cast(Of ListViewItem).Last().Text)
         watcher.Close()
         ' Disposed without the save question, which this class answers Yes.
         d.Dispose()
