@@ -46,6 +46,8 @@ Public Class EngineLoad
     Private Sub client_DownloadFileCompleted(sender As Object, e As AsyncCompletedEventArgs) Handles client.DownloadFileCompleted
         If e.Cancelled = False Then
             Try
+                ' A failed download shows the error and leaves the dialog to be cancelled.
+                If e.Error IsNot Nothing Then Throw e.Error
                 RemoveHandler client.DownloadFileCompleted, AddressOf client_DownloadFileCompleted
                 ProgressBar1.Value = 0
                 Text = My.Resources.EngineLoad_DownloadFileCompleted_Text
@@ -73,8 +75,10 @@ Public Class EngineLoad
                 Next
                 zipFile.Dispose()
             End Using
-            Finished()
+            ' The dialog is closed on the thread that owns it.
+            Invoke(New MethodInvoker(AddressOf Finished))
         Catch ex As Exception
+            MsgBox(My.Resources.EngineLoad_Finished_Error_Text, MsgBoxStyle.Exclamation, My.Resources.MainFrm_ThereWasAnError_Caption)
         End Try
     End Sub
 

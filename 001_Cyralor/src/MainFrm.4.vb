@@ -16,7 +16,7 @@ Partial Public Class MainFrm
         Dim path As String = System.IO.Path.Combine(Application.StartupPath, "Gecko")
         If Directory.Exists(path) Then
             ' Gecko starts only when the folder holds at least one top-level file. A folder with
-            ' no files is deleted instead.
+            ' no top-level files is deleted instead, with its subfolders.
             If Directory.GetFiles(path).Count > 0 Then
                 Try
                     Gecko.Xpcom.Initialize(System.IO.Path.Combine(Application.StartupPath, "Gecko"))
@@ -35,7 +35,7 @@ Partial Public Class MainFrm
                     Directory.Delete(System.IO.Path.Combine(Application.StartupPath, "Gecko"), True)
                 End Try
             Else
-                Directory.Delete(path)
+                Directory.Delete(path, True)
             End If
         End If
     End Sub

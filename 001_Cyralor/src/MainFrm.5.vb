@@ -86,7 +86,7 @@ Partial Public Class MainFrm
     Public Function CheckURL(ByVal URL As String) As Boolean
         Try
             Dim objresponse As System.Net.WebResponse = Nothing
-            Dim objrequest As System.Net.HttpWebRequest = System.Net.WebRequest.Create(URL)
+            Dim objrequest As System.Net.WebRequest = System.Net.WebRequest.Create(URL)
             objresponse = objrequest.GetResponse
             ' Closing the response frees the pooled connection. Without it, later requests to the
             ' same host would wait for a free connection.

@@ -11,12 +11,13 @@ Public Class SitemapExplorer
     Private WithEvents t As New System.Threading.Thread(AddressOf startsub)
 
     Private Sub startsub()
-        GetLink(UrlTextBox.Text, True)
-        WriteListToXml()
+        ' Each run, the hourly ones too, crawls the whole site again.
+        links.Clear()
         Try
-
+            GetLink(UrlTextBox.Text, True)
+            WriteListToXml()
         Catch
-
+            MsgBox(My.Resources.MainFrm_ThereWasAnError_Text, MsgBoxStyle.Exclamation, My.Resources.MainFrm_ThereWasAnError_Caption)
         End Try
     End Sub
 
@@ -45,7 +46,9 @@ Public Class SitemapExplorer
         ' to it.
         For Each fullpfad As String In links
             Xml &= vbNewLine & "<url>"
-            Xml &= vbNewLine & "<loc>" & fullpfad & "</loc>"
+            ' The address is taken from the HTML source: its entities are decoded, then it is escaped
+            ' for XML.
+            Xml &= vbNewLine & "<loc>" & System.Security.SecurityElement.Escape(WebUtility.HtmlDecode(fullpfad)) & "</loc>"
             Xml &= vbNewLine & "<lastmod>" & changefreq & "</lastmod>"
             Xml &= vbNewLine & "<changefreq>always</changefreq>"
             Xml &= vbNewLine & "</url>"
@@ -75,7 +78,8 @@ Public Class SitemapExplorer
 
     ''' <summary>
     ''' Crawls depth-first and recursively. Only addresses ending in php, html, htm, asp or "/" are
-    ''' downloaded, except the first one. Any failure ends just that branch without a message.
+    ''' downloaded, except the first one. Any failure below the start page ends just that branch
+    ''' without a message; a start page that cannot be read ends the run with a message.
     ''' </summary>
     Private Sub GetLink(ByVal adr As String, Optional ByVal firstrun As Boolean = False)
         Try
@@ -87,25 +91,26 @@ Public Class SitemapExplorer
                 Dim enc1252 As Encoding = Encoding.Default
                 Dim responseString As String = enc1252.GetString(data)
                 ' Only double-quoted href values preceded by a space are matched. Group 2 holds
-                ' the raw href value.
+                ' the raw href value, which is resolved against this page's address without its
+                ' fragment; links to other hosts, mail or scripts then fail the check below.
                 Dim regex As New Regex("<a([^>]*) href=""([^""]*)([^>]*)>")
                 Dim matches As MatchCollection = regex.Matches(responseString)
                 Dim fullpath As String
                 For Each match As Match In matches
                     If match.Groups(2).Value.StartsWith("/") Then
-                        fullpath = startlink & match.Groups(2).Value
+                        fullpath = New Uri(New Uri(adr), match.Groups(2).Value).GetLeftPart(UriPartial.Query)
                     ElseIf match.Groups(2).Value.StartsWith("./") Then
-                        fullpath = startlink & match.Groups(2).Value.Remove(0, 1)
+                        fullpath = New Uri(New Uri(adr), match.Groups(2).Value).GetLeftPart(UriPartial.Query)
                     ElseIf match.Groups(2).Value.StartsWith("../") Then
-                        fullpath = GetParentPath(match.Groups(2).Value.Remove(0, 2)) & match.Groups(2).Value.Remove(0, 2)
+                        fullpath = New Uri(New Uri(adr), match.Groups(2).Value).GetLeftPart(UriPartial.Query)
                     ElseIf match.Groups(2).Value.StartsWith(startlink) Then
                         fullpath = match.Groups(2).Value
                     Else
-                        fullpath = startlink & "/" & match.Groups(2).Value
+                        fullpath = New Uri(New Uri(adr), match.Groups(2).Value).GetLeftPart(UriPartial.Query)
                     End If
                     If Not links.Contains(fullpath) Then
                         ' Only addresses under startlink are listed and followed.
-                        If fullpath.StartsWith(startlink) Then
+                        If fullpath.StartsWith(startlink, StringComparison.OrdinalIgnoreCase) Then
                             ' The address is recorded before recursing, so a page that links back
                             ' to an earlier page does not loop.
                             links.Add(fullpath)
@@ -119,18 +124,18 @@ Public Class SitemapExplorer
                 Dim fullpath2 As String
                 For Each match2 As Match In matches2
                     If match2.Groups(2).Value.StartsWith("/") Then
-                        fullpath2 = startlink & match2.Groups(2).Value
+                        fullpath2 = New Uri(New Uri(adr), match2.Groups(2).Value).GetLeftPart(UriPartial.Query)
                     ElseIf match2.Groups(2).Value.StartsWith("./") Then
-                        fullpath2 = startlink & match2.Groups(2).Value.Remove(0, 1)
+                        fullpath2 = New Uri(New Uri(adr), match2.Groups(2).Value).GetLeftPart(UriPartial.Query)
                     ElseIf match2.Groups(2).Value.StartsWith("../") Then
-                        fullpath2 = GetParentPath(match2.Groups(2).Value.Remove(0, 2)) & match2.Groups(2).Value.Remove(0, 2)
+                        fullpath2 = New Uri(New Uri(adr), match2.Groups(2).Value).GetLeftPart(UriPartial.Query)
                     ElseIf match2.Groups(2).Value.StartsWith(startlink) Then
                         fullpath2 = match2.Groups(2).Value
                     Else
-                        fullpath2 = startlink & "/" & match2.Groups(2).Value
+                        fullpath2 = New Uri(New Uri(adr), match2.Groups(2).Value).GetLeftPart(UriPartial.Query)
                     End If
                     If Not links.Contains(fullpath2) Then
-                        If fullpath2.StartsWith(startlink) Then
+                        If fullpath2.StartsWith(startlink, StringComparison.OrdinalIgnoreCase) Then
 
                             links.Add(fullpath2)
                             GetLink(fullpath2)
@@ -139,7 +144,7 @@ Public Class SitemapExplorer
                 Next
             End If
         Catch ex As Exception
-
+            If firstrun Then Throw
         End Try
     End Sub
     ''' <summary>
@@ -177,6 +182,8 @@ Public Class SitemapExplorer
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateButton.Click
+        ' A crawl that is still running keeps its address and list.
+        If BackgroundWorker1.IsBusy Then Exit Sub
         If UrlTextBox.Text.StartsWith("www.") Then
             UrlTextBox.Text = "http://" & UrlTextBox.Text
         ElseIf UrlTextBox.Text.StartsWith("http://") Or UrlTextBox.Text.StartsWith("https://") Then

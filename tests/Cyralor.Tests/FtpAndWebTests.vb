@@ -20,8 +20,13 @@ Public Class LocalServers
         Directory.CreateDirectory(Root)
         Directory.CreateDirectory("/var/run/vsftpd/empty")
         Process.Start("chown", User & " " & Root).WaitForExit()
-        File.WriteAllText(Path.Combine(Pages, "index.html"), "<a href=""/about.html"">About</a> <a href=""./contact.html"">Contact</a>")
-        File.WriteAllText(Path.Combine(Pages, "about.html"), "<a href=""/index.html"">Home</a>")
+        Directory.CreateDirectory(Path.Combine(Pages, "docs"))
+        File.WriteAllText(Path.Combine(Pages, "index.html"), "<a href=""/about.html"">About</a> <a href=""./contact.html"">Contact</a> <a href=""docs/guide.html"">Guide</a> " &
+                          "<a href=""mailto:info@cyralor.test"">Mail</a> <a href=""http://other.example/page.html"">Other</a> <a href=""list.php?a=1&b=2"">List</a>")
+        File.WriteAllText(Path.Combine(Pages, "about.html"), "<a href=""/index.html"">Home</a> <a href=""#top"">Top</a>")
+        File.WriteAllText(Path.Combine(Pages, "docs", "guide.html"), "<a href=""intro.html"">Intro</a> <a href=""../faq.html"">FAQ</a>")
+        File.WriteAllText(Path.Combine(Pages, "docs", "intro.html"), "<a href=""guide.html"">Guide</a>")
+        File.WriteAllText(Path.Combine(Pages, "faq.html"), "<a href=""/index.html"">Home</a>")
         File.WriteAllText(Path.Combine(Pages, "contact.html"), "<a href=""/about.html"">About</a>")
         File.WriteAllText(Pages & ".conf", "listen=YES" & vbLf & "listen_address=127.0.0.1" & vbLf & "anonymous_enable=NO" & vbLf & "local_enable=YES" & vbLf & "write_enable=YES" & vbLf & "local_umask=022" & vbLf &
                           "dirmessage_enable=NO" & vbLf & "delay_failed_login=0" & vbLf & "seccomp_sandbox=NO" & vbLf & "isolate=NO" & vbLf & "isolate_network=NO" & vbLf & "pam_service_name=vsftpd" & vbLf & "local_root=" & Root & vbLf)
@@ -326,7 +331,8 @@ Public Class FtpAndWebTests
         s.PathTextBox.Text = target
         Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
         TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy AndAlso File.Exists(target))
-        Assert.Equal({"/about.html", "/contact.html", "/index.html"}.Select(Function(p) LocalServers.Site & p), Locs(target))
+        Dim pages As String() = {"/about.html", "/contact.html", "/docs/guide.html", "/docs/intro.html", "/faq.html", "/index.html", "/list.php?a=1&b=2"}.Select(Function(p) LocalServers.Site & p).OrderBy(Function(p) p).ToArray()
+        Assert.Equal(pages, Locs(target))
         s.RadioButton1.Checked = True
         s.ServerTextBox.Text = "ftp://127.0.0.1/"
         s.SitemapNameTextBox.Text = "sitemap.xml"
@@ -335,6 +341,32 @@ Public Class FtpAndWebTests
         Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
         TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy AndAlso File.Exists(Path.Combine(servers.Root, "sitemap.xml")))
         Assert.Equal(Locs(target), Locs(Path.Combine(servers.Root, "sitemap.xml")))
+        ' Create clicked again while the crawl runs leaves that crawl alone.
+        s.RadioButton2.Checked = True
+        File.Delete(target)
+        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy AndAlso File.Exists(target))
+        Assert.Equal(pages, Locs(target))
+        ' The hourly rebuild crawls the site again and finds a page linked since the last one.
+        Dim contact As String = Path.Combine(servers.Pages, "contact.html"), page As String = File.ReadAllText(contact)
+        s.CheckBox1.Checked = True
+        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        Call_(s, "Timer1_Tick", s.Timer1, EventArgs.Empty)
+        TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy)
+        File.WriteAllText(contact, page & "<a href=""news.html"">News</a>")
+        Call_(s, "Timer1_Tick", s.Timer1, EventArgs.Empty)
+        TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy)
+        s.Timer1.Stop()
+        s.CheckBox1.Checked = False
+        File.WriteAllText(contact, page)
+        Assert.Contains(LocalServers.Site & "/news.html", Locs(target))
+        ' A start page that cannot be read leaves the last sitemap as it was.
+        Dim last As String = File.ReadAllText(target)
+        s.UrlTextBox.Text = LocalServers.Site & "/missing/"
+        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy)
+        Assert.Equal(last, File.ReadAllText(target))
         s.Close()
     End Sub
 
@@ -347,12 +379,15 @@ Public Class FtpAndWebTests
     <Fact>
     Public Sub LinkCheckerListsTheBrokenLinkOnly()
         Dim main As MainFrm = TestHost.Main()
-        Dim doc As New DocumentDockableForm(main.DockPanel, "links.html", ".html", "<a href=""" & LocalServers.Site & "/about.html"">ok</a> <a href=""" & LocalServers.Site & "/gone.html"">broken</a>")
+        Put("linked.txt", "served")
+        Dim ftp As String = "ftp://" & LocalServers.User & ":" & LocalServers.Password & "@127.0.0.1/"
+        Dim doc As New DocumentDockableForm(main.DockPanel, "links.html", ".html", "<a href=""" & LocalServers.Site & "/about.html"">ok</a> <a href=""" & LocalServers.Site & "/gone.html"">broken</a> " &
+                                            "<a href=""" & ftp & "linked.txt"">ok</a> <a href=""" & ftp & "gone.txt"">broken</a>")
         doc.Show(main.DockPanel, WeifenLuo.WinFormsUI.Docking.DockState.Document)
         doc.Activate()
         main.LinkcheckerMenuItem.PerformClick()
         Dim result As ListBox = main.DockPanel.Contents.OfType(Of Control).SelectMany(Function(f) f.Controls.OfType(Of ListBox)).Last()
-        Assert.Equal({LocalServers.Site & "/gone.html"}, result.Items.Cast(Of String))
+        Assert.Equal({LocalServers.Site & "/gone.html", ftp & "gone.txt"}, result.Items.Cast(Of String))
         CType(result.Parent, Form).Close()
         Yes = DialogResult.No
         doc.Close()

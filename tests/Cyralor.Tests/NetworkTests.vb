@@ -159,6 +159,26 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub GeckoIsDownloadedAndUnpacked()
+        Dim target As String = Application.StartupPath & "\Gecko\"
+        If Directory.Exists(target) Then Directory.Delete(target, True)
+        ' A download that fails, or an archive that cannot be read, ends with an error message;
+        ' the failed download leaves no engine folder.
+        For Each served As String In {Nothing, "not an archive"}
+            File.Delete(Path.Combine(web.Data, "Gecko.zip"))
+            If served IsNot Nothing Then File.WriteAllText(Path.Combine(web.Data, "Gecko.zip"), served)
+            Dim caption As String = Nothing
+            WhenShown("MessageBoxForm", Sub(f)
+                                            caption = f.Text
+                                            f.Invoke(Sub() f.DialogResult = DialogResult.OK)
+                                        End Sub)
+            Dim failed As New EngineLoad
+            failed.Show()
+            WaitFor(Function() caption IsNot Nothing)
+            Assert.Equal(New ResourceManager("Cyralor.Resources", GetType(EngineLoad).Assembly).GetString("MainFrm_ThereWasAnError_Caption"), caption)
+            If served Is Nothing Then Assert.False(Directory.Exists(target))
+            failed.Close()
+            If Directory.Exists(target) Then Directory.Delete(target, True)
+        Next
         Dim folder As String = Path.Combine(web.Data, "engine")
         Directory.CreateDirectory(folder)
         File.WriteAllText(Path.Combine(folder, "engine.txt"), "stand-in engine files")
@@ -166,10 +186,10 @@ Public Class NetworkTests
             zip.AddDirectory(folder)
             zip.Save(Path.Combine(web.Data, "Gecko.zip"))
         End Using
-        Dim target As String = Application.StartupPath & "\Gecko\"
-        Dim asked As Boolean = False
+        Dim asked As Boolean = False, otherThread As Boolean = True
         WhenShown("MessageBoxForm", Sub(f)
                                         asked = True
+                                        otherThread = f.InvokeRequired
                                         f.Invoke(Sub() f.DialogResult = DialogResult.Cancel)
                                     End Sub)
         Dim load As New EngineLoad
@@ -177,7 +197,14 @@ Public Class NetworkTests
         WaitFor(Function() asked)
         Assert.Equal("stand-in engine files", File.ReadAllText(target & "engine.txt"))
         Assert.True(MainFrm.GeckoInstalled)
+        ' The dialog asks on its own thread, where it can close itself.
+        Assert.False(otherThread)
         load.Close()
+        ' An engine folder with no top-level files is removed when the engine starts.
         Directory.Delete(target, True)
+        Directory.CreateDirectory(Path.Combine(target, "xulrunner"))
+        File.WriteAllText(Path.Combine(target, "xulrunner", "engine.txt"), "stand-in engine files")
+        TestHost.Main().InitializeGecko()
+        Assert.False(Directory.Exists(target))
     End Sub
 End Class
