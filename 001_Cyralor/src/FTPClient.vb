@@ -87,15 +87,11 @@ Public Class FTPClient
             If Client.Server.ToLower.StartsWith("http://") Then
                 Client.Server = Client.Server.Remove(0, 7)
                 pathStart = Client.Server.IndexOf("/")
-                pathStart = Client.Server.IndexOf("/", pathStart + 1)
-                pathStart = Client.Server.IndexOf("/", pathStart + 1)
             End If
             
             If Client.Server.ToLower.StartsWith("ftp://") Then
                 Client.Server = Client.Server.Remove(0, 6)
                 pathStart = Client.Server.IndexOf("/")
-                pathStart = Client.Server.IndexOf("/", pathStart + 1)
-                pathStart = Client.Server.IndexOf("/", pathStart + 1)
             End If
             
             ' Without a scheme, the first slash splits host from path. For example, "host/www"
@@ -435,6 +431,10 @@ Public Class FTPClient
                 Client.ChangeWorkingDirectory(LastDir)
                 If cmd.CommandType = NetworkCommandType.Upload Then RefreshOnlineFiles()
             Catch ex As Exception
+                ' A command that failed before its transfer finished still holds the first row:
+                ' it is taken off as a finished one is, so the rows stay in step and the worker
+                ' goes on. The rows are read on the form's thread, while it has its window.
+                If IsHandleCreated AndAlso CBool(Invoke(New Func(Of Boolean)(Function() NetworkCommandsQueueListView.Items.Count > 0 AndAlso NetworkCommandsQueueListView.Items(0).Tag Is cmd))) Then FinishNetworkCommand()
             End Try
         End While
     End Sub
@@ -772,8 +772,9 @@ Public Class FTPClient
                 If LocalPathTextBox.Text.Contains("\") Then
                     LocalPathTextBox.Text = LocalPathTextBox.Text.Remove(LocalPathTextBox.Text.LastIndexOf("\"c))
                 End If
-                ' The tree selection follows the path up one level.
-                SelectedItem = SelectedItem.Parent
+                ' The tree selection follows the path up one level; a drive root has no parent
+                ' and stays selected.
+                If SelectedItem.Parent IsNot Nothing Then SelectedItem = SelectedItem.Parent
             Else
 
                 If SelectedItem Is Nothing Then
@@ -795,11 +796,12 @@ Public Class FTPClient
                 Next
             End If
             RefreshLocalFiles(LocalPathTextBox.Text)
-            ' The trailing backslash lets the file open below join the name without a separator.
+            ' The path box ends in a backslash after a move here; a folder picked in the tree or
+            ' typed has none, so the file open below joins the name with Path.Combine.
             LocalPathTextBox.Text &= "\"
         Else
             Dim configForm As New DocumentDockableForm(MainFrm.DockPanel)
-            configForm.OpenFile(LocalPathTextBox.Text + LocalListview.SelectedItems(0).Text)
+            configForm.OpenFile(System.IO.Path.Combine(LocalPathTextBox.Text, LocalListview.SelectedItems(0).Text))
         End If
     End Sub
 
@@ -1006,10 +1008,16 @@ Public Class FTPClient
     Sub DeleteQueue()
         For Each li As ListViewItem In NetworkCommandsQueueListView.SelectedItems
             ' The row index is read before the row is removed. Looking up the bar afterwards would
-            ' find the wrong row.
+            ' find the wrong row. The bars of the rows below move up one row with them.
             CommandQueue.Remove(CType(li.Tag, NetworkCommand))
-            NetworkCommandsQueueListView.RemoveEmbeddedControl(NetworkCommandsQueueListView.GetEmbeddedControl(4, NetworkCommandsQueueListView.Items.IndexOf(li)).Control)
+            Dim row As Integer = NetworkCommandsQueueListView.Items.IndexOf(li)
+            NetworkCommandsQueueListView.RemoveEmbeddedControl(NetworkCommandsQueueListView.GetEmbeddedControl(4, row).Control)
             NetworkCommandsQueueListView.Items.Remove(li)
+            For i As Integer = 0 To NetworkCommandsQueueListView._embeddedControls.Count - 1
+                Dim item As AdvancedLib.UI.AdvancedListView.EmbeddedControl = CType(NetworkCommandsQueueListView._embeddedControls(i), AdvancedLib.UI.AdvancedListView.EmbeddedControl)
+                If item.Row > row Then item.Row -= 1
+                NetworkCommandsQueueListView._embeddedControls(i) = item
+            Next
         Next
     End Sub
 

@@ -29,6 +29,8 @@ Public Class FTP
     Property Server As String
 
     Private ConnectionTypeValue As Integer
+    ' True while Login sends USER and PASS.
+    Private LoggingIn As Boolean
     Public FTPSocket As Socket
     Private PassiveSocket As Socket
     Private buffer(8191) As Byte
@@ -49,8 +51,9 @@ Public Class FTP
         Set(value As Integer)
             ConnectionTypeValue = value
             ' Every reply code passes through here, so a 530 read anywhere, even from inside
-            ' ReadAnswer, starts a new Login on the spot.
-            If value = 530 Then
+            ' ReadAnswer, starts a new Login on the spot; a 530 that answers Login's own USER or
+            ' PASS is a refused login and starts none.
+            If value = 530 AndAlso Not LoggingIn Then
                 Login()
             End If
         End Set
@@ -141,6 +144,7 @@ Public Class FTP
     Public Function Login() As Boolean
 
         Dim Answer As String = ""
+        LoggingIn = True
         Answer = SendCommandReadAnswer("USER " & NoLineBreaks(Username) & vbNewLine)
 
         ' PASS is sent only when USER was answered with 331; Login returns True only when the last
@@ -148,6 +152,7 @@ Public Class FTP
         If ConnectionType = 331 Then
             Answer = SendCommandReadAnswer("PASS " & NoLineBreaks(Password) & vbNewLine)
         End If
+        LoggingIn = False
 
         If ConnectionType = 230 Then
             RaiseEvent LoggedInEvent()
@@ -303,21 +308,21 @@ Public Class FTP
 
         Dim Answer As String = SendCommandReadAnswer("LIST" & vbNewLine)
 
-        ' The whole listing is taken from a single read of the passive socket.
+        ' The whole listing is read from the passive socket until the server closes it.
         Dim AnswerReadByte As String = ReadAnswer(PassiveSocket)
 
         Dim TempString As String
         Dim returnedList As New List(Of IOElement)()
         Dim newIO As IOElement
 
-        ' The Catch is outside the loop, so the first line that does not parse ends the listing
-        ' and only the entries parsed before it are returned.
-        Try
+        ' Split is given vbNewLine, which converts to its first character, so lines are split
+        ' at the carriage return only and each later part starts with a line feed; the Trim on
+        ' filetype removes it before the permission characters are indexed.
+        For Each s As String In AnswerReadByte.Trim.Split(vbNewLine)
 
-            ' Split is given vbNewLine, which converts to its first character, so lines are split
-            ' at the carriage return only and each later part starts with a line feed; the Trim on
-            ' filetype removes it before the permission characters are indexed.
-            For Each s As String In AnswerReadByte.Trim.Split(vbNewLine)
+            ' The Try is inside the loop, so a line that does not parse, such as a summary line,
+            ' is skipped and the entries after it are still returned.
+            Try
 
                 TempString = s
 
@@ -417,11 +422,11 @@ Public Class FTP
                 ' spaces are kept whole.
                 returnedList.Add(newIO)
 
-            Next
+            Catch ex As Exception
 
-        Catch ex As Exception
+            End Try
 
-        End Try
+        Next
 
         ' The passive socket is closed before the final reply is read from the command socket,
         ' since the server ends the transfer with that reply.
@@ -912,20 +917,26 @@ Public Class FTP
 
             Try
 
-                ' One Receive into the shared 8192-byte buffer. A reply or listing that arrives in
-                ' several packets, or is longer than the buffer, is cut at what this single call
-                ' returned.
+                ' Receives into the shared 8192-byte buffer until a reply is whole, that is its
+                ' last line starts with the code and a space, or, on another socket such as the
+                ' passive one, until the server closes it; replies and listings come in pieces.
                 Dim BytesCount As Integer = _socket.Receive(buffer, buffer.Length, SocketFlags.None)
 
-                Dim ReceivedString As String = System.Text.Encoding.ASCII.GetString(buffer, 0, BytesCount).Trim
+                Dim ReceivedString As String = System.Text.Encoding.ASCII.GetString(buffer, 0, BytesCount)
+                While BytesCount > 0 AndAlso (_socket IsNot FTPSocket OrElse Not System.Text.RegularExpressions.Regex.IsMatch(ReceivedString, "(^|\n)\d{3}( [^\r\n]*)?\r?\n\z"))
+                    BytesCount = _socket.Receive(buffer, buffer.Length, SocketFlags.None)
+                    ReceivedString &= System.Text.Encoding.ASCII.GetString(buffer, 0, BytesCount)
+                End While
+                ReceivedString = ReceivedString.Trim
 
                 ' Only replies on the command socket change ConnectionType; data read from the
                 ' passive socket never does.
                 If _socket Is FTPSocket AndAlso ReceivedString.Length >= 3 Then
 
                     ' Only the code on the last line of a reply is kept, so on a multi-line reply
-                    ' ConnectionType holds the closing code and not the first one.
-                    Dim Number As Integer = Convert.ToInt32(ReceivedString.Split(vbNewLine)(ReceivedString.Split(vbNewLine).Length - 1).Substring(0, 3))
+                    ' ConnectionType holds the closing code and not the first one. The split
+                    ' leaves the line feed before that line, which the Trim removes.
+                    Dim Number As Integer = Convert.ToInt32(ReceivedString.Split(vbNewLine)(ReceivedString.Split(vbNewLine).Length - 1).Trim.Substring(0, 3))
 
                     ' If number is not 0, change connectiontype
                     If Number <> 0 Then
@@ -969,6 +980,8 @@ Public Class FTP
                 Return ReceivedString
 
             Catch ex As Exception
+                ' A reply that could not be read leaves no earlier code standing for it.
+                If _socket Is FTPSocket Then ConnectionType = 0
             End Try
 
         Else
@@ -1042,6 +1055,8 @@ Public Class FTP
 
             If LogInAutomatic Then
                 Connect()
+                ' The command goes over the new socket that Connect made.
+                _socket = FTPSocket
                 ' LogInAutomatic is turned off while Login runs, so the commands Login sends
                 ' through this method do not start another reconnect of their own.
                 LogInAutomatic = False

@@ -24,7 +24,7 @@ Public Class LocalServers
         File.WriteAllText(Path.Combine(Pages, "about.html"), "<a href=""/index.html"">Home</a>")
         File.WriteAllText(Path.Combine(Pages, "contact.html"), "<a href=""/about.html"">About</a>")
         File.WriteAllText(Pages & ".conf", "listen=YES" & vbLf & "listen_address=127.0.0.1" & vbLf & "anonymous_enable=NO" & vbLf & "local_enable=YES" & vbLf & "write_enable=YES" & vbLf & "local_umask=022" & vbLf &
-                          "dirmessage_enable=NO" & vbLf & "delay_failed_login=0" & vbLf & "seccomp_sandbox=NO" & vbLf & "isolate=NO" & vbLf & "isolate_network=NO" & vbLf & "pam_service_name=vsftpd" & vbLf & "local_root=" & Root & vbLf)
+                          "dirmessage_enable=YES" & vbLf & "delay_failed_login=0" & vbLf & "seccomp_sandbox=NO" & vbLf & "isolate=NO" & vbLf & "isolate_network=NO" & vbLf & "pam_service_name=vsftpd" & vbLf & "local_root=" & Root & vbLf)
         ftp = Process.Start("vsftpd", Pages & ".conf")
         http = Process.Start(New ProcessStartInfo("python3", "-m http.server --bind 127.0.0.1 18089 -d " & Pages) With {.UseShellExecute = False, .RedirectStandardError = True})
         For Each port As Integer In {21, 18089}
@@ -144,6 +144,14 @@ Public Class FtpAndWebTests
     Public Sub FtpClientLogsInListsChangesFoldersAndKeepsTheLogin()
         Put("hello.txt", "hi")
         Directory.CreateDirectory(Path.Combine(servers.Root, "sub"))
+        ' A folder whose listing is larger than one read, led by a file over 2 GiB that the list
+        ' does not take; only read by the server.
+        For i As Integer = 1 To 300
+            File.WriteAllText(Path.Combine(servers.Root, "sub", "page-" & i.ToString("000") & ".html"), "")
+        Next
+        Using big As FileStream = File.Create(Path.Combine(servers.Root, "sub", "0-backup.iso"))
+            big.SetLength(3L * 1024 * 1024 * 1024)
+        End Using
         Dim c As FTPClient = Client()
         Assert.True(c.ServerListview.Items.ContainsKey("hello.txt"))
         Dim saved As String = AdvancedBugtracker.INI.INI_Abrufen("FTP-Client", "Password", "", MainFrm.INI_Pfad)
@@ -152,9 +160,16 @@ Public Class FtpAndWebTests
         [Select](c.ServerListview, "sub")
         Call_(c, "ServerListview_DoubleClick", c.ServerListview, EventArgs.Empty)
         Assert.Equal(servers.Root & "/sub", c.ServerPathTextBox.Text)
+        Assert.Equal(300, c.ServerListview.Items.Cast(Of ListViewItem).Count(Function(i) i.Text.StartsWith("page-")))
         c.ServerPathTextBox.Text = servers.Root
         Refreshed(c)
         Assert.Equal(servers.Root, c.ServerPathTextBox.Text)
+        ' A server field with a scheme and a path of several folders logs in there.
+        c.ServerTextBox.Text = "ftp://127.0.0.1" & servers.Root & "/sub"
+        c.ServerListview.Items.Clear()
+        c.Button1.PerformClick()
+        TestHost.WaitFor(Function() c.ServerListview.Items.ContainsKey("page-001.html"))
+        Assert.Equal(servers.Root & "/sub", c.ServerPathTextBox.Text)
     End Sub
 
     <Fact>
@@ -176,13 +191,28 @@ Public Class FtpAndWebTests
 
     <Fact>
     Public Sub FtpClientQueueGoesOnAfterAFailedDownloadInTheOrderAdded()
-        Dim c As FTPClient = Client()
+        ' An upload queued before connecting fails and leaves the queue.
+        TestHost.Main().FTPClientMenuItem.PerformClick()
+        Dim c As FTPClient = Cyralor.My.MyProject.Forms.FTPClient
+        TestHost.WaitFor(Function() c.IsHandleCreated)
+        c.AddUpload(servers.Root, "early.txt", Text.Encoding.ASCII.GetBytes("early"))
+        TestHost.WaitFor(Function() c.NetworkCommandsQueueListView.Items.Count = 0)
+        c = Client()
         c.AddDownload(local, New AdvancedLib.IOElement With {.Name = "missing.bin", .Path = servers.Root})
         c.AddUpload(servers.Root, "after.txt", Text.Encoding.ASCII.GetBytes("after"))
         Assert.Equal("missing.bin", c.NetworkCommandsQueueListView.Items(0).Text)
+        ' Two entries are taken out of the queue, the first above the second.
+        c.AddUpload(servers.Root, "cancelled-1.txt", Text.Encoding.ASCII.GetBytes("cancelled"))
+        c.AddUpload(servers.Root, "cancelled-2.txt", Text.Encoding.ASCII.GetBytes("cancelled"))
+        For Each name As String In {"cancelled-1.txt", "cancelled-2.txt"}
+            [Select](c.NetworkCommandsQueueListView, name)
+            c.RemoveUploadMenuItem.PerformClick()
+        Next
         TestHost.WaitFor(Function() c.NetworkCommandsQueueListView.Items.Count = 0)
+        Assert.Empty(c.NetworkCommandsQueueListView.Items)
         Assert.Equal("after", File.ReadAllText(Path.Combine(servers.Root, "after.txt")))
         Assert.False(File.Exists(Path.Combine(local, "missing.bin")))
+        Assert.Empty(Directory.GetFiles(servers.Root, "cancelled-*").Concat(Directory.GetFiles(servers.Root, "early.txt")))
     End Sub
 
     <Fact>
@@ -255,8 +285,21 @@ Public Class FtpAndWebTests
     <Fact>
     Public Sub FtpClientLocalPaneMakesRenamesAndDeletesFolders()
         File.WriteAllText(Path.Combine(local, "seed.txt"), "")
+        File.WriteAllText(Path.Combine(local, "note.txt"), "note")
         Dim c As FTPClient = Client()
+        ' ".." at the drive root the pane opens on stays there, and a folder below opens after it.
+        [Select](c.LocalListview, "..")
+        Call_(c, "LocalListview_DoubleClick", c.LocalListview, EventArgs.Empty)
+        [Select](c.LocalListview, "tmp")
+        Call_(c, "LocalListview_DoubleClick", c.LocalListview, EventArgs.Empty)
+        Assert.Equal("\tmp\", c.LocalPathTextBox.Text)
         ShowLocal(c, "seed.txt")
+        ' A file opens from a typed folder, whose path has no separator at its end.
+        [Select](c.LocalListview, "note.txt")
+        Call_(c, "LocalListview_DoubleClick", c.LocalListview, EventArgs.Empty)
+        Dim doc As DocumentDockableForm = TestHost.Main().DockPanel.Contents.OfType(Of DocumentDockableForm).Last()
+        Assert.Equal("note", doc.Editor.Text)
+        doc.Close()
         Reply = "made"
         c.LocalMakeDirectoyMenuitem.PerformClick()
         Assert.True(Directory.Exists(Path.Combine(local, "made")))
@@ -289,6 +332,14 @@ Public Class FtpAndWebTests
         Assert.True(ftp.ChangeWorkingDirectory(".."))
         Assert.True(ftp.RemoveDirectory("lib"))
         Assert.False(Directory.Exists(Path.Combine(servers.Root, "lib")))
+        ' A folder with a welcome message answers the change with a reply of several lines.
+        Directory.CreateDirectory(Path.Combine(servers.Root, "welcome"))
+        File.WriteAllText(Path.Combine(servers.Root, "welcome", ".message"), "Welcome")
+        Assert.True(ftp.ChangeWorkingDirectory("welcome"))
+        Assert.True(ftp.ChangeWorkingDirectory(".."))
+        ftp.Disconnect()
+        ' A command sent while the connection is down connects and logs in again, then goes out.
+        Assert.StartsWith("257", ftp.SendCommandReadAnswer("PWD" & vbNewLine))
         ftp.Disconnect()
     End Sub
 
@@ -298,6 +349,10 @@ Public Class FtpAndWebTests
         Assert.True(ftp.Connect())
         Assert.False(ftp.Login())
         Assert.False(ftp.LoggedIn)
+        ' The refused login leaves the connection open for another try.
+        ftp.Password = LocalServers.Password
+        Assert.True(ftp.Login())
+        ftp.Disconnect()
     End Sub
 
     <Fact>
@@ -307,8 +362,15 @@ Public Class FtpAndWebTests
         Assert.True(AdvancedLib.IO.OnlineIO.CreateDirectory(url & "io", login))
         Assert.True(AdvancedLib.IO.OnlineIO.UploadFile(url & "io/a.txt", Text.Encoding.ASCII.GetBytes("online"), login))
         Assert.NotNull(AdvancedLib.IO.OnlineIO.Rename(url & "io/a.txt", login, "b.txt"))
+        ' A folder whose name ends another name listed before it, and a file from an earlier year.
+        Assert.True(AdvancedLib.IO.OnlineIO.CreateDirectory(url & "io/txt", login))
+        File.SetLastWriteTimeUtc(Path.Combine(servers.Root, "io", "b.txt"), New Date(2020, 1, 5, 12, 0, 0))
         Dim files = CType(AdvancedLib.IO.OnlineIO.GetDirectories(url & "io", login, 1), List(Of AdvancedLib.IO.AdvancedFile))
         Assert.Equal("b.txt", files.Single().Name)
+        Assert.Equal("Jan 05 2020", files.Single().LastAccess)
+        Dim folders = CType(AdvancedLib.IO.OnlineIO.GetDirectories(url & "io", login, 0), List(Of AdvancedLib.IO.AdvancedDirectory))
+        Assert.Equal({"..", "txt"}, folders.Select(Function(d) d.Name).ToArray())
+        Assert.True(AdvancedLib.IO.OnlineIO.RemoveDirectory(url & "io/txt", login))
         Assert.Equal("online", AdvancedLib.IO.OnlineIO.DownloadFile(url & "io/b.txt", login))
         Assert.Null(AdvancedLib.IO.OnlineIO.DownloadFile(url & "io/missing.txt", login))
         Assert.True(AdvancedLib.IO.OnlineIO.DeleteFile(url & "io/b.txt", login))

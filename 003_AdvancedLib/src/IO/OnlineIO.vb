@@ -55,14 +55,15 @@ Public Class OnlineIO
             End If
         Next
         ' A second request fetches the long listing; each short name is matched to the first
-        ' detail line that ends with it.
+        ' detail line that ends with a space and the name, so "a.txt" does not take the line of
+        ' "data.txt".
         listDetailResult = listdetail(path, credential).Split(ControlChars.Cr)
         ' Any parse failure, such as a detail line shorter than ten characters, ends the whole
         ' scan; entries collected so far are still returned.
         Try
             For Each item In listResult
                 For Each lineDetail In listDetailResult
-                    If lineDetail.EndsWith(item) Then
+                    If lineDetail.EndsWith(" " & item) Then
                         Dim CurrentDetail = lineDetail
                         While CurrentDetail.StartsWith(Chr(10))
                             CurrentDetail = CurrentDetail.Remove(0, 1)
@@ -74,9 +75,10 @@ Public Class OnlineIO
                                 Dim objdir As AdvancedDirectory = New AdvancedDirectory(item, AdvancedDirectory.StatusTypes.Online)
                                 ' Removing the name leaves a trailing space, so the last split
                                 ' token is empty and the three before it hold the date. Example:
-                                ' "... 4096 Jan 5 12:00 docs" gives "Jan 5 12:00".
+                                ' "... 4096 Jan 5 12:00 docs" gives "Jan 5 12:00". Double spaces,
+                                ' as in "Jan  5" or "Jan 05  2020", are made single first.
                                 Dim temp As String = lineDetail.Remove(lineDetail.LastIndexOf(item), item.Length)
-                                Dim values = temp.Split(New Char() {" "c})
+                                Dim values = temp.Replace("  ", " ").Split(New Char() {" "c})
                                 objdir.Rights = CurrentDetail.Substring(0, 10)
                                 objdir.LastAccess = values(values.Length - 3 - 1) & " " & values(values.Length - 2 - 1) & " " & values(values.Length - 1 - 1)
                                 listDirectories.Add(objdir)
@@ -86,7 +88,7 @@ Public Class OnlineIO
                             Else
                                 Dim objFile As AdvancedFile = New AdvancedFile(item, AdvancedFile.StatusTypes.online)
                                 Dim temp As String = lineDetail.Remove(lineDetail.LastIndexOf(item), item.Length)
-                                Dim values = temp.Split(New Char() {" "c})
+                                Dim values = temp.Replace("  ", " ").Split(New Char() {" "c})
                                 objFile.Rights = CurrentDetail.Substring(0, 10)
                                 objFile.LastAccess = values(values.Length - 3 - 1) & " " & values(values.Length - 2 - 1) & " " & values(values.Length - 1 - 1)
                                 listFiles.Add(objFile)
