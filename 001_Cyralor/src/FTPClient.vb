@@ -1008,8 +1008,9 @@ Public Class FTPClient
     Sub DeleteQueue()
         For Each li As ListViewItem In NetworkCommandsQueueListView.SelectedItems
             ' The row index is read before the row is removed. Looking up the bar afterwards would
-            ' find the wrong row. The bars of the rows below move up one row with them.
-            CommandQueue.Remove(CType(li.Tag, NetworkCommand))
+            ' find the wrong row. The bars of the rows below move up one row with them. The running
+            ' transfer is no longer queued: its row stays for FinishNetworkCommand to take off.
+            If Not CommandQueue.Remove(CType(li.Tag, NetworkCommand)) Then Continue For
             Dim row As Integer = NetworkCommandsQueueListView.Items.IndexOf(li)
             NetworkCommandsQueueListView.RemoveEmbeddedControl(NetworkCommandsQueueListView.GetEmbeddedControl(4, row).Control)
             NetworkCommandsQueueListView.Items.Remove(li)

@@ -201,13 +201,16 @@ Public Class FtpAndWebTests
         c.AddDownload(local, New AdvancedLib.IOElement With {.Name = "missing.bin", .Path = servers.Root})
         c.AddUpload(servers.Root, "after.txt", Text.Encoding.ASCII.GetBytes("after"))
         Assert.Equal("missing.bin", c.NetworkCommandsQueueListView.Items(0).Text)
-        ' Two entries are taken out of the queue, the first above the second.
+        ' Two entries are taken out of the queue, the first above the second; the running one,
+        ' waiting for the form's thread, stays.
         c.AddUpload(servers.Root, "cancelled-1.txt", Text.Encoding.ASCII.GetBytes("cancelled"))
         c.AddUpload(servers.Root, "cancelled-2.txt", Text.Encoding.ASCII.GetBytes("cancelled"))
-        For Each name As String In {"cancelled-1.txt", "cancelled-2.txt"}
+        Threading.Thread.Sleep(200)
+        For Each name As String In {"cancelled-1.txt", "cancelled-2.txt", "missing.bin"}
             [Select](c.NetworkCommandsQueueListView, name)
             c.RemoveUploadMenuItem.PerformClick()
         Next
+        Assert.Equal({"missing.bin", "after.txt"}, c.NetworkCommandsQueueListView.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
         TestHost.WaitFor(Function() c.NetworkCommandsQueueListView.Items.Count = 0)
         Assert.Empty(c.NetworkCommandsQueueListView.Items)
         Assert.Equal("after", File.ReadAllText(Path.Combine(servers.Root, "after.txt")))
@@ -318,6 +321,9 @@ Public Class FtpAndWebTests
         Dim ftp As New AdvancedLib.FTP With {.Server = "127.0.0.1", .Username = LocalServers.User, .Password = LocalServers.Password}
         Assert.True(ftp.Connect())
         Assert.True(ftp.Login())
+        ' The server's features come as a reply of several lines.
+        Assert.True(ftp.GetSupportedCommands())
+        Assert.Contains("SIZE", ftp.SupportedCommands)
         Assert.True(ftp.MakeDirectory("lib"))
         Assert.True(ftp.ChangeWorkingDirectory("lib"))
         Assert.True(ftp.UploadFile("a.bin", {1, 2, 3, 0, 255}, True))
