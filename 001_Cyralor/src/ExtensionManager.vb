@@ -23,11 +23,11 @@ Public Class ExtensionManager
     End Sub
 
     Private Sub ErweiterungenManager_Load(sender As Object, e As System.EventArgs) Handles Me.Load
-        ' List items are added in LoadedPlugins order, and the selection handlers use the list
-        ' index to look plugins up again.
+        ' Each list item keeps its plugin in Tag, where the selection handlers look it up again;
+        ' a plugin whose information cannot be read gets no item.
         For Each plugin As Plugin In MainFrm.PluginContainer.LoadedPlugins
             Try
-                ExtensionsListView.Items.Add(plugin.ax.MetaInformation.Name)
+                ExtensionsListView.Items.Add(plugin.ax.MetaInformation.Name).Tag = plugin
             Catch
                 MessageBox.Show(
                     String.Format(My.Resources.ExtensionManager_Load_Pluginerror_Text, New FileInfo(plugin.Path).Name),
@@ -47,7 +47,7 @@ Public Class ExtensionManager
                DialogResult.Yes Then
                 ' This only records the plugin path in MainFrm.ExtensionToDelete; the plugin stays
                 ' loaded and its file stays in place here.
-                MainFrm.ExtensionToDelete.Add(MainFrm.PluginContainer.LoadedPlugins(ExtensionsListView.SelectedIndices(0)).Path)
+                MainFrm.ExtensionToDelete.Add(DirectCast(ExtensionsListView.SelectedItems(0).Tag, Plugin).Path)
                 MessageBox.Show(
                     My.Resources.ExtensionManager_RemoveButton_Info_Text, My.Resources.ExtensionManager_RemoveButton_Info_Caption,
                     MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -84,7 +84,7 @@ Public Class ExtensionManager
         If ExtensionsListView.SelectedIndices.Count = 0 Then
             Return
         End If
-        Dim mi As Copyright = MainFrm.PluginContainer.LoadedPlugins(ExtensionsListView.SelectedIndices(0)).ax.MetaInformation
+        Dim mi As Copyright = DirectCast(ExtensionsListView.SelectedItems(0).Tag, Plugin).ax.MetaInformation
         NameLabel.Text = "Name: " & mi.Name
         VersionLabel.Text = "Version: " & mi.Version
         AutorLabel.Text = "Autor: " & mi.Creator

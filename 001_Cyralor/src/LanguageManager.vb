@@ -112,8 +112,15 @@ Public Class LanguageManager
         'Load the languages:
         For Each language As String In System.IO.Directory.GetFiles(IO.Path.Combine(Application.StartupPath, "languages"))
             Dim obj As New Xml.Serialization.XmlSerializer(GetType(ScintillaNET.Configuration.Configuration))
-            Dim fs As New System.IO.FileStream(language, IO.FileMode.Open)
-            Languages.Add(New ConfigurationFile With {.File = CType(obj.Deserialize(fs), ScintillaNET.Configuration.Configuration), .Path = language})
+            Dim fs As New System.IO.FileStream(language, IO.FileMode.Open, IO.FileAccess.Read)
+            Try
+                Languages.Add(New ConfigurationFile With {.File = CType(obj.Deserialize(fs), ScintillaNET.Configuration.Configuration), .Path = language})
+            Catch ex As Exception
+                ' A file that is no language configuration is closed and left out, as the lexers do.
+                fs.Close()
+                MessageBox.Show(String.Format(My.Resources.MainFrm_LoadLexers_FileCorrupted, New IO.FileInfo(language).Name))
+                Continue For
+            End Try
             fs.Close()
             fs.Dispose()
             AdvancedListView1.Items.Add(Languages.Item(Languages.Count - 1).File.PublicName)
@@ -171,14 +178,14 @@ Public Class LanguageManager
         'Save:
         Try
             Dim obj As New Xml.Serialization.XmlSerializer(GetType(ScintillaNET.Configuration.Configuration))
-            ' FileMode.Create overwrites the file. A failed save is ignored, and the edits then
+            ' FileMode.Create overwrites the file. A failed save is reported, and the edits then
             ' exist in memory only.
             Dim fs As New System.IO.FileStream(LangStruct.Path, IO.FileMode.Create)
             obj.Serialize(fs, LangStruct.File)
             fs.Close()
             fs.Dispose()
         Catch ex As Exception
-
+            MessageBox.Show(My.Resources.LanguageManager_AddLanguage_Click_Error_Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 

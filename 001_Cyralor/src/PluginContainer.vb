@@ -32,10 +32,10 @@ Public Class PluginContainer
 
                 Dim params As New System.CodeDom.Compiler.CompilerParameters()
 
-                ' Every assembly loaded so far is referenced, so plugin source can use the host's
-                ' types such as IPlugin.
+                ' Every assembly loaded from a file so far is referenced, so plugin source can use
+                ' the host's types such as IPlugin; one made in memory (an earlier .plg) has none.
                 For Each asm As Reflection.Assembly In AppDomain.CurrentDomain.GetAssemblies
-                    params.ReferencedAssemblies.Add(asm.Location)
+                    If Not asm.IsDynamic AndAlso asm.Location <> "" Then params.ReferencedAssemblies.Add(asm.Location)
                 Next
 
                 params.GenerateExecutable = False
@@ -46,9 +46,9 @@ Public Class PluginContainer
                 Dim compres As System.CodeDom.Compiler.CompilerResults = compiler.CompileAssemblyFromSource(params, sr.ReadToEnd())
                 sr.Dispose()
 
-                ' Errors also holds warnings, so a warning alone stops the plugin loading and each
-                ' entry shows its own message box.
-                If compres.Errors.Count > 0 Then
+                ' Errors also holds warnings; only a real error stops the plugin loading, and
+                ' then each entry shows its own message box.
+                If compres.Errors.HasErrors Then
                     For Each _err As System.CodeDom.Compiler.CompilerError In compres.Errors
                         MsgBox("Ein Fehler im Plugin trat auf:" & vbNewLine & "Zeilennummer " & _err.Line & ", Fehlernummer: " & _err.ErrorNumber & "," & " '" & _err.ErrorText & ";" & Environment.NewLine & Environment.NewLine)
                     Next
@@ -58,7 +58,11 @@ Public Class PluginContainer
             ElseIf item.EndsWith(".dll") Then
                 Try
                     pasm = Reflection.Assembly.LoadFile(item)
-                Catch ex As BadImageFormatException
+                    ' A library that cannot be loaded, or whose types cannot (a missing
+                    ' dependency), is skipped like a dll that is no .NET assembly.
+                    pasm.GetTypes()
+                Catch ex As Exception
+                    pasm = Nothing
                 End Try
             End If
             If Not pasm Is Nothing Then

@@ -23,7 +23,7 @@ Public Class PDF
         Dim filestream As FileStream
         Dim binaryreader As BinaryReader
         Try
-            filestream = New FileStream(Path, FileMode.Open)
+            filestream = New FileStream(Path, FileMode.Open, FileAccess.Read)
             binaryreader = New BinaryReader(filestream)
         Catch ex As Exception
             ' Any failure to open, including denied access, surfaces as FileNotFoundException with
@@ -31,6 +31,7 @@ Public Class PDF
             Throw New FileNotFoundException("Either the declared file was not found or the access was denied.", Path, ex)
         End Try
         RawBytes = binaryreader.ReadBytes(CInt(filestream.Length))
+        binaryreader.Close()
         Dim XrefOffsetposition() As Byte = Encoding.UTF8.GetBytes("startxref")
         Dim matcher As Boolean = False
         ' The search runs backward, so the last startxref in the file wins.
@@ -91,6 +92,7 @@ Public Class PDF
                         Buf = New Byte(Endobjpos - Objbegpos) {}
                         Array.Copy(RawBytes, Objbegpos, Buf, 0, Buf.Length)
                         obj.Load(Buf)
+                        Objects.Add(obj)
                     End If
                 End If
 

@@ -77,14 +77,14 @@ Public Class CompressionPlugin
                 For i = 0 To s.Length - 1
                     ' The For bound is fixed when the loop starts, but s shrinks as characters are
                     ' removed, so the index is checked against the current length.
-                    If i = s.Length Then Exit For
+                    If i >= s.Length Then Exit For
                     Select Case s(i)
                         Case "/"c
                             ' A lone "/" at the end of the text, or one inside a string, is kept.
                             If i + 1 >= s.Length Or inSingleQuotationmark Or inDoubleQuotationmark Then Continue For
                             Select Case s(i + 1)
                                 Case "/"c
-                                    If inSingleQuotationmark = False And inDoubleQuotationmark = False Then
+                                    If inSingleQuotationmark = False And inDoubleQuotationmark = False And inMultiLineComment = False Then
                                         inSingleLineComment = True
                                     End If
                                     s = s.Remove(i, 2)
@@ -97,7 +97,22 @@ Public Class CompressionPlugin
                                     End If
                                     s = s.Remove(i, 2)
                                     i = i - 1
+                                Case Else
+                                    ' Any other "/" inside a comment is deleted with it.
+                                    If inSingleLineComment Or inMultiLineComment Then
+                                        s = s.Remove(i, 1)
+                                        i = i - 1
+                                    End If
                             End Select
+                        Case "\"c
+                            ' Inside a string the escaped character after a backslash is skipped, so
+                            ' an escaped quote does not end the string; in a comment it is deleted.
+                            If inSingleQuotationmark Or inDoubleQuotationmark Then
+                                i = i + 1
+                            ElseIf inSingleLineComment Or inMultiLineComment Then
+                                s = s.Remove(i, 1)
+                                i = i - 1
+                            End If
                         Case """"c
                             ' As with single quotes, a double quote inside a comment is deleted.
                             If inSingleLineComment = False And inMultiLineComment = False Then

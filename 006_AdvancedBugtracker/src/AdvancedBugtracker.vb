@@ -25,7 +25,7 @@ Public Class AdvancedBugTracker
                 InternalServer += "/"
             End If
 
-            If InternalServer.StartsWith("http://") = False Then
+            If InternalServer.StartsWith("http://", StringComparison.OrdinalIgnoreCase) = False AndAlso InternalServer.StartsWith("https://", StringComparison.OrdinalIgnoreCase) = False Then
                 InternalServer = "http://" & InternalServer
             End If
 

@@ -15,6 +15,16 @@ Public Class LanguageAndMacroTests
                                  End Sub)
     End Sub
 
+    ''' <summary> Closes the next message box and returns its text. </summary>
+    Private Shared Function MessageText() As Func(Of String)
+        Dim said As String = Nothing
+        TestHost.WhenShown("MessageBoxForm", Sub(f)
+                                                 said = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                                 f.Close()
+                                             End Sub)
+        Return Function() said
+    End Function
+
     ''' <summary> Closes the document, answering No to the question to save it. </summary>
     Private Shared Sub Close(d As DocumentDockableForm)
         If d.TextEdited Then TestHost.WhenShown("MessageBoxForm", Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "No").PerformClick())
@@ -32,8 +42,15 @@ Public Class LanguageAndMacroTests
     <Fact>
     Public Sub LanguageAddedInTheManagerIsLoadedByTheLexers()
         Dim frm As MainFrm = TestHost.Main()
+        ' A file in the folder that is no language is named in a message and left out.
+        Dim broken As String = Path.Combine(Application.StartupPath, "languages", "Broken.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(broken))
+        File.WriteAllText(broken, "no language")
+        Dim said As Func(Of String) = MessageText()
         Dim lm As New LanguageManager
         lm.Show()
+        File.Delete(broken)
+        Assert.Equal(String.Format(Cyralor.My.Resources.MainFrm_LoadLexers_FileCorrupted, "Broken.xml"), said())
         Answer("AdvancedInputBoxInternal", "TextBox1", "Zeta", "OK_Button")
         lm.AddLanguageButton.PerformClick()
         lm.AdvancedListView1.Items(lm.AdvancedListView1.Items.Count - 1).Selected = True
@@ -49,6 +66,12 @@ Public Class LanguageAndMacroTests
                                       End Sub)
         lm.AddRuleButton.PerformClick()
         Assert.Equal("Keywords2", lm.AdvancedListView2.Items(0).Text)
+        ' A save that fails is reported; the next one writes the file.
+        Using locked As New FileStream(Path.Combine(Application.StartupPath, "languages", "Zeta.xml"), FileMode.Open, FileAccess.Read, FileShare.None)
+            said = MessageText()
+            lm.ApplyChangesButton.PerformClick()
+            Assert.Equal(Cyralor.My.Resources.LanguageManager_AddLanguage_Click_Error_Message, said())
+        End Using
         lm.ApplyChangesButton.PerformClick()
 
         Lexer.LoadLexers(frm)
@@ -194,7 +217,10 @@ Public Class LanguageAndMacroTests
             Call New Xml.Serialization.XmlSerializer(GetType(ScintillaNET.Configuration.Configuration)).Serialize(fs, lang)
         End Using
         Dim lm As New LanguageManager
-        lm.Show()
+        ' A language file that another program holds open for reading is read all the same.
+        Using reader As New FileStream(file, FileMode.Open, FileAccess.Read, FileShare.Read)
+            lm.Show()
+        End Using
         Assert.Equal("CPP", lm.LexerComboBox.Text)
         lm.AdvancedListView1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Rules").Selected = True
         Assert.Equal("Keywords5", lm.AdvancedListView2.Items(0).Text)

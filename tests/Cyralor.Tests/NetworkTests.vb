@@ -127,6 +127,15 @@ Public Class NetworkTests
         Assert.Contains("AdvancedBugtracker, Version=", report("loadedassemblies"))
         Assert.Equal("", report("email"))
         Assert.Contains(thrown.Message, File.ReadAllText(Directory.GetFiles(Path.Combine(web.Data, "userdata", "logs")).Single()))
+        ' The server may also be given with its scheme in capitals.
+        tracker.Server = "HTTP://bravaro.example/bugtracker/"
+        WhenShown("ExceptionForm", Sub(f)
+                                       DirectCast(f.Controls.Find("SendLogCheckBox", True)(0), CheckBox).Checked = True
+                                       f.Controls.Find("CommentTextBox", True)(0).Text = "sent to HTTP://"
+                                       DirectCast(f.Controls.Find("ContinueButton", True)(0), Button).PerformClick()
+                                   End Sub)
+        tracker.ExceptionHandled(Me, New UnhandledExceptionEventArgs(thrown, False))
+        Assert.Equal("sent to HTTP://", LastReport()("comment"))
     End Sub
 
     <Fact>

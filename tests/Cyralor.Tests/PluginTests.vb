@@ -1,10 +1,12 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Reflection.Emit
 Imports Cyralor
 
 ''' <summary>
 ''' The two built plugins, loaded by the main window's PluginContainer from the plugins folder beside
-''' the running exe (the test runner's), with a native dll next to them; each test unloads them again.
+''' the running exe (the test runner's), with a native dll and a library whose base class is missing
+''' next to them; each test unloads them again.
 ''' </summary>
 Public Class PluginTests
     Implements IDisposable
@@ -13,7 +15,7 @@ Public Class PluginTests
         Dim frm As MainFrm = TestHost.Main()
         Dim folder As String = Path.Combine(Application.StartupPath, "plugins")
         Dim built As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "001_Cyralor", "src", "bin", "Release", "plugins")
-        Dim files As New List(Of String) From {Path.Combine(folder, "native.dll")}
+        Dim files As New List(Of String) From {Path.Combine(folder, "native.dll"), MissingDependency(folder)}
         File.WriteAllText(files(0), "MZ, no .NET assembly")
         For Each dll As String In Directory.GetFiles(built, "*.dll")
             files.Add(Path.Combine(folder, Path.GetFileName(dll)))
@@ -22,6 +24,31 @@ Public Class PluginTests
         frm.PluginContainer.LoadPlugins()
         files.ForEach(AddressOf File.Delete)
         Return frm
+    End Function
+
+    ''' <summary> Saves a library into the folder whose one class derives from a class of a library that is not there. </summary>
+    Private Shared Function MissingDependency(folder As String) As String
+        Dim name As String = "needsbase-" & Guid.NewGuid().ToString("N") & ".dll"
+        Dim base As Type = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("MissingBase"), AssemblyBuilderAccess.Save).DefineDynamicModule("MissingBase").DefineType("MissingBase.Base", TypeAttributes.Public).CreateType()
+        Dim asm As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("NeedsBase"), AssemblyBuilderAccess.Save, folder)
+        asm.DefineDynamicModule("NeedsBase", name).DefineType("NeedsBase.Derived", TypeAttributes.Public, base).CreateType()
+        asm.Save(name)
+        Return Path.Combine(folder, name)
+    End Function
+
+    ''' <summary> Saves a plugin into the folder whose MetaInformation throws. </summary>
+    Private Shared Function PluginWithoutInformation(folder As String) As String
+        Dim name As String = "noinfo-" & Guid.NewGuid().ToString("N") & ".dll"
+        Dim asm As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("NoInfo"), AssemblyBuilderAccess.Save, folder)
+        Dim plugin As TypeBuilder = asm.DefineDynamicModule("NoInfo", name).DefineType("NoInfo.Plugin", TypeAttributes.Public, GetType(Object), {GetType([Interface].IPlugin)})
+        For Each member As MethodInfo In GetType([Interface].IPlugin).GetMethods()
+            Dim body As MethodBuilder = plugin.DefineMethod(member.Name, MethodAttributes.Public Or MethodAttributes.Virtual Or MethodAttributes.Final Or MethodAttributes.HideBySig Or MethodAttributes.NewSlot, member.ReturnType, Type.EmptyTypes)
+            If member.ReturnType Is GetType(Void) Then body.GetILGenerator().Emit(OpCodes.Ret) Else body.GetILGenerator().ThrowException(GetType(InvalidOperationException))
+            plugin.DefineMethodOverride(body, member)
+        Next
+        plugin.CreateType()
+        asm.Save(name)
+        Return Path.Combine(folder, name)
     End Function
 
     Private Shared Function Entry(frm As MainFrm, name As String) As PlgMenuItem
@@ -91,8 +118,39 @@ Public Class PluginTests
         doc.Editor.Text = "x = 1; // say ""hi""" & vbLf & "var s = 'a /* b */ c';"
         commands(1).PerformClick()
         Assert.Equal("x=1;var s='a /* b */ c';", doc.Editor.Text)
+        doc.Editor.Text = "var q = ""say \""hi""; // note" & vbLf & "var r = 'it\'s'; /* a // b */ var u = 2; // and/or" & vbLf & "y = 3;"
+        commands(1).PerformClick()
+        Assert.Equal("var q=""say \""hi"";var r='it\'s';var u=2;y=3;", doc.Editor.Text)
         TestHost.WhenShown("MessageBoxForm", Sub(f) f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "No").PerformClick())
         doc.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ExtensionManagerShowsAndMarksTheSelectedPlugin()
+        Dim frm As MainFrm = TestHost.Main()
+        ' Loaded first, a plugin whose information cannot be read gets no list item.
+        Dim noInfo As String = PluginWithoutInformation(Path.Combine(Application.StartupPath, "plugins"))
+        frm.PluginContainer.LoadPlugins()
+        File.Delete(noInfo)
+        Load()
+        Dim manager As New ExtensionManager
+        Using TestHost.Answer("OK")
+            manager.Show()
+        End Using
+        Dim items As ListViewItem() = manager.ExtensionsListView.Items.Cast(Of ListViewItem).ToArray()
+        Assert.Equal({"Compress code", "File explorer"}, items.Select(Function(i) i.Text).OrderBy(Function(t) t))
+        For Each item As ListViewItem In items
+            item.Selected = True
+            Assert.Equal("Name: " & item.Text, manager.NameLabel.Text)
+            item.Selected = False
+        Next
+        items.Single(Function(i) i.Text = "File explorer").Selected = True
+        Using yes As Timer = TestHost.Answer("Yes"), ok As Timer = TestHost.Answer("OK")
+            manager.RemoveButton.PerformClick()
+        End Using
+        Assert.EndsWith("FileExplorer.dll", frm.ExtensionToDelete.Single())
+        frm.ExtensionToDelete.Clear()
+        manager.Close()
     End Sub
 
     <Fact>

@@ -159,7 +159,7 @@ Namespace UI
 			ec.Control = c
 			ec.Column = col
 			ec.Row = row
-			ec.Dock = DockStyle.None
+			ec.Dock = dock
 			' The control follows this ListViewItem when drawn, while Row keeps the index given
 			' here and is what GetEmbeddedControl matches.
 			ec.Item = Me.Items(row)
