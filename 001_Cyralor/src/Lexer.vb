@@ -82,9 +82,11 @@ Public Class Lexer
 
     Public Shared Function LoadFromFile(_path As String) As Lexer
         Dim _ConfigFile As New Xml.Serialization.XmlSerializer(GetType(ScintillaNET.Configuration.Configuration))
-        Dim _Stream = File.Open(_path, FileMode.Open)
-        Dim _XmlObj As ScintillaNET.Configuration.Configuration = _ConfigFile.Deserialize(_Stream)
-        _Stream.Close()
+        Dim _XmlObj As ScintillaNET.Configuration.Configuration
+        ' The file is closed also when it is no configuration and Deserialize throws.
+        Using _Stream = File.Open(_path, FileMode.Open)
+            _XmlObj = _ConfigFile.Deserialize(_Stream)
+        End Using
 
         Dim l As New Lexer
 

@@ -187,6 +187,11 @@ Partial Public Class MainFrm
                     Dim result As System.Windows.Forms.DialogResult = MessageBox.Show(String.Format(My.Resources.MainFrm_CloseDocument_Text, dockcontent.Text), My.Resources.MainFrm_CloseDocument_Caption, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3)
                     If result = Windows.Forms.DialogResult.Yes Then
                         Save(dockcontent)
+                        ' A cancelled Save as leaves the text unsaved, so the program stays open.
+                        If DirectCast(dockcontent, DocumentDockableForm).TextEdited Then
+                            e.Cancel = True
+                            Exit Sub
+                        End If
                     ElseIf result = Windows.Forms.DialogResult.No Then
                         e.Cancel = False
                     Else

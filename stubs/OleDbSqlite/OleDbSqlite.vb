@@ -48,7 +48,9 @@ Public Class OleDbCommand
         Dim alter As Match = Regex.Match(CommandText, "ALTER TABLE (\w+) ALTER COLUMN (\w+) (n?varchar)\((\d+)\)")
         If alter.Success Then
             Dim t As String = alter.Groups(1).Value, c As String = alter.Groups(2).Value
-            Dim create As String = CStr(New SqliteCommand("SELECT sql FROM sqlite_master WHERE type = 'table' AND name = '" & t & "'", Connection.Sqlite).ExecuteScalar())
+            Dim find As New SqliteCommand("SELECT sql FROM sqlite_master WHERE type = 'table' AND name = @t", Connection.Sqlite)
+            find.Parameters.AddWithValue("@t", t)
+            Dim create As String = CStr(find.ExecuteScalar())
             create = Regex.Replace(create, "\b" & c & " \w+(\(\d+\))?( CHECK\(length\(\w+\) <= \d+\))?", c & " " & alter.Groups(3).Value & "(" & alter.Groups(4).Value & ") CHECK(length(" & c & ") <= " & alter.Groups(4).Value & ")")
             Command.CommandText = "CREATE TABLE " & t & "_altered" & create.Substring(create.IndexOf("(")) & "; INSERT INTO " & t & "_altered SELECT * FROM " & t & "; DROP TABLE " & t & "; ALTER TABLE " & t & "_altered RENAME TO " & t
         End If

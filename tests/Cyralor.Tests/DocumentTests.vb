@@ -230,6 +230,12 @@ Public Class DocumentTests
         fresh.Close()
         Assert.False(fresh.IsDisposed)
         Assert.Equal("unsaved", fresh.Editor.Text)
+        ' The same at the program's closing keeps the program open.
+        Answer("Yes")
+        TestHost.WhenShown("DialogForm", Sub(f) Click(f, "Cancel"))
+        frm.Close()
+        Assert.False(frm.IsDisposed)
+        Assert.False(fresh.IsDisposed)
         Answer("No")
         fresh.Close()
     End Sub
