@@ -75,10 +75,10 @@ Public Class EngineLoad
                 Next
                 zipFile.Dispose()
             End Using
-            ' The dialog is closed on the thread that owns it.
+            ' The dialog is closed, and an error shown, on the thread that owns it.
             Invoke(New MethodInvoker(AddressOf Finished))
         Catch ex As Exception
-            MsgBox(My.Resources.EngineLoad_Finished_Error_Text, MsgBoxStyle.Exclamation, My.Resources.MainFrm_ThereWasAnError_Caption)
+            Invoke(New MethodInvoker(Sub() MsgBox(My.Resources.EngineLoad_Finished_Error_Text, MsgBoxStyle.Exclamation, My.Resources.MainFrm_ThereWasAnError_Caption)))
         End Try
     End Sub
 

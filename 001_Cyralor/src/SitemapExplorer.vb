@@ -17,7 +17,8 @@ Public Class SitemapExplorer
             GetLink(UrlTextBox.Text, True)
             WriteListToXml()
         Catch
-            MsgBox(My.Resources.MainFrm_ThereWasAnError_Text, MsgBoxStyle.Exclamation, My.Resources.MainFrm_ThereWasAnError_Caption)
+            ' The worker shows the message on the form's thread.
+            Invoke(New MethodInvoker(Sub() MsgBox(My.Resources.MainFrm_ThereWasAnError_Text, MsgBoxStyle.Exclamation, My.Resources.MainFrm_ThereWasAnError_Caption)))
         End Try
     End Sub
 
