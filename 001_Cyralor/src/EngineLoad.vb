@@ -75,10 +75,15 @@ Public Class EngineLoad
                 Next
                 zipFile.Dispose()
             End Using
-            ' The dialog is closed, and an error shown, on the thread that owns it.
+            ' The dialog is closed, and an error shown, on the thread that owns it; after an error
+            ' its Cancel button is back to remove the folder and close it.
             Invoke(New MethodInvoker(AddressOf Finished))
         Catch ex As Exception
-            Invoke(New MethodInvoker(Sub() MsgBox(My.Resources.EngineLoad_Finished_Error_Text, MsgBoxStyle.Exclamation, My.Resources.MainFrm_ThereWasAnError_Caption)))
+            Invoke(New MethodInvoker(Sub()
+                                         MsgBox(My.Resources.EngineLoad_Finished_Error_Text, MsgBoxStyle.Exclamation, My.Resources.MainFrm_ThereWasAnError_Caption)
+                                         Call New ComponentResourceManager(GetType(EngineLoad)).ApplyResources(CancelBttn, "CancelBttn")
+                                         CancelBttn.Enabled = True
+                                     End Sub))
         End Try
     End Sub
 

@@ -184,6 +184,9 @@ Public Class NetworkTests
             failed.Show()
             WaitFor(Function() caption IsNot Nothing)
             Assert.Equal(New ResourceManager("Cyralor.Resources", GetType(EngineLoad).Assembly).GetString("MainFrm_ThereWasAnError_Caption"), caption)
+            ' Its Cancel button closes the dialog then.
+            WaitFor(Function() failed.CancelBttn.Enabled)
+            Assert.Equal("Cancel", failed.CancelBttn.Text)
             If served Is Nothing Then Assert.False(Directory.Exists(target))
             failed.Close()
             If Directory.Exists(target) Then Directory.Delete(target, True)
