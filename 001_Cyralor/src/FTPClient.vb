@@ -465,19 +465,24 @@ Public Class FTPClient
 
     Private Delegate Sub RefreshUpload()
     Private Sub FinishNetworkCommand()
-        ' Runs on the UI thread. It removes the first row and its bar, then shifts every remaining
-        ' bar up one row so bars keep matching their rows.
+        ' Runs on the UI thread. It removes the first row and its bar.
         NetworkCommandsQueueListView.Invoke(New RefreshUpload(Sub()
-                                                                  NetworkCommandsQueueListView.RemoveEmbeddedControl(NetworkCommandsQueueListView.GetEmbeddedControl(4, 0).Control)
-                                                                  NetworkCommandsQueueListView.Items.RemoveAt(0)
-                                                                  For i As Integer = 0 To NetworkCommandsQueueListView._embeddedControls.Count - 1
-                                                                      Dim item As AdvancedLib.UI.AdvancedListView.EmbeddedControl = CType(NetworkCommandsQueueListView._embeddedControls(i), AdvancedLib.UI.AdvancedListView.EmbeddedControl)
-                                                                      item.Row -= 1
-                                                                      NetworkCommandsQueueListView._embeddedControls(i) = item
-                                                                  Next
+                                                                  RemoveQueueRow(0)
                                                                   ' Releases the worker loop for the next command.
                                                                   Me.waitForDownloadUpload = False
                                                               End Sub))
+    End Sub
+
+    ' Removes the queue row and its bar, then shifts the bars of the rows below up one row so bars
+    ' keep matching their rows.
+    Private Sub RemoveQueueRow(ByVal row As Integer)
+        NetworkCommandsQueueListView.RemoveEmbeddedControl(NetworkCommandsQueueListView.GetEmbeddedControl(4, row).Control)
+        NetworkCommandsQueueListView.Items.RemoveAt(row)
+        For i As Integer = 0 To NetworkCommandsQueueListView._embeddedControls.Count - 1
+            Dim item As AdvancedLib.UI.AdvancedListView.EmbeddedControl = CType(NetworkCommandsQueueListView._embeddedControls(i), AdvancedLib.UI.AdvancedListView.EmbeddedControl)
+            If item.Row > row Then item.Row -= 1
+            NetworkCommandsQueueListView._embeddedControls(i) = item
+        Next
     End Sub
 
     'Ordner Hochladen
@@ -1008,17 +1013,10 @@ Public Class FTPClient
     Sub DeleteQueue()
         For Each li As ListViewItem In NetworkCommandsQueueListView.SelectedItems
             ' The row index is read before the row is removed. Looking up the bar afterwards would
-            ' find the wrong row. The bars of the rows below move up one row with them. The running
-            ' transfer is no longer queued: its row stays for FinishNetworkCommand to take off.
+            ' find the wrong row. The running transfer is no longer queued: its row stays for
+            ' FinishNetworkCommand to take off.
             If Not CommandQueue.Remove(CType(li.Tag, NetworkCommand)) Then Continue For
-            Dim row As Integer = NetworkCommandsQueueListView.Items.IndexOf(li)
-            NetworkCommandsQueueListView.RemoveEmbeddedControl(NetworkCommandsQueueListView.GetEmbeddedControl(4, row).Control)
-            NetworkCommandsQueueListView.Items.Remove(li)
-            For i As Integer = 0 To NetworkCommandsQueueListView._embeddedControls.Count - 1
-                Dim item As AdvancedLib.UI.AdvancedListView.EmbeddedControl = CType(NetworkCommandsQueueListView._embeddedControls(i), AdvancedLib.UI.AdvancedListView.EmbeddedControl)
-                If item.Row > row Then item.Row -= 1
-                NetworkCommandsQueueListView._embeddedControls(i) = item
-            Next
+            RemoveQueueRow(NetworkCommandsQueueListView.Items.IndexOf(li))
         Next
     End Sub
 

@@ -109,12 +109,16 @@ Public Class NetworkTests
         Catch ex As Exception
             thrown = ex
         End Try
-        WhenShown("ExceptionForm", Sub(f)
-                                       DirectCast(f.Controls.Find("SendLogCheckBox", True)(0), CheckBox).Checked = True
-                                       f.Controls.Find("CommentTextBox", True)(0).Text = "it broke while typing"
-                                       DirectCast(f.Controls.Find("ContinueButton", True)(0), Button).PerformClick()
-                                   End Sub)
-        tracker.ExceptionHandled(Me, New UnhandledExceptionEventArgs(thrown, False))
+        ' The exception form is answered with the log sent and this comment.
+        Dim handled As Action(Of String) = Sub(comment)
+                                               WhenShown("ExceptionForm", Sub(f)
+                                                                              DirectCast(f.Controls.Find("SendLogCheckBox", True)(0), CheckBox).Checked = True
+                                                                              f.Controls.Find("CommentTextBox", True)(0).Text = comment
+                                                                              DirectCast(f.Controls.Find("ContinueButton", True)(0), Button).PerformClick()
+                                                                          End Sub)
+                                               tracker.ExceptionHandled(Me, New UnhandledExceptionEventArgs(thrown, False))
+                                           End Sub
+        handled("it broke while typing")
         Dim report = LastReport()
         Assert.Equal("0", report("id"))
         Assert.Equal("-1", report("line"))
@@ -129,12 +133,7 @@ Public Class NetworkTests
         Assert.Contains(thrown.Message, File.ReadAllText(Directory.GetFiles(Path.Combine(web.Data, "userdata", "logs")).Single()))
         ' The server may also be given with its scheme in capitals.
         tracker.Server = "HTTP://bravaro.example/bugtracker/"
-        WhenShown("ExceptionForm", Sub(f)
-                                       DirectCast(f.Controls.Find("SendLogCheckBox", True)(0), CheckBox).Checked = True
-                                       f.Controls.Find("CommentTextBox", True)(0).Text = "sent to HTTP://"
-                                       DirectCast(f.Controls.Find("ContinueButton", True)(0), Button).PerformClick()
-                                   End Sub)
-        tracker.ExceptionHandled(Me, New UnhandledExceptionEventArgs(thrown, False))
+        handled("sent to HTTP://")
         Assert.Equal("sent to HTTP://", LastReport()("comment"))
     End Sub
 
