@@ -1,4 +1,4 @@
-' Written from its caller (Help > About, MainFrm.4.vb); the form was missing from the first commit.
+' Written from its caller (Help > About, MainFrm.LoadAndClose.vb); the form was missing from the first commit.
 Public Class About
     Private Sub About_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         NameLabel.Text = My.Application.Info.ProductName

@@ -1,4 +1,4 @@
-' Written from its callers (Extras > Console, MainFrm.3.vb; CloseConsole at exit, MainFrm.4.vb); the window was missing from the first commit.
+' Written from its callers (Extras > Console, MainFrm.StateAndLoading.vb; CloseConsole at exit, MainFrm.LoadAndClose.vb); the window was missing from the first commit.
 Public Class Console
     Private WithEvents Interpreter As Process
 

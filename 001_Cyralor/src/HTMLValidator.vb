@@ -1,4 +1,4 @@
-' Written from its callers (Extras > HTML validator, MainFrm.3.vb); the window was missing from the first commit.
+' Written from its callers (Extras > HTML validator, MainFrm.StateAndLoading.vb); the window was missing from the first commit.
 Imports System.Net
 Imports System.Text.RegularExpressions
 

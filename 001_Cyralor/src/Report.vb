@@ -1,4 +1,4 @@
-' Written from its caller (Help > Feedback, MainFrm.5.vb); the form was missing from the first commit.
+' Written from its caller (Help > Feedback, MainFrm.SessionAndToolbar.vb); the form was missing from the first commit.
 Imports System.Collections.Specialized
 Imports System.Net
 
