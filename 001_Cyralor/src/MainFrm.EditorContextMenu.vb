@@ -1,5 +1,4 @@
 Imports WeifenLuo.WinFormsUI.Docking
-Imports Cyralor.MapAdress
 Imports ScintillaNET
 Imports System.ComponentModel
 Imports System.Drawing.Imaging

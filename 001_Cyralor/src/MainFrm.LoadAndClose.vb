@@ -1,11 +1,8 @@
 Imports WeifenLuo.WinFormsUI.Docking
 Imports System.IO
-Imports HttpHandle
 Imports Microsoft.WindowsAPICodePack.Dialogs
-Imports SchreibHelfer
 Imports [Interface]
 Imports System.Threading
-Imports FirstRunPhun
 Imports Microsoft.WindowsAPICodePack.Taskbar
 
 Partial Public Class MainFrm

@@ -1,6 +1,4 @@
-Imports AdvancedBugtracker.utilities
 Imports AdvancedLib
-Imports AdvancedLib.ExceptionHandling
 Imports AdvancedLib.UI
 Imports Microsoft.WindowsAPICodePack.Shell
 Imports System.IO

@@ -6,7 +6,6 @@ Imports System.Drawing.Printing
 Imports Microsoft.WindowsAPICodePack.Taskbar
 Imports System.Runtime.InteropServices
 Imports System.Text.RegularExpressions
-Imports AdvancedLib.Additionals
 Imports System.Collections.Generic
 Imports Microsoft.WindowsAPICodePack.Shell
 Imports WeifenLuo.WinFormsUI.Docking

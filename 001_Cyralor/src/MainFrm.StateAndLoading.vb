@@ -1,9 +1,7 @@
 Imports System.Resources
-Imports AdvancedLib.FileSystem.File
 Imports WeifenLuo.WinFormsUI.Docking
 Imports AdvancedBugtracker
 Imports System.IO
-Imports Cyralor.ClsScinttilaExtend
 Imports Microsoft.CSharp
 Imports System.CodeDom.Compiler
 Imports Cyralor.TSB

@@ -3,7 +3,6 @@ Imports System.Net
 Imports WeifenLuo.WinFormsUI.Docking
 Imports Microsoft.WindowsAPICodePack.Shell
 Imports Microsoft.WindowsAPICodePack.Taskbar
-Imports Cyralor.CodeGalleryService
 Imports AdvancedLib.UI
 Imports ScintillaNET
 Imports AdvancedLib

@@ -1,6 +1,5 @@
 Imports WeifenLuo.WinFormsUI.Docking
 Imports Microsoft.WindowsAPICodePack.Shell.PropertySystem
-Imports AdvancedLib.Threading
 Imports Microsoft.WindowsAPICodePack.Taskbar
 Imports System.Drawing
 Imports System.Drawing.Imaging
