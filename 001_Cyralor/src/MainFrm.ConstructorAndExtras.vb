@@ -121,7 +121,7 @@ Partial Public Class MainFrm
 	End Sub
 
 	' Open BlindTextGenerator
-	Private Sub MenuItem28_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BlindtesxtGeneratorMenuItem.Click
+	Private Sub BlindtextGeneratorMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BlindtextGeneratorMenuItem.Click
 		BlindtextGenerator.ShowDialog()
 	End Sub
 

@@ -64,7 +64,7 @@ Partial Class MainFrm
         Me.LinkcheckerMenuItem = New System.Windows.Forms.MenuItem
         Me.ClipboardwatcherMenuItem = New System.Windows.Forms.MenuItem
         Me.FTPClientMenuItem = New System.Windows.Forms.MenuItem
-        Me.BlindtesxtGeneratorMenuItem = New System.Windows.Forms.MenuItem
+        Me.BlindtextGeneratorMenuItem = New System.Windows.Forms.MenuItem
         Me.ConsoleMenuItem = New System.Windows.Forms.MenuItem
         Me.ContrastAnalysisMenuItem = New System.Windows.Forms.MenuItem
         Me.MenuItem84 = New System.Windows.Forms.MenuItem
@@ -124,7 +124,7 @@ Partial Class MainFrm
         Me.JavaScriptToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.LuaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.MicrosoftINIToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.PasaclToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.PascalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.PerlToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.PHPToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.PythonToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -178,7 +178,7 @@ Partial Class MainFrm
         Me.MenuItem57 = New System.Windows.Forms.MenuItem
         Me.LineMenuItem = New System.Windows.Forms.MenuItem
         Me.MenuItem62 = New System.Windows.Forms.MenuItem
-        Me.SpeciaCharactersMenuItem = New System.Windows.Forms.MenuItem
+        Me.SpecialCharactersMenuItem = New System.Windows.Forms.MenuItem
         Me.InchMenuItem = New System.Windows.Forms.MenuItem
         Me.AndMenuItem = New System.Windows.Forms.MenuItem
         Me.LessThanMenuItem = New System.Windows.Forms.MenuItem
@@ -408,7 +408,7 @@ Partial Class MainFrm
         '
         Me.VistaMenu1.SetImage(Me.ExtrasMenuItem, My.Resources.Resources.compile)
         Me.ExtrasMenuItem.Index = 4
-        Me.ExtrasMenuItem.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.CodeGalleryMenuItem, Me.SitemapExplorerMenuItem, Me.LinkcheckerMenuItem, Me.ClipboardwatcherMenuItem, Me.FTPClientMenuItem, Me.BlindtesxtGeneratorMenuItem, Me.ConsoleMenuItem, Me.ContrastAnalysisMenuItem, Me.MenuItem84, Me.HTMLValidatorMenuItem, Me.MenuItem34, Me.LanguageManagerMenuItem, Me.MenuItem78, Me.SettingsMenuItem})
+        Me.ExtrasMenuItem.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.CodeGalleryMenuItem, Me.SitemapExplorerMenuItem, Me.LinkcheckerMenuItem, Me.ClipboardwatcherMenuItem, Me.FTPClientMenuItem, Me.BlindtextGeneratorMenuItem, Me.ConsoleMenuItem, Me.ContrastAnalysisMenuItem, Me.MenuItem84, Me.HTMLValidatorMenuItem, Me.MenuItem34, Me.LanguageManagerMenuItem, Me.MenuItem78, Me.SettingsMenuItem})
         resources.ApplyResources(Me.ExtrasMenuItem, "ExtrasMenuItem")
         '
         'CodeGalleryMenuItem
@@ -436,10 +436,10 @@ Partial Class MainFrm
         Me.FTPClientMenuItem.Index = 4
         resources.ApplyResources(Me.FTPClientMenuItem, "FTPClientMenuItem")
         '
-        'BlindtesxtGeneratorMenuItem
+        'BlindtextGeneratorMenuItem
         '
-        Me.BlindtesxtGeneratorMenuItem.Index = 5
-        resources.ApplyResources(Me.BlindtesxtGeneratorMenuItem, "BlindtesxtGeneratorMenuItem")
+        Me.BlindtextGeneratorMenuItem.Index = 5
+        resources.ApplyResources(Me.BlindtextGeneratorMenuItem, "BlindtextGeneratorMenuItem")
         '
         'ConsoleMenuItem
         '
@@ -782,7 +782,7 @@ Partial Class MainFrm
         '
         Me.SyntaxDropdownButton.BackColor = System.Drawing.Color.Transparent
         Me.SyntaxDropdownButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.SyntaxDropdownButton.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AssemblerToolStripMenuItem, Me.BashToolStripMenuItem, Me.BatchToolStripMenuItem, Me.CToolStripMenuItem, Me.CToolStripMenuItem1, Me.CSSToolStripMenuItem, Me.HTMLToolStripMenuItem, Me.JavaToolStripMenuItem, Me.JavaScriptToolStripMenuItem, Me.LuaToolStripMenuItem, Me.MicrosoftINIToolStripMenuItem, Me.PasaclToolStripMenuItem, Me.PerlToolStripMenuItem, Me.PHPToolStripMenuItem, Me.PythonToolStripMenuItem, Me.RubyToolStripMenuItem, Me.TextSonstigesToolStripMenuItem, Me.VBToolStripMenuItem, Me.XMLToolStripMenuItem})
+        Me.SyntaxDropdownButton.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AssemblerToolStripMenuItem, Me.BashToolStripMenuItem, Me.BatchToolStripMenuItem, Me.CToolStripMenuItem, Me.CToolStripMenuItem1, Me.CSSToolStripMenuItem, Me.HTMLToolStripMenuItem, Me.JavaToolStripMenuItem, Me.JavaScriptToolStripMenuItem, Me.LuaToolStripMenuItem, Me.MicrosoftINIToolStripMenuItem, Me.PascalToolStripMenuItem, Me.PerlToolStripMenuItem, Me.PHPToolStripMenuItem, Me.PythonToolStripMenuItem, Me.RubyToolStripMenuItem, Me.TextSonstigesToolStripMenuItem, Me.VBToolStripMenuItem, Me.XMLToolStripMenuItem})
         resources.ApplyResources(Me.SyntaxDropdownButton, "SyntaxDropdownButton")
         Me.SyntaxDropdownButton.Name = "SyntaxDropdownButton"
         '
@@ -841,10 +841,10 @@ Partial Class MainFrm
         Me.MicrosoftINIToolStripMenuItem.Name = "MicrosoftINIToolStripMenuItem"
         resources.ApplyResources(Me.MicrosoftINIToolStripMenuItem, "MicrosoftINIToolStripMenuItem")
         '
-        'PasaclToolStripMenuItem
+        'PascalToolStripMenuItem
         '
-        Me.PasaclToolStripMenuItem.Name = "PasaclToolStripMenuItem"
-        resources.ApplyResources(Me.PasaclToolStripMenuItem, "PasaclToolStripMenuItem")
+        Me.PascalToolStripMenuItem.Name = "PascalToolStripMenuItem"
+        resources.ApplyResources(Me.PascalToolStripMenuItem, "PascalToolStripMenuItem")
         '
         'PerlToolStripMenuItem
         '
@@ -1127,7 +1127,7 @@ Partial Class MainFrm
         '
         'Inserter
         '
-        Me.Inserter.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.HyperlinkMenuItem, Me.EmailLinkMenuItem, Me.MenuItem57, Me.AnchorMenuItem, Me.LineMenuItem, Me.ImageMenuItem, Me.MenuItem62, Me.SpeciaCharactersMenuItem})
+        Me.Inserter.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.HyperlinkMenuItem, Me.EmailLinkMenuItem, Me.MenuItem57, Me.AnchorMenuItem, Me.LineMenuItem, Me.ImageMenuItem, Me.MenuItem62, Me.SpecialCharactersMenuItem})
         '
         'MenuItem57
         '
@@ -1144,11 +1144,11 @@ Partial Class MainFrm
         Me.MenuItem62.Index = 6
         resources.ApplyResources(Me.MenuItem62, "MenuItem62")
         '
-        'SpeciaCharactersMenuItem
+        'SpecialCharactersMenuItem
         '
-        Me.SpeciaCharactersMenuItem.Index = 7
-        Me.SpeciaCharactersMenuItem.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.InchMenuItem, Me.AndMenuItem, Me.LessThanMenuItem, Me.MoreThanMenuItem, Me.LessThanEqualMenuItem, Me.MoreThanEqualMenuItem, Me.ParagraphMenuItem, Me.QuotationMark1MenuItem, Me.QuotationMark2MenuItem, Me.EuroMenuItem, Me.CopyrightMenuItem, Me.RegisteredMenuItem, Me.TradeMarkMenuItem})
-        resources.ApplyResources(Me.SpeciaCharactersMenuItem, "SpeciaCharactersMenuItem")
+        Me.SpecialCharactersMenuItem.Index = 7
+        Me.SpecialCharactersMenuItem.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.InchMenuItem, Me.AndMenuItem, Me.LessThanMenuItem, Me.MoreThanMenuItem, Me.LessThanEqualMenuItem, Me.MoreThanEqualMenuItem, Me.ParagraphMenuItem, Me.QuotationMark1MenuItem, Me.QuotationMark2MenuItem, Me.EuroMenuItem, Me.CopyrightMenuItem, Me.RegisteredMenuItem, Me.TradeMarkMenuItem})
+        resources.ApplyResources(Me.SpecialCharactersMenuItem, "SpecialCharactersMenuItem")
         '
         'InchMenuItem
         '

@@ -38,7 +38,7 @@ Partial Class MainFrm
     Friend WithEvents RubyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BatchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AssemblerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PasaclToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PascalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LuaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents XMLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem

@@ -39,7 +39,7 @@ Partial Public Class MainFrm
     Friend WithEvents LineMenuItem As MenuItem
     Friend WithEvents ImageMenuItem As MenuItem
     Friend WithEvents MenuItem62 As MenuItem
-    Friend WithEvents SpeciaCharactersMenuItem As MenuItem
+    Friend WithEvents SpecialCharactersMenuItem As MenuItem
     Friend WithEvents InchMenuItem As MenuItem
     Friend WithEvents AndMenuItem As MenuItem
     Friend WithEvents LessThanMenuItem As MenuItem
@@ -65,7 +65,7 @@ Partial Public Class MainFrm
     ''' </summary>
     Friend WithEvents BackupTimer As System.Windows.Forms.Timer
     Friend WithEvents SaveEncryptedMenuItem As System.Windows.Forms.MenuItem
-    Friend WithEvents BlindtesxtGeneratorMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents BlindtextGeneratorMenuItem As System.Windows.Forms.MenuItem
     Friend WithEvents UpdateController As updateSystemDotNet.updateController
     Friend WithEvents LinebreakMenuItem As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem84 As System.Windows.Forms.MenuItem
