@@ -105,7 +105,7 @@ Public Class EngineLoad
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles CancelBttn.Click, CancelBttn.Click
+    Private Sub CancelBttn_Click(sender As Object, e As EventArgs) Handles CancelBttn.Click
         Try
             client.CancelAsync()
             client.Dispose()

@@ -235,7 +235,7 @@ Partial Public Class MainFrm
 	End Sub
 
 	' Set comment
-	Private Sub toggleCommand_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SetCommentMenuItem.Click
+	Private Sub SetCommentMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SetCommentMenuItem.Click
 		If editor IsNot Nothing Then
 			With editor
 				' Start and end are taken as min and max because a selection made backwards has
@@ -439,7 +439,7 @@ Partial Public Class MainFrm
 		End Try
 	End Sub
 
-#Region "DragDropEvents"
+#Region "Constructor and restart"
 	Public Sub New()
 
 		' The INI value is converted to Boolean, so it must read as True or False. The culture is
@@ -488,8 +488,8 @@ Partial Public Class MainFrm
 
 	Private Sub NewTabContext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NewTabContext.Click
 		' Add a new tab and open it
-		Dim tabText As New DocumentDockableForm(Me.DockPanel, My.Resources.MainFrm_NewFileDefaultTitle, ".txt", "", False, "", "")
-		tabText.Show()
+		Dim newTab As New DocumentDockableForm(Me.DockPanel, My.Resources.MainFrm_NewFileDefaultTitle, ".txt", "", False, "", "")
+		newTab.Show()
 	End Sub
 
 	Private Sub CloseCurrentContext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CloseCurrentContext.Click
@@ -562,7 +562,7 @@ Partial Public Class MainFrm
 		StopMacroRecordingMenuItem.Enabled = True
 	End Sub
 
-	Private Sub EndMacroRecordingMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles StopMacroRecordingMenuItem.Click
+	Private Sub StopMacroRecordingMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles StopMacroRecordingMenuItem.Click
 		MacroRecorder.ActiveRecorder.StopRecording()
 		ActiveMacro = MacroRecorder.ActiveRecorder.RecordedMacro
 		StartMacroRecordingMenuItem.Enabled = True

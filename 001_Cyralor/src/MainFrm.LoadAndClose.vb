@@ -445,10 +445,10 @@ Partial Public Class MainFrm
     End Sub
 
     <STAThread()> _
-    Sub test(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs)
+    Sub LivePreviewTimer_Elapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs)
         ' The timer is stopped first so the preview is opened only once, and then it is docked to
         ' the left.
-        tt2.Stop()
+        LivePreviewTimer.Stop()
         LivePreviewButton.PerformClick()
         ActiveLivePreview.DockState = DockState.DockLeft
     End Sub

@@ -106,7 +106,7 @@ Partial Public Class MainFrm
     End Sub
 
     'Delegates
-    Private Delegate Sub ReloadBackupsDeleagte()
+    Private Delegate Sub ReloadBackupsDelegate()
     Public Delegate Sub _CheckLinks()
     Public Delegate Sub _InitializeGecko()
     Private Delegate Sub _LoadLastData()

@@ -134,7 +134,7 @@ Partial Public Class MainFrm
         End If
     End Sub
 
-    Private Sub MenuItem86_Click(sender As System.Object, e As System.EventArgs) Handles ConsoleMenuItem.Click
+    Private Sub ConsoleMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ConsoleMenuItem.Click
         Console.Show(DockPanel, DockState.DockBottom)
     End Sub
 

@@ -162,6 +162,6 @@ Partial Public Class MainFrm
     ''' unless SynchronizingObject is set, so a handler that touches controls must marshal through
     ''' Invoke. It is not declared WithEvents, so its handler can only be attached with AddHandler.
     ''' </summary>
-    Dim tt2 As System.Timers.Timer
+    Dim LivePreviewTimer As System.Timers.Timer
 
 End Class
