@@ -78,7 +78,7 @@ Partial Public Class MainFrm
 		For Each i As AdvancedDockableForm In Invoke(New Func(Of List(Of AdvancedDockableForm))(Function() Me.DockPanel.Contents.OfType(Of AdvancedDockableForm)().ToList()))
 			' Only contents whose first control is an editor are backed up.
 			If TypeOf i.Controls(0) Is Scintilla Then
-				Dim con As String = Invoke(New Func(Of String)(Function() DirectCast(DirectCast(i, AdvancedDockableForm).Controls(0), Scintilla).Text))
+				Dim con As String = Invoke(New Func(Of String)(Function() DirectCast(i.Controls(0), Scintilla).Text))
 				If i Is Nothing Then
 					con = Editor.Text
 				End If
@@ -87,7 +87,7 @@ Partial Public Class MainFrm
 				' gets a new file, while unchanged content overwrites its own file (append is
 				' False).
 				Dim ausgabedatei As IO.StreamWriter = New IO.StreamWriter(
-					IO.Path.Combine(DataPath, "Temp", DirectCast(i, AdvancedDockableForm).TabText & "." &
+					IO.Path.Combine(DataPath, "Temp", i.TabText & "." &
 					MD5StringHash(con).Replace("."c, "|"c)), False,
 					System.Text.Encoding.Default)
 				ausgabedatei.Write(con)
@@ -131,7 +131,7 @@ Partial Public Class MainFrm
 			If UpdateController.showUpdateDialog() = DialogResult.OK Then
 				If Me.DockPanel.DocumentsCount > 0 Then
 					Dim result As DialogResult =
-							MessageBox.Show(String.Format(My.Resources.MainFrm_CloseDocument_Text, DirectCast(AktuelleForm, Form).Text),
+							MessageBox.Show(String.Format(My.Resources.MainFrm_CloseDocument_Text, AktuelleForm.Text),
 											My.Resources.MainFrm_CloseDocument_Caption, MessageBoxButtons.YesNoCancel,
 											MessageBoxIcon.Question, MessageBoxDefaultButton.Button3)
 					' Cancel abandons the update. Yes and No both go on to download and apply it.

@@ -299,7 +299,7 @@ Partial Public Class MainFrm
     ''' editor.
     ''' </summary>
     Private Sub SaveAs(Optional ByVal tab As DocumentDockableForm = Nothing)
-        If tab Is Nothing Then tab = CType(AktuelleForm, DocumentDockableForm)
+        If tab Is Nothing Then tab = AktuelleForm
         If tab Is Nothing OrElse tab.Editor Is Nothing Then Exit Sub
         tab.SaveAs()
         Exit Sub
@@ -312,7 +312,7 @@ Partial Public Class MainFrm
     Public Sub Save(Optional ByVal tab As AdvancedDockableForm = Nothing)
         If tab Is Nothing Then
             If Not AktuelleForm Is Nothing Then
-                tab = CType(AktuelleForm, DocumentDockableForm)
+                tab = AktuelleForm
             End If
         End If
         If tab Is Nothing Then Exit Sub
@@ -356,13 +356,13 @@ Partial Public Class MainFrm
         If DockPanel.DocumentsCount > 0 And Not Editor() Is Nothing Then
             Dim pprevd As New PrintPreviewDialog()
             pprevd.ShowIcon = False
-            pprevd.Document = CType(Editor().Printing.PrintDocument, Printing.PrintDocument)
+            pprevd.Document = Editor().Printing.PrintDocument
             ' A file that exists on disk is named by its file name, and an unsaved document by its
             ' tab text.
-            If IO.File.Exists(CType(AktuelleForm, DocumentDockableForm).Path) Then
-                pprevd.Document.DocumentName = New IO.FileInfo(CType(AktuelleForm, DocumentDockableForm).Path).Name
+            If IO.File.Exists(AktuelleForm.Path) Then
+                pprevd.Document.DocumentName = New IO.FileInfo(AktuelleForm.Path).Name
             Else
-                pprevd.Document.DocumentName = CType(AktuelleForm, DocumentDockableForm).TabText
+                pprevd.Document.DocumentName = AktuelleForm.TabText
             End If
             pprevd.ShowDialog()
         End If
@@ -395,7 +395,7 @@ Partial Public Class MainFrm
             Dim tabisnotempty As Integer = If(DockPanel.DocumentsCount > 0 AndAlso Not AktuelleForm Is Nothing AndAlso Not AktuelleForm.Editor Is Nothing, 1, 0)
             If tabisnotempty = 1 Then
                 GetSyntax(Nothing)
-                GetEncodingFromDockableForm(CType(AktuelleForm, DocumentDockableForm))
+                GetEncodingFromDockableForm(AktuelleForm)
 
                 If ActiveLivePreview.Visible = True Then
                     ' Setting DocumentText counts as a navigation, so navigation has to be allowed
@@ -403,8 +403,8 @@ Partial Public Class MainFrm
                     ActiveLivePreview.PreviewBrowser.AllowNavigation = True
                     ActiveLivePreview.PreviewBrowser.DocumentText = Editor.Text
                 End If
-                Dim scintillapreview As ScintillaNET.Scintilla = DirectCast(DirectCast(DockPanel.ActiveDocument, DocumentDockableForm), DocumentDockableForm).Editor
-                SaveFileButton.Enabled = CType(AktuelleForm, DocumentDockableForm).TextEdited
+                Dim scintillapreview As ScintillaNET.Scintilla = DirectCast(DockPanel.ActiveDocument, DocumentDockableForm).Editor
+                SaveFileButton.Enabled = AktuelleForm.TextEdited
                 GetEncodingFromDockableForm(CType(DockPanel.ActiveDocument, DocumentDockableForm))
                 RefreshStatusbar(scintillapreview)
                 Windows7Features.UpdateThumb(scintillapreview.Parent)
@@ -498,7 +498,7 @@ Partial Public Class MainFrm
                                             ' An edited document is marked as already asked before
                                             ' it is closed. If any check throws, the catch closes
                                             ' the tab anyway.
-                                            If Not AktuelleForm Is Nothing Then CType(AktuelleForm, DocumentDockableForm).AskedToSaveBeforeClose = True
+                                            If Not AktuelleForm Is Nothing Then AktuelleForm.AskedToSaveBeforeClose = True
                                             AktuellerTab.Close()
                                         Else
                                             If Not AktuellerTab Is Nothing Then AktuellerTab.Close()
@@ -551,7 +551,7 @@ Partial Public Class MainFrm
             docstoclose.Add(doc)
         Next
         For Each item As Form In docstoclose
-            If Not CType(item, AdvancedDockableForm).Controls(0) Is AktuellerTab.Controls(0) Then CType(item, Form).Close()
+            If Not CType(item, AdvancedDockableForm).Controls(0) Is AktuellerTab.Controls(0) Then item.Close()
         Next
     End Sub
 

@@ -182,8 +182,7 @@ Partial Public Class MainFrm
                     FileMenuItem.MenuItems.Add(item)
 
                     Dim VFormular2 As New DocumentDockableForm(DockPanel)
-                    Dim p As _OpenFile = AddressOf VFormular2.OpenFile
-                    p.Invoke(line)
+                    VFormular2.OpenFile(line)
                     ' Counts every non-empty line in the file, whether or not OpenFile managed to
                     ' open it.
                     count += 1
@@ -283,7 +282,7 @@ Partial Public Class MainFrm
             CompactViewMenuItem.Checked = False
             If IsWin7() AndAlso Glass.IsAeroEnabled = True Then
                 Dim MainFrmGlass As New Glass
-                MainFrmGlass.ar(CType(Me, Form), NonClientToolStrip.Height, 0, 0, 0)
+                MainFrmGlass.ar(Me, NonClientToolStrip.Height, 0, 0, 0)
             End If
         Else
             NonClientToolStrip.Hide()
@@ -291,7 +290,7 @@ Partial Public Class MainFrm
             CompactViewMenuItem.Checked = True
             If IsWin7() AndAlso Glass.IsAeroEnabled = True Then
                 Dim MainFrmGlass As New Glass
-                MainFrmGlass.ar(CType(Me, Form), 0, 0, 0, 0)
+                MainFrmGlass.ar(Me, 0, 0, 0, 0)
             End If
         End If
     End Sub

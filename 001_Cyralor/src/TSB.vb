@@ -65,7 +65,7 @@ Public Class TSB
 
             Me.DrawArrow(New ToolStripArrowRenderEventArgs(e.Graphics, e.Item, t, SystemColors.ControlText, ArrowDirection.Down))
             ' This draws a 4-pixel bar two pixels above the arrow.
-            e.Graphics.DrawLine(SystemPens.ControlText, CInt(t.Right - 7), CInt(t.Y - 2), CInt(t.Right - 3), CInt(t.Y - 2))
+            e.Graphics.DrawLine(SystemPens.ControlText, t.Right - 7, t.Y - 2, t.Right - 3, t.Y - 2)
         End Sub
     End Class
 
