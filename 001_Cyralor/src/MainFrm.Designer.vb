@@ -201,7 +201,7 @@ Partial Class MainFrm
         Me.NewTabContext = New System.Windows.Forms.MenuItem
         Me.MenuItem2 = New System.Windows.Forms.MenuItem
         Me.CloseCurrentContext = New System.Windows.Forms.MenuItem
-        Me.CloseAllContext = New System.Windows.Forms.MenuItem
+        Me.CloseOthersContext = New System.Windows.Forms.MenuItem
         Me.CloseAll = New System.Windows.Forms.MenuItem
         Me.SyntaxMenu = New System.Windows.Forms.ContextMenu
         Me.Panel1.SuspendLayout()
@@ -1262,7 +1262,7 @@ Partial Class MainFrm
         '
         'TabContext
         '
-        Me.TabContext.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.NewTabContext, Me.MenuItem2, Me.CloseCurrentContext, Me.CloseAllContext, Me.CloseAll})
+        Me.TabContext.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.NewTabContext, Me.MenuItem2, Me.CloseCurrentContext, Me.CloseOthersContext, Me.CloseAll})
         '
         'NewTabContext
         '
@@ -1279,10 +1279,10 @@ Partial Class MainFrm
         Me.CloseCurrentContext.Index = 2
         resources.ApplyResources(Me.CloseCurrentContext, "CloseCurrentContext")
         '
-        'CloseAllContext
+        'CloseOthersContext
         '
-        Me.CloseAllContext.Index = 3
-        resources.ApplyResources(Me.CloseAllContext, "CloseAllContext")
+        Me.CloseOthersContext.Index = 3
+        resources.ApplyResources(Me.CloseOthersContext, "CloseOthersContext")
         '
         'CloseAll
         '

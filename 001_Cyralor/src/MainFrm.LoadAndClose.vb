@@ -542,7 +542,7 @@ Partial Public Class MainFrm
     End Sub
 
 
-    Private Sub CloseWindowsToCurrentMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseWindowsToCurrentMenuItem.Click, CloseAllContext.Click
+    Private Sub CloseWindowsToCurrentMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseWindowsToCurrentMenuItem.Click, CloseOthersContext.Click
         ' The documents are copied into a separate list first, because closing a form changes
         ' DockPanel.Documents while the loop is running. A document is kept open when its first
         ' child control is the active content's first child control.

@@ -95,7 +95,7 @@ Partial Public Class MainFrm
     Friend WithEvents TabContext As ContextMenu
     Friend WithEvents NewTabContext As MenuItem
     Friend WithEvents MenuItem2 As MenuItem
-    Friend WithEvents CloseAllContext As MenuItem
+    Friend WithEvents CloseOthersContext As MenuItem
     Friend WithEvents CloseAll As MenuItem
     Friend WithEvents CloseCurrentContext As MenuItem
     Friend WithEvents SyntaxMenu As ContextMenu
