@@ -12,7 +12,7 @@ Public Class EngineLoad
     End Enum
 
     Dim WithEvents client As New WebClient
-    Dim Engine2 As Integer
+    Dim LoadingEngine As Integer
     Dim current As Long
     Dim maximum As Long
     Dim Time As Integer = 1
@@ -28,13 +28,13 @@ Public Class EngineLoad
 
     Sub Download(ByVal Engine As Engine)
         ' The callers call this again after the dialog, which has downloaded on Shown already.
-        If Engine2 <> 0 Then Exit Sub
+        If LoadingEngine <> 0 Then Exit Sub
         Try
             If Engine = Engine.GeckoFX Then
-                Engine2 = 1
+                LoadingEngine = Engine.GeckoFX
                 client.DownloadFileAsync(New Uri("http://downloads.example/download/Cyralor/Gecko.zip"), My.Computer.FileSystem.SpecialDirectories.Temp & "\Gecko.zip")
             ElseIf Engine = Engine.WebKit Then
-                Engine2 = 2
+                LoadingEngine = Engine.WebKit
                 client.DownloadFileAsync(New Uri("http://downloads.example/download/Cyralor/Webkit.zip"), My.Computer.FileSystem.SpecialDirectories.Temp & "\Webkit.zip")
             End If
             Timer1.Start()
@@ -99,7 +99,7 @@ Public Class EngineLoad
 
     Sub Finished()
         MainFrm.GeckoInstalled = True
-        If MessageBox.Show(String.Format(My.Resources.EngineLoad_Finished_Success_Text, CType(Engine2, Engine).ToString), My.Resources.CodeGallery_RemoveEntryMenuItem_Success_Caption, MessageBoxButtons.OKCancel, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.OK Then
+        If MessageBox.Show(String.Format(My.Resources.EngineLoad_Finished_Success_Text, CType(LoadingEngine, Engine).ToString), My.Resources.CodeGallery_RemoveEntryMenuItem_Success_Caption, MessageBoxButtons.OKCancel, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.OK Then
             Close()
             Process.Start(Application.ExecutablePath, "-gecko")
         End If
@@ -109,9 +109,9 @@ Public Class EngineLoad
         Try
             client.CancelAsync()
             client.Dispose()
-            If Engine2 = 1 Then
+            If LoadingEngine = Engine.GeckoFX Then
                 IO.Directory.Delete(Application.StartupPath & "\Gecko\", True)
-            ElseIf Engine2 = 2 Then
+            ElseIf LoadingEngine = Engine.WebKit Then
                 IO.Directory.Delete(Application.StartupPath & "\Webkit\", True)
             End If
         Catch
