@@ -409,7 +409,7 @@ Partial Public Class MainFrm
 			End If
 
 			' Speichere die Makros
-			Dim names As String = "", tmp As String = ""
+			Dim names As String = ""
 			For Each macroItem As Macro In Me.Macros
 				' The names list is ";"-separated with a trailing ";". Each macro's section is
 				' named after the macro, so two macros with one name share a section.

@@ -48,7 +48,6 @@ Partial Public Class MainFrm
                 ' Items are appended, so calling this again without clearing MacroMenuItem lists
                 ' each macro twice.
                 MacroMenuItem.MenuItems.Add(macro_menu_item)
-                Dim hotkey_message As String = ""
                 'Event
                 AddHandler macro_menu_item.Click, AddressOf MacroMenuItemClicked
                 'Submenu

@@ -113,12 +113,11 @@ Partial Public Class MainFrm
             InitializeGecko()
         Catch ex As Exception
         End Try
-        Dim OpenLastSession As Boolean = True
+        Dim OpenBlankDocument As Boolean = True
         If INI.INI_Abrufen("Programm", "ContinueSession", "True", INI_Pfad) = True AndAlso File.Exists(Path.Combine(DataPath, "last.dat")) = True Then
-            ' LoadLastDat returns how many session lines it opened. OpenLastSession ends up True
-            ' only when none were opened, and at that point it means "open a blank document" at
-            ' the end of this method.
-            OpenLastSession = LoadLastDat() <= 0
+            ' LoadLastDat returns how many session lines it opened. The blank document at the end
+            ' of this method is opened only when none were.
+            OpenBlankDocument = LoadLastDat() <= 0
         End If
 
         If Not Command() Is "" Then
@@ -134,14 +133,14 @@ Partial Public Class MainFrm
             End If
             ' A file named on the command line always suppresses the blank document, even when no
             ' session was restored.
-            OpenLastSession = False
+            OpenBlankDocument = False
             Dim VFormular3 As New DocumentDockableForm(DockPanel)
             If VFormular3.OpenFile(filePath) = False Then
 
             End If
         End If
 
-        If OpenLastSession Then
+        If OpenBlankDocument Then
             Dim frmNewFile As New DocumentDockableForm(DockPanel, My.Resources.MainFrm_NewFileDefaultTitle, ".txt", "")
             frmNewFile.Show()
         End If
