@@ -1250,7 +1250,7 @@ Partial Class MainFrm
         'FarbGen_ContextMenu
         '
         Me.FarbGen_ContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.hex2, Me.RGB, Me.HexColorEnter})
-        Me.FarbGen_ContextMenu.Name = "ContextMenuStrip1"
+        Me.FarbGen_ContextMenu.Name = "FarbGen_ContextMenu"
         Me.FarbGen_ContextMenu.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
         Me.FarbGen_ContextMenu.ShowImageMargin = False
         resources.ApplyResources(Me.FarbGen_ContextMenu, "FarbGen_ContextMenu")
