@@ -27,7 +27,7 @@ Public Class ExtensionManager
         ' a plugin whose information cannot be read gets no item.
         For Each plugin As Plugin In MainFrm.PluginContainer.LoadedPlugins
             Try
-                ExtensionsListView.Items.Add(plugin.ax.MetaInformation.Name).Tag = plugin
+                ExtensionsListView.Items.Add(plugin.Extension.MetaInformation.Name).Tag = plugin
             Catch
                 MessageBox.Show(
                     String.Format(My.Resources.ExtensionManager_Load_Pluginerror_Text, New FileInfo(plugin.Path).Name),
@@ -84,7 +84,7 @@ Public Class ExtensionManager
         If ExtensionsListView.SelectedIndices.Count = 0 Then
             Return
         End If
-        Dim mi As Copyright = DirectCast(ExtensionsListView.SelectedItems(0).Tag, Plugin).ax.MetaInformation
+        Dim mi As Copyright = DirectCast(ExtensionsListView.SelectedItems(0).Tag, Plugin).Extension.MetaInformation
         NameLabel.Text = "Name: " & mi.Name
         VersionLabel.Text = "Version: " & mi.Version
         AutorLabel.Text = "Autor: " & mi.Creator

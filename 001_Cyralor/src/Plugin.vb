@@ -2,7 +2,7 @@
 ''' Holds a loaded plugin instance, its Path, and a Boolean Type flag.
 ''' </summary>
 Public Structure Plugin
-    Public ax As [Interface].IPlugin
+    Public Extension As [Interface].IPlugin
     Public Path As String
     Public [Type] As Boolean
 End Structure

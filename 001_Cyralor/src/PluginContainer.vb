@@ -73,7 +73,7 @@ Public Class PluginContainer
                     Try
                         Dim pluginInstance As IPlugin = DirectCast(pasm.CreateInstance(pluginType.FullName, True), IPlugin)
                         Dim PluginToAdd As New Plugin
-                        PluginToAdd.ax = pluginInstance
+                        PluginToAdd.Extension = pluginInstance
                         PluginToAdd.Path = item
                         PluginToAdd.Type = True
                         LoadedPlugins.Add(PluginToAdd)
@@ -105,7 +105,7 @@ Public Class PluginContainer
     Public Shared Sub AddItemToExtensionContextMenuItem(ByVal _item As MenuItem, PluginClass As IPlugin)
         Dim int As Integer = -1
         For Each item As Plugin In MainFrm.PluginContainer.LoadedPlugins
-            If item.ax Is PluginClass Then
+            If item.Extension Is PluginClass Then
                 int = MainFrm.PluginContainer.LoadedPlugins.IndexOf(item)
                 Exit For
             End If
@@ -188,7 +188,7 @@ Public Class PluginContainer
     Public Sub Close()
         ' Closing runs in load order; an exception stops the remaining plugins.
         For cp As Integer = 0 To LoadedPlugins.Count - 1
-            LoadedPlugins(cp).ax.Closing()
+            LoadedPlugins(cp).Extension.Closing()
         Next
     End Sub
 End Class

@@ -156,7 +156,7 @@ Public Class PluginTests
     <Fact>
     Public Sub UseInterfaceCallsAPluginsMembersByName()
         Dim frm As MainFrm = Load()
-        Dim asm As Assembly = frm.PluginContainer.LoadedPlugins.Single(Function(p) p.ax.MetaInformation.Name = "Compress code").ax.GetType().Assembly
+        Dim asm As Assembly = frm.PluginContainer.LoadedPlugins.Single(Function(p) p.Extension.MetaInformation.Name = "Compress code").Extension.GetType().Assembly
         Assert.True([Interface].useInterface.CallSub(asm, "Main", "CodeCompressor.CompressionPlugin"))
         Assert.Equal("Compress code", DirectCast([Interface].useInterface.CallFunction(asm, "get_MetaInformation", "CodeCompressor.CompressionPlugin"), [Interface].Copyright).Name)
         Assert.False([Interface].useInterface.CallSub(asm, "Main", "CodeCompressor.Missing"))
