@@ -365,8 +365,6 @@ Public Class DocumentDockableForm
     ''' string. It then copies Editor's selection so the two stay aligned.
     ''' </summary>
     Private Sub Editor_TextDeleted(ByVal sender As Object, ByVal e As ScintillaNET.TextModifiedEventArgs)
-        Dim oldstart As Integer = PreviewEditor.Selection.Start
-        Dim oldend As Integer = PreviewEditor.Selection.End
         PreviewEditor.Selection.Start = e.Position
         PreviewEditor.Selection.End = e.Position + e.Length
         PreviewEditor.NativeInterface.ReplaceSel("")
@@ -526,7 +524,6 @@ Public Class DocumentDockableForm
     ''' </summary>
     Private Function SetSyntaxHelper(ByVal targetEditor As ScintillaNET.Scintilla, ByVal ItemText As String) As Boolean
         Try
-            Dim keynotchanged As Boolean = TextEdited
             Dim temp As New Lexer
             For Each _lexer As Lexer In MainFrm.Lexers
                 If _lexer.Name = ItemText Then
@@ -867,7 +864,6 @@ Public Class DocumentDockableForm
         If EndIndex = -1 Then
             EndIndex = sender.Lines.Current.Number
         End If
-        Dim firstline As String = sender.Lines(0).Text
         If AddOrDelete Then
             For i As Integer = StartIndex To EndIndex
                 If sender.Lines(i).GetMarkers.Contains(sender.Markers(1)) Then
@@ -935,7 +931,6 @@ Public Class DocumentDockableForm
     ''' point.
     ''' </summary>
     Private Sub Editor_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Dim currentText As String = Editor.Text
         If Not initialized Then
             TextEdited = False
             SetMarkers(False, DirectCast(sender, Scintilla), 0, DirectCast(sender, Scintilla).Lines.Count - 1)
@@ -978,7 +973,6 @@ Public Class DocumentDockableForm
             PathValue = value
             If Path <> "" Then
 
-                Dim fullpath As String = Path
                 Dim pathInfo As New FileInfo(Path)
                 Me.Text = Path
                 Me.TabText = pathInfo.Name

@@ -36,7 +36,6 @@ Public Class MacroRecorder
   Public Sub StopRecording()
     _DoRecordMacro = False
     Dim _NewMacro As New Macro(New List(Of Message), "")
-    Dim MacroName As String = ""
     ' The macro takes this list itself. StartRecording and Reset replace the list rather than
     ' clear it, so RecordedMacro keeps its keys.
     _NewMacro.KeyMessages = NewMacroKeys

@@ -27,7 +27,6 @@ Public Class PluginContainer
             Dim pasm As Reflection.Assembly = Nothing
             If item.EndsWith(".plg") Then
                 Dim compiler As New Microsoft.VisualBasic.VBCodeProvider()
-                compiler = New Microsoft.VisualBasic.VBCodeProvider()
 
 
                 Dim params As New System.CodeDom.Compiler.CompilerParameters()
