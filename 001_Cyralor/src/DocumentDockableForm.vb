@@ -216,7 +216,7 @@ Public Class DocumentDockableForm
             End If
             ' The built-in Ctrl+M binding is removed so the key reaches Editor_KeyDown, which uses
             ' it for multi-selection.
-            .Commands.RemoveBinding(Keys.M, Keys.Control, CType(10007, BindableCommand))
+            .Commands.RemoveBinding(Keys.M, Keys.Control, BindableCommand.DropMarkerDrop)
             ' Autocomplete has no stop characters until SetEditor sets a space when IntelliSense
             ' is enabled.
             .AutoComplete.StopCharacters = ""
@@ -392,7 +392,6 @@ Public Class DocumentDockableForm
     ''' and No discards. Online documents close without asking.
     ''' </summary>
     Private Sub DocumentDockableForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim SaveFunc As New _Save(AddressOf Save)
         If TextEdited Then
             If Not IsOnline Then
                 Dim result As DialogResult = MessageBox.Show(String.Format(My.Resources.MainFrm_CloseDocument_Text, DirectCast(sender, AdvancedDockableForm).TabText), My.Resources.MainFrm_CloseDocument_Caption, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3)
@@ -401,7 +400,7 @@ Public Class DocumentDockableForm
                     Exit Sub
                 End If
                 If result = DialogResult.Yes Then
-                    SaveFunc.Invoke()
+                    Save()
                     ' A cancelled Save as leaves the text unsaved, so the tab stays open.
                     If TextEdited Then
                         e.Cancel = True
@@ -581,8 +580,7 @@ Public Class DocumentDockableForm
     End Sub
     Public Delegate Sub _Save()
     Public Sub SaveAsync()
-        Dim SaveFunc As New _Save(AddressOf Save)
-        SaveFunc.Invoke
+        Save()
     End Sub
     ''' <summary>
     ''' With a local path, the text is written in the chosen encoding. Without one, a local document
@@ -602,8 +600,7 @@ Public Class DocumentDockableForm
             RaiseEvent EditorSaved(Editor, Me)
         Else
             If Not IsOnline Then
-                Dim Saveasfunc As New _SaveAs(AddressOf SaveAs)
-                Saveasfunc.Invoke()
+                SaveAs()
 
             Else
                 If MessageBox.Show(My.Resources.MainFrm_SaveUploadChanges_Text, My.Resources.MainFrm_SaveUploadChanges_Caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
@@ -827,8 +824,7 @@ Public Class DocumentDockableForm
     Private Const MAPVK_VK_TO_CHAR As UInteger = &H2
 
     Private Shared Function KeyToChar(ByVal key As Keys) As Char
-        Dim mk = MapVirtualKeyW(key, MAPVK_VK_TO_CHAR)
-        Return ChrW(mk)
+        Return ChrW(MapVirtualKeyW(key, MAPVK_VK_TO_CHAR))
     End Function
     Private Sub Editor_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs)
 
@@ -985,13 +981,13 @@ Public Class DocumentDockableForm
             ' While a macro plays, the margin, edited flag, thumbnail and undo/redo state are not
             ' refreshed. TextModfiedForLivePreview is still set below.
             If MacroPlayer.MacroIsPlaying = False Then
-                DirectCast(sender, Scintilla).Margins(0).Width = ((DirectCast(sender, Scintilla).Lines.Count.ToString.Length * 10) + (DirectCast(sender, Scintilla).Zoom * 2.5) + 10)
-                If Not DirectCast(DirectCast(sender, Scintilla).Parent, DocumentDockableForm).TextEdited Then
-                    DirectCast(DirectCast(sender, Scintilla).Parent, DocumentDockableForm).TextEdited = False
+                sender.Margins(0).Width = ((sender.Lines.Count.ToString.Length * 10) + (sender.Zoom * 2.5) + 10)
+                If Not DirectCast(sender.Parent, DocumentDockableForm).TextEdited Then
+                    DirectCast(sender.Parent, DocumentDockableForm).TextEdited = False
                 Else
-                    DirectCast(DirectCast(sender, Scintilla).Parent, DocumentDockableForm).TextEdited = True
+                    DirectCast(sender.Parent, DocumentDockableForm).TextEdited = True
                 End If
-                DirectCast(DirectCast(sender, Scintilla).Parent, DocumentDockableForm).TextEdited = True
+                DirectCast(sender.Parent, DocumentDockableForm).TextEdited = True
                 If MainFrm.DockPanel.DocumentsCount > 0 AndAlso Not MainFrm.DockPanel.ActiveDocument Is Nothing Then
                     ' aktualisierungsrate is Shared, so it counts changes across all documents.
                     ' Starting from 0, the 16th, 32nd and every further 16th call refreshes the
@@ -1008,7 +1004,7 @@ Public Class DocumentDockableForm
             End If
         Catch
         End Try
-        DirectCast(DirectCast(sender, Scintilla).Parent, DocumentDockableForm).TextModfiedForLivePreview = True
+        DirectCast(sender.Parent, DocumentDockableForm).TextModfiedForLivePreview = True
     End Sub
     Private Shared aktualisierungsrate As Integer = 0
     Private PreviewEditorOldCaretPositon As Integer
