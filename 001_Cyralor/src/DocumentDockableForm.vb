@@ -15,7 +15,7 @@ Public Class DocumentDockableForm
     Public Event EditorFinishedLoading(ByVal sender As Scintilla, ByVal Parent As DocumentDockableForm)
     Public Event EditorSaved(ByVal sender As Scintilla, ByVal Parent As DocumentDockableForm)
 
-    Private ChoosedEncodingPropery As TextEncoding = TextEncoding.UTF8withoutBOM
+    Private ChoosedEncodingValue As TextEncoding = TextEncoding.UTF8withoutBOM
 
     Public Enum TextEncoding
         ANSI
@@ -30,10 +30,10 @@ Public Class DocumentDockableForm
     ''' </summary>
     Public Property ChoosedEncoding() As TextEncoding
         Get
-            Return ChoosedEncodingPropery
+            Return ChoosedEncodingValue
         End Get
         Set(ByVal value As TextEncoding)
-            ChoosedEncodingPropery = value
+            ChoosedEncodingValue = value
             MainFrm.SaveFileButton.Enabled = True
             TextEdited = True
         End Set
@@ -316,7 +316,7 @@ Public Class DocumentDockableForm
             Editor.Selection.End = PreviewEditor.Selection.End
             Editor.Scrolling.ScrollToCaret()
         End If
-        PreviewEditorOldCaretPositon = PreviewEditor.Caret.Position
+        PreviewEditorOldCaretPosition = PreviewEditor.Caret.Position
         PreviewEditor.Markers.DeleteAll(0)
         If PreviewEditor.Lines.Current.Number > 10 Then
             For i As Integer = PreviewEditor.Lines.FromPosition(PreviewEditor.Caret.Position).Number To PreviewEditor.Lines.FromPosition(PreviewEditor.Caret.Position).Number - LinesToHighlightNumber Step -1
@@ -641,10 +641,10 @@ Public Class DocumentDockableForm
                     Else
                         ' The word at the caret is taken as the tag name. A matching closing tag
                         ' is inserted after the next character, and the caret is then moved back.
-                        Dim BeforeBrakcets As String = currentEditor.GetWordFromPosition(currentEditor.CurrentPos)
+                        Dim tagName As String = currentEditor.GetWordFromPosition(currentEditor.CurrentPos)
                         currentEditor.CurrentPos += 1
                         Dim pos As Integer = currentEditor.CurrentPos
-                        currentEditor.InsertText("</" & BeforeBrakcets & ">")
+                        currentEditor.InsertText("</" & tagName & ">")
                         currentEditor.CurrentPos = pos - 1
 
                         If e.Handled Then
@@ -901,7 +901,7 @@ Public Class DocumentDockableForm
 
     Public Property Editor() As Scintilla
     Public Property PreviewEditor() As Scintilla
-    Public Property TextModfiedForLivePreview() As Boolean
+    Public Property TextModifiedForLivePreview() As Boolean
     Private TextEdited_ As Boolean = False
     ''' <summary>
     ''' Setting the flag also enables or disables the main save button, so the two stay in step.
@@ -979,7 +979,7 @@ Public Class DocumentDockableForm
     Private Sub RefreshEditorInfos(ByVal sender As Scintilla)
         Try
             ' While a macro plays, the margin, edited flag, thumbnail and undo/redo state are not
-            ' refreshed. TextModfiedForLivePreview is still set below.
+            ' refreshed. TextModifiedForLivePreview is still set below.
             If MacroPlayer.MacroIsPlaying = False Then
                 sender.Margins(0).Width = ((sender.Lines.Count.ToString.Length * 10) + (sender.Zoom * 2.5) + 10)
                 If Not DirectCast(sender.Parent, DocumentDockableForm).TextEdited Then
@@ -1004,10 +1004,10 @@ Public Class DocumentDockableForm
             End If
         Catch
         End Try
-        DirectCast(sender.Parent, DocumentDockableForm).TextModfiedForLivePreview = True
+        DirectCast(sender.Parent, DocumentDockableForm).TextModifiedForLivePreview = True
     End Sub
     Private Shared aktualisierungsrate As Integer = 0
-    Private PreviewEditorOldCaretPositon As Integer
+    Private PreviewEditorOldCaretPosition As Integer
     ''' <summary>
     ''' The selection is stored before it is copied into the preview. PreviewEditor_SelectionChanged
     ''' then sees matching values and does not push the same selection back into Editor.
@@ -1021,7 +1021,7 @@ Public Class DocumentDockableForm
         PreviewEditor.Selection.Start = ChangedSelectionStart
         PreviewEditor.Selection.End = ChangedSelectionEnd
 
-        PreviewEditorOldCaretPositon = PreviewEditor.Caret.Position
+        PreviewEditorOldCaretPosition = PreviewEditor.Caret.Position
         Try
             Dim currentEditor As Scintilla = sender
             Dim Selectiontext As String = currentEditor.Selection.Text

@@ -118,15 +118,15 @@ Partial Public Class LivePreview
         ' The active editor comes first, then OldForm. The flag is cleared so later ticks skip
         ' until the text changes again.
         If (MainFrm.Editor() IsNot Nothing AndAlso _
-            (DirectCast(MainFrm.Editor().Parent, DocumentDockableForm).TextModfiedForLivePreview Or _TextModifiedForLivePreview)) Then
+            (DirectCast(MainFrm.Editor().Parent, DocumentDockableForm).TextModifiedForLivePreview Or _TextModifiedForLivePreview)) Then
             _text = MainFrm.Editor().Text
             path = DirectCast(MainFrm.Editor().Parent, DocumentDockableForm).Path
-            DirectCast(MainFrm.Editor().Parent, DocumentDockableForm).TextModfiedForLivePreview = False
+            DirectCast(MainFrm.Editor().Parent, DocumentDockableForm).TextModifiedForLivePreview = False
         ElseIf (MainFrm.OldForm IsNot Nothing AndAlso _
-            (MainFrm.OldForm.TextModfiedForLivePreview Or _TextModifiedForLivePreview)) Then
+            (MainFrm.OldForm.TextModifiedForLivePreview Or _TextModifiedForLivePreview)) Then
             _text = DirectCast(MainFrm.OldForm.Controls(0), ScintillaNET.Scintilla).Text
             path = MainFrm.OldForm.Path
-            MainFrm.OldForm.TextModfiedForLivePreview = False
+            MainFrm.OldForm.TextModifiedForLivePreview = False
         Else
             Exit Sub
         End If
@@ -167,15 +167,15 @@ Partial Public Class LivePreview
         Dim firebug As String 'console
         path = ""
         If (MainFrm.Editor() IsNot Nothing AndAlso _
-            (DirectCast(MainFrm.Editor().Parent, DocumentDockableForm).TextModfiedForLivePreview Or _textmodified)) Then
+            (DirectCast(MainFrm.Editor().Parent, DocumentDockableForm).TextModifiedForLivePreview Or _textmodified)) Then
             _text = MainFrm.Editor().Text
             path = DirectCast(MainFrm.Editor().Parent, DocumentDockableForm).Path
-            DirectCast(MainFrm.Editor().Parent, DocumentDockableForm).TextModfiedForLivePreview = False
+            DirectCast(MainFrm.Editor().Parent, DocumentDockableForm).TextModifiedForLivePreview = False
         ElseIf (MainFrm.OldForm IsNot Nothing AndAlso _
-            (MainFrm.OldForm.TextModfiedForLivePreview Or _textmodified)) Then
+            (MainFrm.OldForm.TextModifiedForLivePreview Or _textmodified)) Then
             _text = DirectCast(MainFrm.OldForm.Controls(0), ScintillaNET.Scintilla).Text
             path = MainFrm.OldForm.Path
-            MainFrm.OldForm.TextModfiedForLivePreview = False
+            MainFrm.OldForm.TextModifiedForLivePreview = False
         Else
             Exit Sub
         End If

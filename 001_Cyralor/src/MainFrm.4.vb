@@ -433,7 +433,7 @@ Partial Public Class MainFrm
                     ActiveLivePreview.PreviewBrowser.BringToFront()
                 End If
                 ' This flags the newly active document so its preview is rebuilt.
-                If Not AktuelleForm Is Nothing Then AktuelleForm.TextModfiedForLivePreview = True
+                If Not AktuelleForm Is Nothing Then AktuelleForm.TextModifiedForLivePreview = True
             End If
         Else
             LinesStatusLabel.Text = My.Resources.MainFrm_RefreshStatusbar_Lines & " 0"

@@ -338,7 +338,7 @@ Public Class ToolWindowTests
         Assert.EndsWith("First page", title.Text)
 
         editor.Text = "<html><head><title>Second page</title></head><body>two</body></html>"
-        doc.TextModfiedForLivePreview = True
+        doc.TextModifiedForLivePreview = True
         WaitFor(Function() title.Text.EndsWith("Second page"))
         Assert.EndsWith("Second page", title.Text)
         preview.Close()
