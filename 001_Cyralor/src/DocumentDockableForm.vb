@@ -44,8 +44,8 @@ Public Class DocumentDockableForm
     ''' ANSI means code page 1252. UTF8 writes a byte order mark, while UTF8withoutBOM and any other
     ''' value write none.
     ''' </summary>
-    Private Function GetChoosedEncoding(ByVal index As TextEncoding) As System.Text.Encoding
-        Select Case index
+    Private Function GetChoosedEncoding(ByVal encoding As TextEncoding) As System.Text.Encoding
+        Select Case encoding
             Case TextEncoding.ANSI
                 Return System.Text.Encoding.GetEncoding(1252)
             Case TextEncoding.UTF8
@@ -258,7 +258,7 @@ Public Class DocumentDockableForm
 
         AddHandler Editor.DocumentChange, AddressOf Editor_TextChanged
         AddHandler Editor.GotFocus, AddressOf Editor_GotFocus
-        AddHandler MyClass.LostFocus, AddressOf Editor_LostFocus
+        AddHandler MyClass.LostFocus, AddressOf DocumentDockableForm_LostFocus
 
         AddHandler Editor.DragDrop, AddressOf Editor_DragDrop
         AddHandler Editor.DragEnter, AddressOf Editor_DragEnter
@@ -278,7 +278,7 @@ Public Class DocumentDockableForm
                                        SpecialLexerFunctions(sender, e)
                                    End Sub
         AddHandler Editor.MacroRecord, Sub(sender As Object, e As MacroRecordEventArgs)
-                                           List.Add(e)
+                                           MacroRecordEvents.Add(e)
                                        End Sub
         AddHandler Editor.SpecialKeyPressEvent, Sub(e As Message)
                                                     MacroRecorder.ActiveRecorder.AddKeyStroke(e)
@@ -296,12 +296,12 @@ Public Class DocumentDockableForm
     End Sub
     Private Sub Editor_Scroll(ByVal sender As Object, ByVal e As Object)
         LinesToHighlightNumber = (Editor.Lines.VisibleCount / 2)
-        Dim TopVisibleLine = LinesToHighlightNumber + Editor.Lines.FirstVisible.Number
+        Dim MiddleVisibleLine = LinesToHighlightNumber + Editor.Lines.FirstVisible.Number
 
-        If TopVisibleLine > Editor.Lines.Count Then
-            TopVisibleLine = Editor.Lines.Count
+        If MiddleVisibleLine > Editor.Lines.Count Then
+            MiddleVisibleLine = Editor.Lines.Count
         End If
-        PreviewEditor.Lines(TopVisibleLine).Goto()
+        PreviewEditor.Lines(MiddleVisibleLine).Goto()
         ChangedSelectionStart = PreviewEditor.Selection.Start
         ChangedSelectionEnd = PreviewEditor.Selection.End
     End Sub
@@ -421,10 +421,10 @@ Public Class DocumentDockableForm
     ''' <summary>
     ''' Opens a tab for text already in memory without reading from disk.
     ''' </summary>
-    Public Sub New(ByVal __Parent As Docking.DockPanel, ByVal Titel As String, ByVal Extension As String, ByVal Text As String, Optional ByVal IsOnline As Boolean = False, Optional ByVal OnlinePath As String = "", Optional ByVal path As String = "")
+    Public Sub New(ByVal Parent As Docking.DockPanel, ByVal Titel As String, ByVal Extension As String, ByVal Text As String, Optional ByVal IsOnline As Boolean = False, Optional ByVal OnlinePath As String = "", Optional ByVal path As String = "")
         AddHandler EditorFinishedLoading, AddressOf Editor_FinishedLoading
         AddHandler EditorSaved, AddressOf Editor_Saved
-        _parent = __Parent
+        _parent = Parent
 
         LoadTab(Titel, Extension, Text, IsOnline, OnlinePath, path)
 
@@ -523,15 +523,15 @@ Public Class DocumentDockableForm
     ''' </summary>
     Private Function SetSyntaxHelper(ByVal targetEditor As ScintillaNET.Scintilla, ByVal ItemText As String) As Boolean
         Try
-            Dim temp As New Lexer
+            Dim selectedLexer As New Lexer
             For Each _lexer As Lexer In MainFrm.Lexers
                 If _lexer.Name = ItemText Then
-                    temp = _lexer
+                    selectedLexer = _lexer
                     Exit For
                 End If
             Next
-            targetEditor.AutoComplete.List = temp.Keywords
-            targetEditor.ConfigurationManager.Language = temp.InternalName
+            targetEditor.AutoComplete.List = selectedLexer.Keywords
+            targetEditor.ConfigurationManager.Language = selectedLexer.InternalName
             targetEditor.Indentation.SmartIndentType = SmartIndent.Simple
             targetEditor.Lexing.Colorize()
             If Not targetEditor Is PreviewEditor Then
@@ -658,11 +658,11 @@ Public Class DocumentDockableForm
                         ' each, while String.Remove counts characters. One is subtracted per such
                         ' letter before that position. For example, position 12 with two of them
                         ' before it gives index 12 - 1 - 2 = 9.
-                        Dim number = currentEditor.Text.ToLower
+                        Dim lowerText = currentEditor.Text.ToLower
                         Dim chnum As Integer = 0
-                        For i As Integer = 0 To number.Length - 1
+                        For i As Integer = 0 To lowerText.Length - 1
                             If i + chnum >= pos - 1 Then Exit For
-                            If number.Chars(i) = "ö" Or number.Chars(i) = "ä" Or number.Chars(i) = "ü" Then
+                            If lowerText.Chars(i) = "ö" Or lowerText.Chars(i) = "ä" Or lowerText.Chars(i) = "ü" Then
                                 chnum += 1
 
                             End If
@@ -800,7 +800,7 @@ Public Class DocumentDockableForm
 
         DirectCast(sender, Scintilla).Margins(0).Width = ((DirectCast(sender, Scintilla).Lines.Count.ToString.Length * 10) + (DirectCast(sender, Scintilla).Zoom * 2.5) + 10)
     End Sub
-    Private Sub Editor_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DocumentDockableForm_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
         MainFrm.OldForm = sender
     End Sub
 
@@ -1122,7 +1122,7 @@ Public Class DocumentDockableForm
         SetMarkers(False, sender, 0, sender.Lines.Count - 1)
         Form.TextEdited = False
     End Sub
-    Private ReadOnly List As New List(Of MacroRecordEventArgs)
+    Private ReadOnly MacroRecordEvents As New List(Of MacroRecordEventArgs)
 
     Dim lastRange As Range
     ''' <summary>
