@@ -78,7 +78,7 @@ Public Class ExtensionManager
 
     End Sub
 
-    Private Sub AdvancedListView1_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ExtensionsListView.SelectedIndexChanged
+    Private Sub ExtensionsListView_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ExtensionsListView.SelectedIndexChanged
         ' Clearing the selection also raises this event; the labels then keep the previous
         ' plugin's details.
         If ExtensionsListView.SelectedIndices.Count = 0 Then

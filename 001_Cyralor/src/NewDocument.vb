@@ -4,32 +4,32 @@
 ''' </summary>
 Public Class NewDocument
 
-    Private tmp As String = ""
+    Private lastTypedText As String = ""
     Private Sub CreateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateButton.Click
         ' A click does nothing unless the name is not blank and a type is selected.
         If NameTextBox.Text.Trim <> "" AndAlso DocumentTypeComboBox.SelectedItem IsNot Nothing Then
             With Me
                 ' Never re-enabled, since the form is disposed once the document is shown.
                 CreateButton.Enabled = False
-                Dim DocDoc As DocumentDockableForm
+                Dim documentTab As DocumentDockableForm
                 If DocumentTypeComboBox.SelectedItem.ToString = "HTML" Then
-                    DocDoc = New DocumentDockableForm(MainFrm.DockPanel, NameTextBox.Text & ".html", ".html", My.Resources.html, False, "", "")
+                    documentTab = New DocumentDockableForm(MainFrm.DockPanel, NameTextBox.Text & ".html", ".html", My.Resources.html, False, "", "")
                 ElseIf DocumentTypeComboBox.SelectedItem.ToString = "PHP" Then
-                    DocDoc = New DocumentDockableForm(MainFrm.DockPanel, NameTextBox.Text & ".php", ".php", My.Resources.php, False, "", "")
+                    documentTab = New DocumentDockableForm(MainFrm.DockPanel, NameTextBox.Text & ".php", ".php", My.Resources.php, False, "", "")
                 ElseIf DocumentTypeComboBox.SelectedItem.ToString = "Batch" Then
-                    DocDoc = New DocumentDockableForm(MainFrm.DockPanel, NameTextBox.Text & ".bat", ".bat", "@echo off", False, "", "")
+                    documentTab = New DocumentDockableForm(MainFrm.DockPanel, NameTextBox.Text & ".bat", ".bat", "@echo off", False, "", "")
                 Else
-                    Dim choosen As New Lexer
+                    Dim chosen As New Lexer
                     For Each item In MainFrm.Lexers
                         ' The first lexer whose name matches the selected text wins.
                         If Not item.Name = DocumentTypeComboBox.SelectedItem.ToString Then Continue For
-                        choosen = item : Exit For
+                        chosen = item : Exit For
                     Next
                     ' The lexer's first extension is both the file suffix and the type, e.g.
                     ' "test" with ".css" gives "test.css".
-                    DocDoc = New DocumentDockableForm(MainFrm.DockPanel, NameTextBox.Text & choosen.Extensions(0), choosen.Extensions(0), "", False, "", "")
+                    documentTab = New DocumentDockableForm(MainFrm.DockPanel, NameTextBox.Text & chosen.Extensions(0), chosen.Extensions(0), "", False, "", "")
                 End If
-                DocDoc.Show()
+                documentTab.Show()
                 NameTextBox.Text = Nothing
                 DocumentTypeComboBox.SelectedItem = Nothing
                 ' Closing first ends the dialog opened by Ctrl+Shift+N; Mono leaves the main window
@@ -63,12 +63,12 @@ Public Class NewDocument
         Next
     End Sub
 
-    Private Sub ComboBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DocumentTypeComboBox.KeyDown
+    Private Sub DocumentTypeComboBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DocumentTypeComboBox.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' If the text is empty on Enter, the last typed text is put back before creating.
             If DocumentTypeComboBox.Text = "" Then
-                DocumentTypeComboBox.Text = tmp
-                tmp = ""
+                DocumentTypeComboBox.Text = lastTypedText
+                lastTypedText = ""
             End If
             ' Handled stops further processing of Enter; the click is raised once here.
             e.Handled = True
@@ -76,18 +76,18 @@ Public Class NewDocument
         End If
     End Sub
 
-    Private Sub ComboBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles DocumentTypeComboBox.KeyPress
+    Private Sub DocumentTypeComboBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles DocumentTypeComboBox.KeyPress
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DocumentTypeComboBox.SelectedIndexChanged
+    Private Sub DocumentTypeComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DocumentTypeComboBox.SelectedIndexChanged
     End Sub
 
-    Private Sub ComboBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DocumentTypeComboBox.TextChanged
+    Private Sub DocumentTypeComboBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DocumentTypeComboBox.TextChanged
     End Sub
 
-    Private Sub ComboBox1_TextUpdate(ByVal sender As Object, ByVal e As System.EventArgs) Handles DocumentTypeComboBox.TextUpdate
-        ' TextUpdate fires only on user typing, so tmp keeps the last typed text, not programmatic
-        ' changes.
-        tmp = DocumentTypeComboBox.Text
+    Private Sub DocumentTypeComboBox_TextUpdate(ByVal sender As Object, ByVal e As System.EventArgs) Handles DocumentTypeComboBox.TextUpdate
+        ' TextUpdate fires only on user typing, so lastTypedText keeps the last typed text, not
+        ' programmatic changes.
+        lastTypedText = DocumentTypeComboBox.Text
     End Sub
 End Class
