@@ -362,8 +362,8 @@ Public Class LanguageManager
         Try
             'If the lexer does not have enough keyword sets, keep the lexer of the selected language:
             Dim KeywordSetsAvailable As Integer = 0
-            For Each Style As Rule In PossibleRules.Item(LexerComboBox.SelectedIndex)
-                If Style.Name.ToLower.StartsWith("keyword") Then KeywordSetsAvailable += 1
+            For Each rule As Rule In PossibleRules.Item(LexerComboBox.SelectedIndex)
+                If rule.Name.ToLower.StartsWith("keyword") Then KeywordSetsAvailable += 1
             Next
 
             ' A lexer with two rules named "keyword..." cannot take a language that already has

@@ -49,7 +49,7 @@ Public Class Lexer
             If rep = "ScintillaNET.Configuration.Builtin.default.xml" Then Continue For
 
             If rep.StartsWith("ScintillaNET.Configuration.Builtin.") AndAlso rep.EndsWith(".xml") Then
-                _MainFrm.Lexers.Add(LoadExtensionsFromRessources(New Lexer With {.InternalName = rep.Replace("ScintillaNET.Configuration.Builtin.", "")},
+                _MainFrm.Lexers.Add(LoadFromResource(New Lexer With {.InternalName = rep.Replace("ScintillaNET.Configuration.Builtin.", "")},
                         GetType(ScintillaNET.Scintilla).Assembly.GetManifestResourceStream(rep)))
                 i += 1
             End If
@@ -102,7 +102,7 @@ Public Class Lexer
         Return l
     End Function
 
-    Public Shared Function LoadExtensionsFromRessources(_input As Lexer, _stream As IO.Stream) As Lexer
+    Public Shared Function LoadFromResource(_input As Lexer, _stream As IO.Stream) As Lexer
         Return FillingLexer(_input, _stream)
     End Function
 
@@ -123,13 +123,13 @@ Public Class Lexer
         If node.SelectSingleNode("Extensions/text()") IsNot Nothing Then _input.Extensions = node.SelectSingleNode("Extensions/text()").Value.Trim.Split(" "c).ToList
 
         If node.SelectSingleNode("AutoComplete//List/text()") IsNot Nothing Then
-            Dim __s As String = node.SelectSingleNode("AutoComplete//List/text()").Value.Trim.Replace(vbNewLine, "")
+            Dim autoCompleteList As String = node.SelectSingleNode("AutoComplete//List/text()").Value.Trim.Replace(vbNewLine, "")
             ' Collapses runs of spaces so the split yields no empty keywords, e.g. "if   else"
             ' becomes "if else", which gives {"if", "else"}.
-            Do While __s.Contains("  ")
-                __s = __s.Replace("  ", " ")
+            Do While autoCompleteList.Contains("  ")
+                autoCompleteList = autoCompleteList.Replace("  ", " ")
             Loop
-            _input.Keywords = __s.Split(" "c).ToList
+            _input.Keywords = autoCompleteList.Split(" "c).ToList
             _input.Keywords.Sort()
         End If
         Return _input

@@ -66,10 +66,10 @@ Public Class MacroPlayer
     End Try
   End Sub
   Private Shared Sub SendMacroMessages(ByVal _MacroMultiTimeMacro As Macro)
-    For Each Key As Message In _MacroMultiTimeMacro.KeyMessages
+    For Each KeyMessage As Message In _MacroMultiTimeMacro.KeyMessages
       ' SendMessage waits until the editor has handled each message, which keeps the recorded
       ' order.
-      SendMessage(MainFrm.Editor.Handle, Key.Msg, CInt(Key.WParam), CInt(Key.LParam))
+      SendMessage(MainFrm.Editor.Handle, KeyMessage.Msg, CInt(KeyMessage.WParam), CInt(KeyMessage.LParam))
     Next
   End Sub
 #End Region

@@ -102,18 +102,18 @@ Public Class PluginContainer
     ''' Matches by reference; an instance not in LoadedPlugins adds nothing.
     ''' </summary>
     Public Shared Sub AddItemToExtensionContextMenuItem(ByVal _item As MenuItem, PluginClass As IPlugin)
-        Dim int As Integer = -1
+        Dim pluginIndex As Integer = -1
         For Each item As Plugin In MainFrm.PluginContainer.LoadedPlugins
             If item.Extension Is PluginClass Then
-                int = MainFrm.PluginContainer.LoadedPlugins.IndexOf(item)
+                pluginIndex = MainFrm.PluginContainer.LoadedPlugins.IndexOf(item)
                 Exit For
             End If
         Next
-        If int = -1 Then Exit Sub
+        If pluginIndex = -1 Then Exit Sub
 
         For Each MenuEintrag As MenuItem In MainFrm.ExtensionsMenuItem.MenuItems
             If TypeOf MenuEintrag Is PlgMenuItem Then
-                If DirectCast(MenuEintrag, PlgMenuItem).number = int Then
+                If DirectCast(MenuEintrag, PlgMenuItem).number = pluginIndex Then
                     MenuEintrag.MenuItems.Add(_item)
                 End If
             End If
