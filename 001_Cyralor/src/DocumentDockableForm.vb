@@ -15,7 +15,7 @@ Public Class DocumentDockableForm
     Public Event EditorFinishedLoading(ByVal sender As Scintilla, ByVal Parent As DocumentDockableForm)
     Public Event EditorSaved(ByVal sender As Scintilla, ByVal Parent As DocumentDockableForm)
 
-    Private ChoosedEncodingPropery As TextEncoding = TextEncoding.UTF8withoutBOM
+    Private ChoosedEncodingValue As TextEncoding = TextEncoding.UTF8withoutBOM
 
     Public Enum TextEncoding
         ANSI
@@ -30,10 +30,10 @@ Public Class DocumentDockableForm
     ''' </summary>
     Public Property ChoosedEncoding() As TextEncoding
         Get
-            Return ChoosedEncodingPropery
+            Return ChoosedEncodingValue
         End Get
         Set(ByVal value As TextEncoding)
-            ChoosedEncodingPropery = value
+            ChoosedEncodingValue = value
             MainFrm.SaveFileButton.Enabled = True
             TextEdited = True
         End Set
@@ -44,8 +44,8 @@ Public Class DocumentDockableForm
     ''' ANSI means code page 1252. UTF8 writes a byte order mark, while UTF8withoutBOM and any other
     ''' value write none.
     ''' </summary>
-    Private Function GetChoosedEncoding(ByVal index As TextEncoding) As System.Text.Encoding
-        Select Case index
+    Private Function GetChoosedEncoding(ByVal encoding As TextEncoding) As System.Text.Encoding
+        Select Case encoding
             Case TextEncoding.ANSI
                 Return System.Text.Encoding.GetEncoding(1252)
             Case TextEncoding.UTF8
@@ -216,7 +216,7 @@ Public Class DocumentDockableForm
             End If
             ' The built-in Ctrl+M binding is removed so the key reaches Editor_KeyDown, which uses
             ' it for multi-selection.
-            .Commands.RemoveBinding(Keys.M, Keys.Control, CType(10007, BindableCommand))
+            .Commands.RemoveBinding(Keys.M, Keys.Control, BindableCommand.DropMarkerDrop)
             ' Autocomplete has no stop characters until SetEditor sets a space when IntelliSense
             ' is enabled.
             .AutoComplete.StopCharacters = ""
@@ -258,7 +258,7 @@ Public Class DocumentDockableForm
 
         AddHandler Editor.DocumentChange, AddressOf Editor_TextChanged
         AddHandler Editor.GotFocus, AddressOf Editor_GotFocus
-        AddHandler MyClass.LostFocus, AddressOf Editor_LostFocus
+        AddHandler MyClass.LostFocus, AddressOf DocumentDockableForm_LostFocus
 
         AddHandler Editor.DragDrop, AddressOf Editor_DragDrop
         AddHandler Editor.DragEnter, AddressOf Editor_DragEnter
@@ -278,7 +278,7 @@ Public Class DocumentDockableForm
                                        SpecialLexerFunctions(sender, e)
                                    End Sub
         AddHandler Editor.MacroRecord, Sub(sender As Object, e As MacroRecordEventArgs)
-                                           List.Add(e)
+                                           MacroRecordEvents.Add(e)
                                        End Sub
         AddHandler Editor.SpecialKeyPressEvent, Sub(e As Message)
                                                     MacroRecorder.ActiveRecorder.AddKeyStroke(e)
@@ -296,12 +296,12 @@ Public Class DocumentDockableForm
     End Sub
     Private Sub Editor_Scroll(ByVal sender As Object, ByVal e As Object)
         LinesToHighlightNumber = (Editor.Lines.VisibleCount / 2)
-        Dim TopVisibleLine = LinesToHighlightNumber + Editor.Lines.FirstVisible.Number
+        Dim MiddleVisibleLine = LinesToHighlightNumber + Editor.Lines.FirstVisible.Number
 
-        If TopVisibleLine > Editor.Lines.Count Then
-            TopVisibleLine = Editor.Lines.Count
+        If MiddleVisibleLine > Editor.Lines.Count Then
+            MiddleVisibleLine = Editor.Lines.Count
         End If
-        PreviewEditor.Lines(TopVisibleLine).Goto()
+        PreviewEditor.Lines(MiddleVisibleLine).Goto()
         ChangedSelectionStart = PreviewEditor.Selection.Start
         ChangedSelectionEnd = PreviewEditor.Selection.End
     End Sub
@@ -316,7 +316,7 @@ Public Class DocumentDockableForm
             Editor.Selection.End = PreviewEditor.Selection.End
             Editor.Scrolling.ScrollToCaret()
         End If
-        PreviewEditorOldCaretPositon = PreviewEditor.Caret.Position
+        PreviewEditorOldCaretPosition = PreviewEditor.Caret.Position
         PreviewEditor.Markers.DeleteAll(0)
         If PreviewEditor.Lines.Current.Number > 10 Then
             For i As Integer = PreviewEditor.Lines.FromPosition(PreviewEditor.Caret.Position).Number To PreviewEditor.Lines.FromPosition(PreviewEditor.Caret.Position).Number - LinesToHighlightNumber Step -1
@@ -365,8 +365,6 @@ Public Class DocumentDockableForm
     ''' string. It then copies Editor's selection so the two stay aligned.
     ''' </summary>
     Private Sub Editor_TextDeleted(ByVal sender As Object, ByVal e As ScintillaNET.TextModifiedEventArgs)
-        Dim oldstart As Integer = PreviewEditor.Selection.Start
-        Dim oldend As Integer = PreviewEditor.Selection.End
         PreviewEditor.Selection.Start = e.Position
         PreviewEditor.Selection.End = e.Position + e.Length
         PreviewEditor.NativeInterface.ReplaceSel("")
@@ -394,7 +392,6 @@ Public Class DocumentDockableForm
     ''' and No discards. Online documents close without asking.
     ''' </summary>
     Private Sub DocumentDockableForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim SaveFunc As New _Save(AddressOf Save)
         If TextEdited Then
             If Not IsOnline Then
                 Dim result As DialogResult = MessageBox.Show(String.Format(My.Resources.MainFrm_CloseDocument_Text, DirectCast(sender, AdvancedDockableForm).TabText), My.Resources.MainFrm_CloseDocument_Caption, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3)
@@ -403,7 +400,7 @@ Public Class DocumentDockableForm
                     Exit Sub
                 End If
                 If result = DialogResult.Yes Then
-                    SaveFunc.Invoke()
+                    Save()
                     ' A cancelled Save as leaves the text unsaved, so the tab stays open.
                     If TextEdited Then
                         e.Cancel = True
@@ -424,10 +421,10 @@ Public Class DocumentDockableForm
     ''' <summary>
     ''' Opens a tab for text already in memory without reading from disk.
     ''' </summary>
-    Public Sub New(ByVal __Parent As Docking.DockPanel, ByVal Titel As String, ByVal Extension As String, ByVal Text As String, Optional ByVal IsOnline As Boolean = False, Optional ByVal OnlinePath As String = "", Optional ByVal path As String = "")
+    Public Sub New(ByVal Parent As Docking.DockPanel, ByVal Titel As String, ByVal Extension As String, ByVal Text As String, Optional ByVal IsOnline As Boolean = False, Optional ByVal OnlinePath As String = "", Optional ByVal path As String = "")
         AddHandler EditorFinishedLoading, AddressOf Editor_FinishedLoading
         AddHandler EditorSaved, AddressOf Editor_Saved
-        _parent = __Parent
+        _parent = Parent
 
         LoadTab(Titel, Extension, Text, IsOnline, OnlinePath, path)
 
@@ -526,16 +523,15 @@ Public Class DocumentDockableForm
     ''' </summary>
     Private Function SetSyntaxHelper(ByVal targetEditor As ScintillaNET.Scintilla, ByVal ItemText As String) As Boolean
         Try
-            Dim keynotchanged As Boolean = TextEdited
-            Dim temp As New Lexer
+            Dim selectedLexer As New Lexer
             For Each _lexer As Lexer In MainFrm.Lexers
                 If _lexer.Name = ItemText Then
-                    temp = _lexer
+                    selectedLexer = _lexer
                     Exit For
                 End If
             Next
-            targetEditor.AutoComplete.List = temp.Keywords
-            targetEditor.ConfigurationManager.Language = temp.InternalName
+            targetEditor.AutoComplete.List = selectedLexer.Keywords
+            targetEditor.ConfigurationManager.Language = selectedLexer.InternalName
             targetEditor.Indentation.SmartIndentType = SmartIndent.Simple
             targetEditor.Lexing.Colorize()
             If Not targetEditor Is PreviewEditor Then
@@ -584,8 +580,7 @@ Public Class DocumentDockableForm
     End Sub
     Public Delegate Sub _Save()
     Public Sub SaveAsync()
-        Dim SaveFunc As New _Save(AddressOf Save)
-        SaveFunc.Invoke
+        Save()
     End Sub
     ''' <summary>
     ''' With a local path, the text is written in the chosen encoding. Without one, a local document
@@ -605,8 +600,7 @@ Public Class DocumentDockableForm
             RaiseEvent EditorSaved(Editor, Me)
         Else
             If Not IsOnline Then
-                Dim Saveasfunc As New _SaveAs(AddressOf SaveAs)
-                Saveasfunc.Invoke()
+                SaveAs()
 
             Else
                 If MessageBox.Show(My.Resources.MainFrm_SaveUploadChanges_Text, My.Resources.MainFrm_SaveUploadChanges_Caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
@@ -647,10 +641,10 @@ Public Class DocumentDockableForm
                     Else
                         ' The word at the caret is taken as the tag name. A matching closing tag
                         ' is inserted after the next character, and the caret is then moved back.
-                        Dim BeforeBrakcets As String = currentEditor.GetWordFromPosition(currentEditor.CurrentPos)
+                        Dim tagName As String = currentEditor.GetWordFromPosition(currentEditor.CurrentPos)
                         currentEditor.CurrentPos += 1
                         Dim pos As Integer = currentEditor.CurrentPos
-                        currentEditor.InsertText("</" & BeforeBrakcets & ">")
+                        currentEditor.InsertText("</" & tagName & ">")
                         currentEditor.CurrentPos = pos - 1
 
                         If e.Handled Then
@@ -664,11 +658,11 @@ Public Class DocumentDockableForm
                         ' each, while String.Remove counts characters. One is subtracted per such
                         ' letter before that position. For example, position 12 with two of them
                         ' before it gives index 12 - 1 - 2 = 9.
-                        Dim number = currentEditor.Text.ToLower
+                        Dim lowerText = currentEditor.Text.ToLower
                         Dim chnum As Integer = 0
-                        For i As Integer = 0 To number.Length - 1
+                        For i As Integer = 0 To lowerText.Length - 1
                             If i + chnum >= pos - 1 Then Exit For
-                            If number.Chars(i) = "ö" Or number.Chars(i) = "ä" Or number.Chars(i) = "ü" Then
+                            If lowerText.Chars(i) = "ö" Or lowerText.Chars(i) = "ä" Or lowerText.Chars(i) = "ü" Then
                                 chnum += 1
 
                             End If
@@ -806,7 +800,7 @@ Public Class DocumentDockableForm
 
         DirectCast(sender, Scintilla).Margins(0).Width = ((DirectCast(sender, Scintilla).Lines.Count.ToString.Length * 10) + (DirectCast(sender, Scintilla).Zoom * 2.5) + 10)
     End Sub
-    Private Sub Editor_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub DocumentDockableForm_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
         MainFrm.OldForm = sender
     End Sub
 
@@ -830,8 +824,7 @@ Public Class DocumentDockableForm
     Private Const MAPVK_VK_TO_CHAR As UInteger = &H2
 
     Private Shared Function KeyToChar(ByVal key As Keys) As Char
-        Dim mk = MapVirtualKeyW(key, MAPVK_VK_TO_CHAR)
-        Return ChrW(mk)
+        Return ChrW(MapVirtualKeyW(key, MAPVK_VK_TO_CHAR))
     End Function
     Private Sub Editor_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs)
 
@@ -867,7 +860,6 @@ Public Class DocumentDockableForm
         If EndIndex = -1 Then
             EndIndex = sender.Lines.Current.Number
         End If
-        Dim firstline As String = sender.Lines(0).Text
         If AddOrDelete Then
             For i As Integer = StartIndex To EndIndex
                 If sender.Lines(i).GetMarkers.Contains(sender.Markers(1)) Then
@@ -909,7 +901,7 @@ Public Class DocumentDockableForm
 
     Public Property Editor() As Scintilla
     Public Property PreviewEditor() As Scintilla
-    Public Property TextModfiedForLivePreview() As Boolean
+    Public Property TextModifiedForLivePreview() As Boolean
     Private TextEdited_ As Boolean = False
     ''' <summary>
     ''' Setting the flag also enables or disables the main save button, so the two stay in step.
@@ -935,7 +927,6 @@ Public Class DocumentDockableForm
     ''' point.
     ''' </summary>
     Private Sub Editor_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Dim currentText As String = Editor.Text
         If Not initialized Then
             TextEdited = False
             SetMarkers(False, DirectCast(sender, Scintilla), 0, DirectCast(sender, Scintilla).Lines.Count - 1)
@@ -978,7 +969,6 @@ Public Class DocumentDockableForm
             PathValue = value
             If Path <> "" Then
 
-                Dim fullpath As String = Path
                 Dim pathInfo As New FileInfo(Path)
                 Me.Text = Path
                 Me.TabText = pathInfo.Name
@@ -989,15 +979,15 @@ Public Class DocumentDockableForm
     Private Sub RefreshEditorInfos(ByVal sender As Scintilla)
         Try
             ' While a macro plays, the margin, edited flag, thumbnail and undo/redo state are not
-            ' refreshed. TextModfiedForLivePreview is still set below.
+            ' refreshed. TextModifiedForLivePreview is still set below.
             If MacroPlayer.MacroIsPlaying = False Then
-                DirectCast(sender, Scintilla).Margins(0).Width = ((DirectCast(sender, Scintilla).Lines.Count.ToString.Length * 10) + (DirectCast(sender, Scintilla).Zoom * 2.5) + 10)
-                If Not DirectCast(DirectCast(sender, Scintilla).Parent, DocumentDockableForm).TextEdited Then
-                    DirectCast(DirectCast(sender, Scintilla).Parent, DocumentDockableForm).TextEdited = False
+                sender.Margins(0).Width = ((sender.Lines.Count.ToString.Length * 10) + (sender.Zoom * 2.5) + 10)
+                If Not DirectCast(sender.Parent, DocumentDockableForm).TextEdited Then
+                    DirectCast(sender.Parent, DocumentDockableForm).TextEdited = False
                 Else
-                    DirectCast(DirectCast(sender, Scintilla).Parent, DocumentDockableForm).TextEdited = True
+                    DirectCast(sender.Parent, DocumentDockableForm).TextEdited = True
                 End If
-                DirectCast(DirectCast(sender, Scintilla).Parent, DocumentDockableForm).TextEdited = True
+                DirectCast(sender.Parent, DocumentDockableForm).TextEdited = True
                 If MainFrm.DockPanel.DocumentsCount > 0 AndAlso Not MainFrm.DockPanel.ActiveDocument Is Nothing Then
                     ' aktualisierungsrate is Shared, so it counts changes across all documents.
                     ' Starting from 0, the 16th, 32nd and every further 16th call refreshes the
@@ -1014,10 +1004,10 @@ Public Class DocumentDockableForm
             End If
         Catch
         End Try
-        DirectCast(DirectCast(sender, Scintilla).Parent, DocumentDockableForm).TextModfiedForLivePreview = True
+        DirectCast(sender.Parent, DocumentDockableForm).TextModifiedForLivePreview = True
     End Sub
     Private Shared aktualisierungsrate As Integer = 0
-    Private PreviewEditorOldCaretPositon As Integer
+    Private PreviewEditorOldCaretPosition As Integer
     ''' <summary>
     ''' The selection is stored before it is copied into the preview. PreviewEditor_SelectionChanged
     ''' then sees matching values and does not push the same selection back into Editor.
@@ -1031,7 +1021,7 @@ Public Class DocumentDockableForm
         PreviewEditor.Selection.Start = ChangedSelectionStart
         PreviewEditor.Selection.End = ChangedSelectionEnd
 
-        PreviewEditorOldCaretPositon = PreviewEditor.Caret.Position
+        PreviewEditorOldCaretPosition = PreviewEditor.Caret.Position
         Try
             Dim currentEditor As Scintilla = sender
             Dim Selectiontext As String = currentEditor.Selection.Text
@@ -1132,7 +1122,7 @@ Public Class DocumentDockableForm
         SetMarkers(False, sender, 0, sender.Lines.Count - 1)
         Form.TextEdited = False
     End Sub
-    Private ReadOnly List As New List(Of MacroRecordEventArgs)
+    Private ReadOnly MacroRecordEvents As New List(Of MacroRecordEventArgs)
 
     Dim lastRange As Range
     ''' <summary>

@@ -27,7 +27,6 @@ Public Class PluginContainer
             Dim pasm As Reflection.Assembly = Nothing
             If item.EndsWith(".plg") Then
                 Dim compiler As New Microsoft.VisualBasic.VBCodeProvider()
-                compiler = New Microsoft.VisualBasic.VBCodeProvider()
 
 
                 Dim params As New System.CodeDom.Compiler.CompilerParameters()
@@ -73,7 +72,7 @@ Public Class PluginContainer
                     Try
                         Dim pluginInstance As IPlugin = DirectCast(pasm.CreateInstance(pluginType.FullName, True), IPlugin)
                         Dim PluginToAdd As New Plugin
-                        PluginToAdd.ax = pluginInstance
+                        PluginToAdd.Extension = pluginInstance
                         PluginToAdd.Path = item
                         PluginToAdd.Type = True
                         LoadedPlugins.Add(PluginToAdd)
@@ -103,18 +102,18 @@ Public Class PluginContainer
     ''' Matches by reference; an instance not in LoadedPlugins adds nothing.
     ''' </summary>
     Public Shared Sub AddItemToExtensionContextMenuItem(ByVal _item As MenuItem, PluginClass As IPlugin)
-        Dim int As Integer = -1
+        Dim pluginIndex As Integer = -1
         For Each item As Plugin In MainFrm.PluginContainer.LoadedPlugins
-            If item.ax Is PluginClass Then
-                int = MainFrm.PluginContainer.LoadedPlugins.IndexOf(item)
+            If item.Extension Is PluginClass Then
+                pluginIndex = MainFrm.PluginContainer.LoadedPlugins.IndexOf(item)
                 Exit For
             End If
         Next
-        If int = -1 Then Exit Sub
+        If pluginIndex = -1 Then Exit Sub
 
         For Each MenuEintrag As MenuItem In MainFrm.ExtensionsMenuItem.MenuItems
             If TypeOf MenuEintrag Is PlgMenuItem Then
-                If DirectCast(MenuEintrag, PlgMenuItem).number = int Then
+                If DirectCast(MenuEintrag, PlgMenuItem).number = pluginIndex Then
                     MenuEintrag.MenuItems.Add(_item)
                 End If
             End If
@@ -188,7 +187,7 @@ Public Class PluginContainer
     Public Sub Close()
         ' Closing runs in load order; an exception stops the remaining plugins.
         For cp As Integer = 0 To LoadedPlugins.Count - 1
-            LoadedPlugins(cp).ax.Closing()
+            LoadedPlugins(cp).Extension.Closing()
         Next
     End Sub
 End Class
