@@ -5,7 +5,6 @@ Imports System.Text
 Imports System.Web
 Imports System.Threading
 Imports System.Drawing
-Imports Cyralor.Language
 Imports AdvancedLib.UI
 
 Public Class ShareDocument
@@ -15,7 +14,7 @@ Public Class ShareDocument
 #End Region
 
 #Region "Functions"
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles SendButton.Click
+    Private Sub SendButton_Click(sender As Object, e As EventArgs) Handles SendButton.Click
         Dim thread As New Thread(AddressOf UploadDocument)
         thread.Start()
     End Sub
@@ -148,13 +147,13 @@ Public Class ShareDocument
         End Try
     End Function
 
-    Private Sub MenuItem1_Click(sender As Object, e As EventArgs) Handles CopyPasswordMenuItem.Click
+    Private Sub CopyPasswordMenuItem_Click(sender As Object, e As EventArgs) Handles CopyPasswordMenuItem.Click
         If Not PasswordTextBox.Text.Trim = Nothing Then
             My.Computer.Clipboard.SetText(PasswordTextBox.Text)
         End If
     End Sub
 
-    Private Sub Passwort_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PasswordTextBox.MouseClick
+    Private Sub PasswordTextBox_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PasswordTextBox.MouseClick
         ContextMenu1.Show(Me, PasswordTextBox.Location)
     End Sub
 
