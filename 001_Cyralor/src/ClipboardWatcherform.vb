@@ -97,7 +97,7 @@ Public Class ClipboardWatcherform
 
 	End Sub
 
-	Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItemsListView.DoubleClick
+	Private Sub ItemsListView_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItemsListView.DoubleClick
 		ignorier_change = True
 		Dim index As Integer = ItemsListView.SelectedIndices.Item(0)
 		Dim format As String = clipboard_formats.Item(index)
@@ -109,11 +109,11 @@ Public Class ClipboardWatcherform
 		ignorier_change = False
 	End Sub
 
-	Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearButton.Click
+	Private Sub ClearButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearButton.Click
 		My.Computer.Clipboard.Clear()
 	End Sub
 
-	Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteButton.Click
+	Private Sub DeleteButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteButton.Click
 		Do While ItemsListView.SelectedIndices.Count > 0
 			Dim index As Integer = ItemsListView.SelectedIndices.Item(0)
 			clipboard.RemoveAt(index)

@@ -39,7 +39,7 @@ Public Class Colorpicker
 
     End Function
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
+    Private Sub OkButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
         SelectedColor = ColorPanel.BackColor
         DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
@@ -61,15 +61,15 @@ Public Class Colorpicker
         BNumericUpDown.Value = B.Value
         Call SetColor()
     End Sub
-    Private Sub R1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RNumericUpDown.ValueChanged
+    Private Sub RNumericUpDown_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RNumericUpDown.ValueChanged
         R.Value = RNumericUpDown.Value
         Call SetColor()
     End Sub
-    Private Sub G1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNumericUpDown.ValueChanged
+    Private Sub GNumericUpDown_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNumericUpDown.ValueChanged
         G.Value = GNumericUpDown.Value
         Call SetColor()
     End Sub
-    Private Sub B1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BNumericUpDown.ValueChanged
+    Private Sub BNumericUpDown_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BNumericUpDown.ValueChanged
         B.Value = BNumericUpDown.Value
         Call SetColor()
     End Sub
@@ -89,7 +89,7 @@ Public Class Colorpicker
             HexTextBox.Text = Hex(ColorPanel.BackColor.ToArgb).Remove(0, 2)
         End If
     End Sub
-    Private Sub Hexa_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HexTextBox.TextChanged
+    Private Sub HexTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HexTextBox.TextChanged
         Dim redValue, greenValue, blueValue As Integer
         ' Assigning Text raises TextChanged again; the second pass finds the text unchanged and
         ' stops there.
