@@ -134,7 +134,7 @@ Public Class CodeGallery
     ''' Handles EditButton. With no selection, SelectedItems(0) throws and the empty Catch skips
     ''' straight to RefreshEntries, which always runs.
     ''' </summary>
-    Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EditButton.Click
+    Private Sub EditButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EditButton.Click
         Try
             Dim tmpindex As Integer = publicdt.Rows.IndexOf(publicdt.Select("ID = '" & EntriesListView.SelectedItems(0).Tag & "'")(0))
             Dim ei As New CodeGalleryEditor
@@ -241,7 +241,7 @@ Public Class CodeGallery
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As Object, ByVal e As EventArgs)
-        SaveButton_Click(Nothing, Nothing)
+        EditButton_Click(Nothing, Nothing)
     End Sub
 
     Private Sub RefreshMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)

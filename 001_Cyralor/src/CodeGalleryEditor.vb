@@ -5,7 +5,7 @@ Imports ScintillaNET
 Imports System.Windows.Forms
 
 Public Class CodeGalleryEditor
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LanguageComboBox.SelectedIndexChanged
+    Private Sub LanguageComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles LanguageComboBox.SelectedIndexChanged
         ' The first lexer whose name matches exactly is used; no match leaves highlighting
         ' unchanged.
         For Each currentLexer As Lexer In MainFrm.Lexers

@@ -1020,7 +1020,7 @@ Public Class FTPClient
         Next
     End Sub
 
-    Private Sub UploadQueueListView_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NetworkCommandsQueueListView.MouseClick
+    Private Sub NetworkCommandsQueueListView_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NetworkCommandsQueueListView.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Right AndAlso NetworkCommandsQueueListView.SelectedItems.Count > 0 Then
             UploadQueueContextMenu.Show(NetworkCommandsQueueListView, e.Location)
         End If

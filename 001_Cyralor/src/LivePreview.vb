@@ -36,7 +36,7 @@ Partial Public Class LivePreview
     Public UseFirebug As Boolean = False
 #End Region
 #Region "Functions"
-    Private Sub WebBrowser1_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles PreviewBrowser.DocumentCompleted
+    Private Sub PreviewBrowser_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles PreviewBrowser.DocumentCompleted
         ' Once a page is shown, further navigation inside the preview is blocked.
         PreviewBrowser.AllowNavigation = False
         SiteTitleLabel.Text = My.Resources.LivePreview_SiteTitle
@@ -102,7 +102,7 @@ Partial Public Class LivePreview
     Private Sub ToolStripDropDownButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshBUtton.Click
         UpdateView()
     End Sub
-    Private Sub Update_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Updater.Tick
+    Private Sub Updater_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Updater.Tick
         If Me.Visible AndAlso Me.IsShown Then
             ' False renders only when the editor has flagged a change; refresh and load pass True
             ' to force it.
