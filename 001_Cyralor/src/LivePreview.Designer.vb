@@ -32,7 +32,7 @@ Partial Class LivePreview
         Me.EngineSelectorDropDownButton = New System.Windows.Forms.ToolStripSplitButton()
         Me.InternetExplorerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GeckoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.RefreshBUtton = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.RefreshButton = New System.Windows.Forms.ToolStripDropDownButton()
         Me.StatusStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -56,7 +56,7 @@ Partial Class LivePreview
         'StatusStrip1
         '
         Me.StatusStrip1.BackColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(221, Byte), Integer), CType(CType(221, Byte), Integer))
-        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SiteTitleLabel, Me.ActiveEngineStatusLabel, Me.EngineSelectorDropDownButton, Me.RefreshBUtton})
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SiteTitleLabel, Me.ActiveEngineStatusLabel, Me.EngineSelectorDropDownButton, Me.RefreshButton})
         resources.ApplyResources(Me.StatusStrip1, "StatusStrip1")
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.StatusStrip1.SizingGrip = False
@@ -90,14 +90,14 @@ Partial Class LivePreview
         Me.GeckoToolStripMenuItem.Name = "GeckoToolStripMenuItem"
         resources.ApplyResources(Me.GeckoToolStripMenuItem, "GeckoToolStripMenuItem")
         '
-        'RefreshBUtton
+        'RefreshButton
         '
-        Me.RefreshBUtton.BackColor = System.Drawing.Color.Transparent
-        Me.RefreshBUtton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.RefreshBUtton.Image = My.Resources.reload_16
-        Me.RefreshBUtton.Name = "RefreshBUtton"
-        Me.RefreshBUtton.ShowDropDownArrow = False
-        resources.ApplyResources(Me.RefreshBUtton, "RefreshBUtton")
+        Me.RefreshButton.BackColor = System.Drawing.Color.Transparent
+        Me.RefreshButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.RefreshButton.Image = My.Resources.reload_16
+        Me.RefreshButton.Name = "RefreshButton"
+        Me.RefreshButton.ShowDropDownArrow = False
+        resources.ApplyResources(Me.RefreshButton, "RefreshButton")
         '
         'LivePreview
         '
@@ -117,7 +117,7 @@ Partial Class LivePreview
 
     Friend WithEvents PreviewBrowser As System.Windows.Forms.WebBrowser
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents RefreshBUtton As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents RefreshButton As System.Windows.Forms.ToolStripDropDownButton
     Friend WithEvents SiteTitleLabel As AdvancedLib.UI.AdvancedToolStripStatusLabel
     Friend WithEvents Updater As System.Windows.Forms.Timer
     Friend WithEvents ActiveEngineStatusLabel As System.Windows.Forms.ToolStripStatusLabel

@@ -95,11 +95,11 @@ Partial Public Class LivePreview
     Public Property ModifyDate() As DateTime
     Private DocumentName As String = ""
     Public Property IsShown() As Boolean
-    Private Sub UpdateView(Optional ByVal param As Boolean = True)
+    Private Sub UpdateView(Optional ByVal textModified As Boolean = True)
         ' Any engine other than Trident takes the Gecko path.
-        If ActiveEngine = EngineLoad.Engine.Trident Then TridentUpdateView(param) Else GeckoUpdateView(param)
+        If ActiveEngine = EngineLoad.Engine.Trident Then TridentUpdateView(textModified) Else GeckoUpdateView(textModified)
     End Sub
-    Private Sub ToolStripDropDownButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshBUtton.Click
+    Private Sub RefreshButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
         UpdateView()
     End Sub
     Private Sub Updater_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Updater.Tick
