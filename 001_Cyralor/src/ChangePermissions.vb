@@ -9,45 +9,45 @@ Public Class ChangePermissions
     Private IgnoreChanges As Boolean = True
 
     Private Sub OwnerReadCheckbox_CheckedChanged() Handles OwnerReadCheckbox.CheckedChanged
-        RefreshVales()
+        RefreshValues()
     End Sub
 
     Private Sub OwnerWriteCheckbox_CheckedChanged() Handles OwnerWriteCheckbox.CheckedChanged
-        RefreshVales()
+        RefreshValues()
     End Sub
 
     Private Sub OwnerExecuteCheckbox_CheckedChanged() Handles OwnerExecuteCheckbox.CheckedChanged
-        RefreshVales()
+        RefreshValues()
     End Sub
 
     Private Sub GroupReadCheckbox_CheckedChanged() Handles GroupReadCheckbox.CheckedChanged
-        RefreshVales()
+        RefreshValues()
     End Sub
 
     Private Sub GroupWriteCheckbox_CheckedChanged() Handles GroupWriteCheckbox.CheckedChanged
-        RefreshVales()
+        RefreshValues()
     End Sub
 
     Private Sub GroupExecuteCheckbox_CheckedChanged() Handles GroupExecuteCheckbox.CheckedChanged
-        RefreshVales()
+        RefreshValues()
     End Sub
 
     Private Sub PublicReadCheckbox_CheckedChanged() Handles PublicReadCheckbox.CheckedChanged
-        RefreshVales()
+        RefreshValues()
     End Sub
 
     Private Sub PublicWriteCheckbox_CheckedChanged() Handles PublicWriteCheckbox.CheckedChanged
-        RefreshVales()
+        RefreshValues()
     End Sub
 
     Private Sub PublicExecuteCheckbox_CheckedChanged() Handles PublicExecuteCheckbox.CheckedChanged
-        RefreshVales()
+        RefreshValues()
     End Sub
 
     ''' <summary>
     ''' Rebuilds the numeric text from the nine checkboxes.
     ''' </summary>
-    Private Sub RefreshVales()
+    Private Sub RefreshValues()
 
         If IgnoreChanges Then Exit Sub
         IgnoreChanges = True
