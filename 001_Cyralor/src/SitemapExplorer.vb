@@ -27,18 +27,18 @@ Public Class SitemapExplorer
     ''' leading zero, so month 3 becomes 03.
     ''' </summary>
     Private Sub WriteListToXml()
-        Dim changefreq As String = ""
-        changefreq = My.Computer.Clock.LocalTime.Year & "-"
+        Dim lastmod As String = ""
+        lastmod = My.Computer.Clock.LocalTime.Year & "-"
         If My.Computer.Clock.LocalTime.Month.ToString.Length = 1 Then
             ' Appending the Integer 0 adds the character "0".
-            changefreq &= 0
+            lastmod &= 0
         End If
-        changefreq &= My.Computer.Clock.LocalTime.Month & "-"
+        lastmod &= My.Computer.Clock.LocalTime.Month & "-"
         If My.Computer.Clock.LocalTime.Day.ToString.Length = 1 Then
-            changefreq &= 0
+            lastmod &= 0
         End If
 
-        changefreq &= My.Computer.Clock.LocalTime.Day & "T" & My.Computer.Clock.LocalTime.Hour & ":" & My.Computer.Clock.LocalTime.Minute & ":" & My.Computer.Clock.LocalTime.Second & "+00:00"
+        lastmod &= My.Computer.Clock.LocalTime.Day & "T" & My.Computer.Clock.LocalTime.Hour & ":" & My.Computer.Clock.LocalTime.Minute & ":" & My.Computer.Clock.LocalTime.Second & "+00:00"
         Dim Xml As String = ""
         Xml = "<?xml version=""1.0"" encoding=""UTF-8""?> "
         Xml &= vbNewLine & "<urlset xmlns=""http://www.sitemaps.org/schemas/sitemap/0.9"" xmlns:xsi=""http://www.w3.org/2001/XMLSchema-instance"" xsi:schemaLocation=""http://www.sitemaps.org/schemas/sitemap/0.9 http://www.sitemaps.org/schemas/sitemap/0.9/sitemap.xsd"">"
@@ -50,7 +50,7 @@ Public Class SitemapExplorer
             ' The address is taken from the HTML source: its entities are decoded, then it is escaped
             ' for XML.
             Xml &= vbNewLine & "<loc>" & System.Security.SecurityElement.Escape(WebUtility.HtmlDecode(fullpfad)) & "</loc>"
-            Xml &= vbNewLine & "<lastmod>" & changefreq & "</lastmod>"
+            Xml &= vbNewLine & "<lastmod>" & lastmod & "</lastmod>"
             Xml &= vbNewLine & "<changefreq>always</changefreq>"
             Xml &= vbNewLine & "</url>"
         Next
@@ -182,7 +182,7 @@ Public Class SitemapExplorer
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateButton.Click
+    Private Sub CreateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateButton.Click
         ' A crawl that is still running keeps its address and list.
         If BackgroundWorker1.IsBusy Then Exit Sub
         If UrlTextBox.Text.StartsWith("www.") Then
@@ -232,7 +232,7 @@ Public Class SitemapExplorer
 
     End Sub
 
-    Private Sub TextBox5_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub PathTextBox_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim sfd As New SaveFileDialog
         sfd.Filter = "XML-Datei|*.xml"
         If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then

@@ -397,7 +397,7 @@ Public Class FtpAndWebTests
         s.UrlTextBox.Text = LocalServers.Site.Replace("http://www.", "")
         s.RadioButton2.Checked = True
         s.PathTextBox.Text = target
-        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        Call_(s, "CreateButton_Click", s.CreateButton, EventArgs.Empty)
         TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy AndAlso File.Exists(target))
         Dim pages As String() = {"/about.html", "/contact.html", "/docs/guide.html", "/docs/intro.html", "/faq.html", "/index.html", "/list.php?a=1&b=2"}.Select(Function(p) LocalServers.Site & p).OrderBy(Function(p) p).ToArray()
         Assert.Equal(pages, Locs(target))
@@ -406,20 +406,20 @@ Public Class FtpAndWebTests
         s.SitemapNameTextBox.Text = "sitemap.xml"
         s.UsernameTextBox.Text = LocalServers.User
         s.PasswordTextBox.Text = LocalServers.Password
-        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        Call_(s, "CreateButton_Click", s.CreateButton, EventArgs.Empty)
         TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy AndAlso File.Exists(Path.Combine(servers.Root, "sitemap.xml")))
         Assert.Equal(Locs(target), Locs(Path.Combine(servers.Root, "sitemap.xml")))
         ' Create clicked again while the crawl runs leaves that crawl alone.
         s.RadioButton2.Checked = True
         File.Delete(target)
-        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
-        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        Call_(s, "CreateButton_Click", s.CreateButton, EventArgs.Empty)
+        Call_(s, "CreateButton_Click", s.CreateButton, EventArgs.Empty)
         TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy AndAlso File.Exists(target))
         Assert.Equal(pages, Locs(target))
         ' The hourly rebuild crawls the site again and finds a page linked since the last one.
         Dim contact As String = Path.Combine(servers.Pages, "contact.html"), page As String = File.ReadAllText(contact)
         s.CheckBox1.Checked = True
-        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        Call_(s, "CreateButton_Click", s.CreateButton, EventArgs.Empty)
         Call_(s, "Timer1_Tick", s.Timer1, EventArgs.Empty)
         TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy)
         File.WriteAllText(contact, page & "<a href=""news.html"">News</a>")
@@ -432,7 +432,7 @@ Public Class FtpAndWebTests
         ' A start page that cannot be read leaves the last sitemap as it was.
         Dim last As String = File.ReadAllText(target)
         s.UrlTextBox.Text = LocalServers.Site & "/missing/"
-        Call_(s, "Button1_Click", s.CreateButton, EventArgs.Empty)
+        Call_(s, "CreateButton_Click", s.CreateButton, EventArgs.Empty)
         TestHost.WaitFor(Function() Not s.BackgroundWorker1.IsBusy)
         Assert.Equal(last, File.ReadAllText(target))
         s.Close()
