@@ -53,10 +53,10 @@ Partial Class SitemapExplorer
         Me.SitemapNameLabel = New AdvancedLib.UI.AdvancedLabel()
         Me.UsernameLabel = New AdvancedLib.UI.AdvancedLabel()
         Me.ServerLabel = New AdvancedLib.UI.AdvancedLabel()
-        Me.SaveFTPDataCheckBox = New AdvancedLib.UI.AdvancedLabel()
-        Me.AutoCreateCheckBox = New AdvancedLib.UI.AdvancedLabel()
-        Me.CreateSaveCheckBox = New AdvancedLib.UI.AdvancedLabel()
-        Me.AutoCreateUploadCheckBox = New AdvancedLib.UI.AdvancedLabel()
+        Me.SaveFTPDataLabel = New AdvancedLib.UI.AdvancedLabel()
+        Me.AutoCreateLabel = New AdvancedLib.UI.AdvancedLabel()
+        Me.CreateSaveLabel = New AdvancedLib.UI.AdvancedLabel()
+        Me.CreateUploadLabel = New AdvancedLib.UI.AdvancedLabel()
         Me.UrlLabel = New AdvancedLib.UI.AdvancedLabel()
         Me.Label7 = New AdvancedLib.UI.AdvancedLabel()
         Me.Panel5.SuspendLayout()
@@ -261,29 +261,29 @@ Partial Class SitemapExplorer
         Me.ServerLabel.BackColor = System.Drawing.Color.Transparent
         Me.ServerLabel.Name = "ServerLabel"
         '
-        'SaveFTPDataCheckBox
+        'SaveFTPDataLabel
         '
-        resources.ApplyResources(Me.SaveFTPDataCheckBox, "SaveFTPDataCheckBox")
-        Me.SaveFTPDataCheckBox.BackColor = System.Drawing.Color.Transparent
-        Me.SaveFTPDataCheckBox.Name = "SaveFTPDataCheckBox"
+        resources.ApplyResources(Me.SaveFTPDataLabel, "SaveFTPDataLabel")
+        Me.SaveFTPDataLabel.BackColor = System.Drawing.Color.Transparent
+        Me.SaveFTPDataLabel.Name = "SaveFTPDataLabel"
         '
-        'AutoCreateCheckBox
+        'AutoCreateLabel
         '
-        resources.ApplyResources(Me.AutoCreateCheckBox, "AutoCreateCheckBox")
-        Me.AutoCreateCheckBox.BackColor = System.Drawing.Color.Transparent
-        Me.AutoCreateCheckBox.Name = "AutoCreateCheckBox"
+        resources.ApplyResources(Me.AutoCreateLabel, "AutoCreateLabel")
+        Me.AutoCreateLabel.BackColor = System.Drawing.Color.Transparent
+        Me.AutoCreateLabel.Name = "AutoCreateLabel"
         '
-        'CreateSaveCheckBox
+        'CreateSaveLabel
         '
-        resources.ApplyResources(Me.CreateSaveCheckBox, "CreateSaveCheckBox")
-        Me.CreateSaveCheckBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(233, Byte), Integer), CType(CType(233, Byte), Integer), CType(CType(233, Byte), Integer))
-        Me.CreateSaveCheckBox.Name = "CreateSaveCheckBox"
+        resources.ApplyResources(Me.CreateSaveLabel, "CreateSaveLabel")
+        Me.CreateSaveLabel.BackColor = System.Drawing.Color.FromArgb(CType(CType(233, Byte), Integer), CType(CType(233, Byte), Integer), CType(CType(233, Byte), Integer))
+        Me.CreateSaveLabel.Name = "CreateSaveLabel"
         '
-        'AutoCreateUploadCheckBox
+        'CreateUploadLabel
         '
-        resources.ApplyResources(Me.AutoCreateUploadCheckBox, "AutoCreateUploadCheckBox")
-        Me.AutoCreateUploadCheckBox.BackColor = System.Drawing.Color.FromArgb(CType(CType(234, Byte), Integer), CType(CType(234, Byte), Integer), CType(CType(234, Byte), Integer))
-        Me.AutoCreateUploadCheckBox.Name = "AutoCreateUploadCheckBox"
+        resources.ApplyResources(Me.CreateUploadLabel, "CreateUploadLabel")
+        Me.CreateUploadLabel.BackColor = System.Drawing.Color.FromArgb(CType(CType(234, Byte), Integer), CType(CType(234, Byte), Integer), CType(CType(234, Byte), Integer))
+        Me.CreateUploadLabel.Name = "CreateUploadLabel"
         '
         'UrlLabel
         '
@@ -303,10 +303,10 @@ Partial Class SitemapExplorer
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(105, Byte), Integer), CType(CType(148, Byte), Integer), CType(CType(207, Byte), Integer))
         Me.Controls.Add(Me.Panel5)
-        Me.Controls.Add(Me.SaveFTPDataCheckBox)
-        Me.Controls.Add(Me.AutoCreateCheckBox)
-        Me.Controls.Add(Me.CreateSaveCheckBox)
-        Me.Controls.Add(Me.AutoCreateUploadCheckBox)
+        Me.Controls.Add(Me.SaveFTPDataLabel)
+        Me.Controls.Add(Me.AutoCreateLabel)
+        Me.Controls.Add(Me.CreateSaveLabel)
+        Me.Controls.Add(Me.CreateUploadLabel)
         Me.Controls.Add(Me.UrlLabel)
         Me.Controls.Add(Me.ProgressBar1)
         Me.Controls.Add(Me.RadioButton1)
@@ -351,12 +351,12 @@ Partial Class SitemapExplorer
     Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
     Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents AutoCreateUploadCheckBox As AdvancedLib.UI.AdvancedLabel
-    Friend WithEvents CreateSaveCheckBox As AdvancedLib.UI.AdvancedLabel
+    Friend WithEvents CreateUploadLabel As AdvancedLib.UI.AdvancedLabel
+    Friend WithEvents CreateSaveLabel As AdvancedLib.UI.AdvancedLabel
     Friend WithEvents FTPInformationLabel As AdvancedLib.UI.AdvancedLabel
     Friend WithEvents SavingDetailsLabel As AdvancedLib.UI.AdvancedLabel
-    Friend WithEvents AutoCreateCheckBox As AdvancedLib.UI.AdvancedLabel
-    Friend WithEvents SaveFTPDataCheckBox As AdvancedLib.UI.AdvancedLabel
+    Friend WithEvents AutoCreateLabel As AdvancedLib.UI.AdvancedLabel
+    Friend WithEvents SaveFTPDataLabel As AdvancedLib.UI.AdvancedLabel
     Friend WithEvents UrlLabel As AdvancedLib.UI.AdvancedLabel
     Friend WithEvents SitemapNameLabel As AdvancedLib.UI.AdvancedLabel
     Friend WithEvents UsernameLabel As AdvancedLib.UI.AdvancedLabel

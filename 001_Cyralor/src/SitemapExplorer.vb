@@ -240,23 +240,23 @@ Public Class SitemapExplorer
         End If
     End Sub
 
-    Private Sub AdvancedLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoCreateUploadCheckBox.Click
+    Private Sub CreateUploadLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateUploadLabel.Click
         RadioButton1.Focus()
     End Sub
 
-    Private Sub AdvancedLabel2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateSaveCheckBox.Click
+    Private Sub CreateSaveLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateSaveLabel.Click
         RadioButton2.Focus()
     End Sub
 
     ''' <summary>
     ''' The label works as the check box caption and toggles it.
     ''' </summary>
-    Private Sub AdvancedLabel5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoCreateCheckBox.Click
+    Private Sub AutoCreateLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoCreateLabel.Click
         CheckBox1.Focus()
         CheckBox1.Checked = Not CheckBox1.Checked
     End Sub
 
-    Private Sub AdvancedLabel6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveFTPDataCheckBox.Click
+    Private Sub SaveFTPDataLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveFTPDataLabel.Click
         CheckBox2.Focus()
         CheckBox2.Checked = Not CheckBox2.Checked
     End Sub
