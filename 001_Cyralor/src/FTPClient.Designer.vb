@@ -55,13 +55,13 @@ Partial Class FTPClient
         Me.ColumnHeader10 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader9 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.LocalContextmenu = New System.Windows.Forms.ContextMenu()
-        Me.LocalMakeDirectoyMenuitem = New System.Windows.Forms.MenuItem()
+        Me.LocalMakeDirectoryMenuitem = New System.Windows.Forms.MenuItem()
         Me.MenuItem1 = New System.Windows.Forms.MenuItem()
         Me.LocalUploadMenuitem = New System.Windows.Forms.MenuItem()
         Me.LocalRenameMenuitem = New System.Windows.Forms.MenuItem()
         Me.LocalDeleteMenuitem = New System.Windows.Forms.MenuItem()
         Me.ServerContextmenu = New System.Windows.Forms.ContextMenu()
-        Me.ServerMakeDirectoyMenuitem = New System.Windows.Forms.MenuItem()
+        Me.ServerMakeDirectoryMenuitem = New System.Windows.Forms.MenuItem()
         Me.MenuItem8 = New System.Windows.Forms.MenuItem()
         Me.DownloadFileMenuItem = New System.Windows.Forms.MenuItem()
         Me.ServerEditMenuitem = New System.Windows.Forms.MenuItem()
@@ -312,12 +312,12 @@ Partial Class FTPClient
         '
         'LocalContextmenu
         '
-        Me.LocalContextmenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.LocalMakeDirectoyMenuitem, Me.MenuItem1, Me.LocalUploadMenuitem, Me.LocalRenameMenuitem, Me.LocalDeleteMenuitem})
+        Me.LocalContextmenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.LocalMakeDirectoryMenuitem, Me.MenuItem1, Me.LocalUploadMenuitem, Me.LocalRenameMenuitem, Me.LocalDeleteMenuitem})
         '
-        'LocalMakeDirectoyMenuitem
+        'LocalMakeDirectoryMenuitem
         '
-        Me.LocalMakeDirectoyMenuitem.Index = 0
-        resources.ApplyResources(Me.LocalMakeDirectoyMenuitem, "LocalMakeDirectoyMenuitem")
+        Me.LocalMakeDirectoryMenuitem.Index = 0
+        resources.ApplyResources(Me.LocalMakeDirectoryMenuitem, "LocalMakeDirectoryMenuitem")
         '
         'MenuItem1
         '
@@ -341,12 +341,12 @@ Partial Class FTPClient
         '
         'ServerContextmenu
         '
-        Me.ServerContextmenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ServerMakeDirectoyMenuitem, Me.MenuItem8, Me.DownloadFileMenuItem, Me.ServerEditMenuitem, Me.ServerRenameMenuitem, Me.ServerChangePermissionsMenuitem, Me.ServerDeleteMenuitem})
+        Me.ServerContextmenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ServerMakeDirectoryMenuitem, Me.MenuItem8, Me.DownloadFileMenuItem, Me.ServerEditMenuitem, Me.ServerRenameMenuitem, Me.ServerChangePermissionsMenuitem, Me.ServerDeleteMenuitem})
         '
-        'ServerMakeDirectoyMenuitem
+        'ServerMakeDirectoryMenuitem
         '
-        Me.ServerMakeDirectoyMenuitem.Index = 0
-        resources.ApplyResources(Me.ServerMakeDirectoyMenuitem, "ServerMakeDirectoyMenuitem")
+        Me.ServerMakeDirectoryMenuitem.Index = 0
+        resources.ApplyResources(Me.ServerMakeDirectoryMenuitem, "ServerMakeDirectoryMenuitem")
         '
         'MenuItem8
         '
@@ -523,9 +523,9 @@ End Sub
     Friend WithEvents LocalContextmenu As System.Windows.Forms.ContextMenu
     Friend WithEvents LocalUploadMenuitem As System.Windows.Forms.MenuItem
     Friend WithEvents LocalRenameMenuitem As System.Windows.Forms.MenuItem
-    Friend WithEvents LocalMakeDirectoyMenuitem As System.Windows.Forms.MenuItem
+    Friend WithEvents LocalMakeDirectoryMenuitem As System.Windows.Forms.MenuItem
     Friend WithEvents ServerContextmenu As System.Windows.Forms.ContextMenu
-    Friend WithEvents ServerMakeDirectoyMenuitem As System.Windows.Forms.MenuItem
+    Friend WithEvents ServerMakeDirectoryMenuitem As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
     Friend WithEvents ServerEditMenuitem As System.Windows.Forms.MenuItem
     Friend WithEvents ServerDeleteMenuitem As System.Windows.Forms.MenuItem

@@ -173,19 +173,19 @@ Public Class FTPClient
             End If
 
             If file.IsFile Then
-                Dim FileExtention As String
+                Dim FileExtension As String
                 Dim dotpos As Integer = file.Name.LastIndexOf(".")
                 If dotpos = -1 Then
                     ' A name without a dot uses the whole name as the icon key. For example,
                     ' "Makefile" gets the key "Makefile".
                     dotpos = 0
                 End If
-                FileExtention = file.Name.Substring(dotpos)
-                If Not FileIconsImageList.Images.ContainsKey(FileExtention) Then
-                    FileIconsImageList.Images.Add(FileExtention, Shell32.GetFileIcon(FileExtention, False))
+                FileExtension = file.Name.Substring(dotpos)
+                If Not FileIconsImageList.Images.ContainsKey(FileExtension) Then
+                    FileIconsImageList.Images.Add(FileExtension, Shell32.GetFileIcon(FileExtension, False))
                 End If
 
-                item.ImageKey = FileExtention
+                item.ImageKey = FileExtension
             Else
                 ' "dp-directory" is shared with the local pane. Whichever pane adds it first
                 ' decides the folder icon for both.
@@ -272,9 +272,9 @@ Public Class FTPClient
     'Drag+Drop
     Private Sub ServerListview_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ServerListview.DragDrop
         ' "FileDrop" data may arrive as a single string or as a string array.
-        Dim FormatsAvailible As String() = e.Data.GetFormats(True)
+        Dim FormatsAvailable As String() = e.Data.GetFormats(True)
         '
-        If FormatsAvailible.Contains("FileDrop") Then
+        If FormatsAvailable.Contains("FileDrop") Then
             Dim objfiles() As String = New String(0) {}
             '
             If TypeOf e.Data.GetData("FileDrop") Is String Then
@@ -318,9 +318,9 @@ Public Class FTPClient
         End If
     End Sub
 
-    Public Sub UploadFile(ByVal Contence() As Byte, ByVal ServerPath As String, ByVal Name As String, Optional ByVal BinaryMode As Boolean = False)
+    Public Sub UploadFile(ByVal Content() As Byte, ByVal ServerPath As String, ByVal Name As String, Optional ByVal BinaryMode As Boolean = False)
         ' Queues the upload. Nothing is sent on this thread.
-        AddUpload(ServerPath, Name, Contence, BinaryMode)
+        AddUpload(ServerPath, Name, Content, BinaryMode)
     End Sub
     'Upload Queue
     Public Sub AddUpload(ByVal ServerPath As String, ByVal Name As String, ByVal Buffer() As Byte, Optional ByVal BinaryMode As Boolean = False)
@@ -328,7 +328,7 @@ Public Class FTPClient
 
         cmd.CommandType = NetworkCommandType.Upload
         cmd.LocalName = Name
-        cmd.Contence = Buffer
+        cmd.Content = Buffer
         cmd.BinaryMode = BinaryMode
         cmd.ServerPath = ServerPath
 
@@ -405,7 +405,7 @@ Public Class FTPClient
                 waitForDownloadUpload = True
 
                 If cmd.CommandType = NetworkCommandType.Upload Then
-                    Client.AsyncUploadFile(cmd.LocalName, cmd.Contence, AddressOf FinishNetworkCommand, cmd.BinaryMode)
+                    Client.AsyncUploadFile(cmd.LocalName, cmd.Content, AddressOf FinishNetworkCommand, cmd.BinaryMode)
                 ElseIf cmd.CommandType = NetworkCommandType.Download Then
                     Client.AsyncDownloadFile(cmd.ServerName, Sub(file As Byte())
                                                                   ' The file is written on the UI thread. A failed
@@ -526,9 +526,9 @@ Public Class FTPClient
     End Sub
 
     Private Sub LocalListview_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles LocalListview.DragDrop
-        Dim FormatsAvailible As String() = e.Data.GetFormats(True)
+        Dim FormatsAvailable As String() = e.Data.GetFormats(True)
         '
-        If FormatsAvailible.Contains("FileName") Then
+        If FormatsAvailable.Contains("FileName") Then
             Dim file As String = CType(e.Data.GetData("FileName"), String)
             ' Only the last "/" segment is used as the local name. An existing local file is never
             ' overwritten.
@@ -835,7 +835,7 @@ Public Class FTPClient
         End If
     End Sub
     'LocalMakeDirectory
-    Private Sub LocalMakeDirectoyMenuitem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LocalMakeDirectoyMenuitem.Click
+    Private Sub LocalMakeDirectoryMenuitem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LocalMakeDirectoryMenuitem.Click
         Dim DirectoryName As String = AdvancedLib.UI.AdvancedInputBox.Show(My.Resources.FTPClient_LocalMakeDirectoyMenuitem_Text, My.Resources.FTPClient_LocalMakeDirectoyMenuitem_Caption, Icon, "")
         ' An empty name combines to the current folder, which exists, so nothing is created.
         If System.IO.Directory.Exists(System.IO.Path.Combine(LocalPathTextBox.Text, DirectoryName)) = False Then
@@ -956,7 +956,7 @@ Public Class FTPClient
         Next
     End Sub
     'ServerMakeDir
-    Private Sub ServerMakeDirectoyMenuitem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServerMakeDirectoyMenuitem.Click
+    Private Sub ServerMakeDirectoryMenuitem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServerMakeDirectoryMenuitem.Click
         Dim DirectoryName As String = AdvancedLib.UI.AdvancedInputBox.Show(My.Resources.FTPClient_LocalMakeDirectoyMenuitem_Text, My.Resources.FTPClient_LocalMakeDirectoyMenuitem_Caption, Icon, "")
         Client.MakeDirectory(DirectoryName)
         RefreshOnlineFiles()

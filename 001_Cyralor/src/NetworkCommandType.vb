@@ -15,6 +15,6 @@ Public Class NetworkCommand
     Public LocalPath As String
     Public ServerName As String
     Public ServerPath As String
-    Public Contence As Byte()
+    Public Content As Byte()
     Public BinaryMode As Boolean
 End Class

@@ -257,7 +257,7 @@ Public Class FtpAndWebTests
         Put("old.txt", "x")
         Dim c As FTPClient = Client()
         Reply = "made"
-        c.ServerMakeDirectoyMenuitem.PerformClick()
+        c.ServerMakeDirectoryMenuitem.PerformClick()
         Assert.True(Directory.Exists(Path.Combine(servers.Root, "made")))
         [Select](c.ServerListview, "old.txt")
         Reply = "new.txt"
@@ -309,7 +309,7 @@ Public Class FtpAndWebTests
         Assert.Equal("note", doc.Editor.Text)
         doc.Close()
         Reply = "made"
-        c.LocalMakeDirectoyMenuitem.PerformClick()
+        c.LocalMakeDirectoryMenuitem.PerformClick()
         Assert.True(Directory.Exists(Path.Combine(local, "made")))
         [Select](c.LocalListview, "made")
         Reply = "renamed"
