@@ -259,9 +259,9 @@ Public Class FTPClient
 
                         ' Path.Combine on Windows joins with "\". For example, "/www" and "a.txt"
                         ' give "/www\a.txt", which is turned into "/www/a.txt".
-                        Dim configForm As New DocumentDockableForm(DockPanel, FileName, My.Computer.FileSystem.GetFileInfo(FileName).Extension, Buffer, True, IO.Path.Combine(Client.PrintWorkingDirectory(), FileName).Replace("\", "/"), "")
+                        Dim documentForm As New DocumentDockableForm(DockPanel, FileName, My.Computer.FileSystem.GetFileInfo(FileName).Extension, Buffer, True, IO.Path.Combine(Client.PrintWorkingDirectory(), FileName).Replace("\", "/"), "")
 
-                        configForm.Show()
+                        documentForm.Show()
                     Next
                     EventsTextbox.Text &= vbNewLine & My.Resources.FTPClient_FileOpened
                 End If
@@ -412,8 +412,7 @@ Public Class FTPClient
                                                                   ' download or a target rejected by GetLocalTargetPath
                                                                   ' is skipped without an error.
                                                                   Me.Invoke(Sub()
-                                                                                Dim cmd2 As NetworkCommand = cmd
-                                                                                Dim targetPath As String = GetLocalTargetPath(cmd2.LocalPath, cmd2.LocalName)
+                                                                                Dim targetPath As String = GetLocalTargetPath(cmd.LocalPath, cmd.LocalName)
                                                                                 If targetPath IsNot Nothing AndAlso file IsNot Nothing Then
                                                                                     System.IO.File.WriteAllBytes(targetPath, file)
                                                                                 End If
@@ -608,18 +607,18 @@ Public Class FTPClient
         Client.ChangeWorkingDirectory(ServerPathTextBox.Text)
         PrintEvent(My.Resources.FTPClient_LoggedIn & vbCrLf, Color.Green)
 
-        Dim connectthread As New Thread(Sub()
+        Dim refreshthread As New Thread(Sub()
                                             RefreshOnlineFiles()
                                             RefreshOnlineFiles()
                                         End Sub)
-        connectthread.Start()
+        refreshthread.Start()
     End Sub
     'Local
     'Enter button
     Private Sub LocalPathTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LocalPathTextBox.KeyDown
         If e.KeyCode = Keys.Enter Then
-            Dim connectthread As New Thread(Sub() RefreshLocalFiles(LocalPathTextBox.Text))
-            connectthread.Start()
+            Dim refreshthread As New Thread(Sub() RefreshLocalFiles(LocalPathTextBox.Text))
+            refreshthread.Start()
         End If
     End Sub
 
@@ -805,8 +804,8 @@ Public Class FTPClient
             ' typed has none, so the file open below joins the name with Path.Combine.
             LocalPathTextBox.Text &= "\"
         Else
-            Dim configForm As New DocumentDockableForm(MainFrm.DockPanel)
-            configForm.OpenFile(System.IO.Path.Combine(LocalPathTextBox.Text, LocalListview.SelectedItems(0).Text))
+            Dim documentForm As New DocumentDockableForm(MainFrm.DockPanel)
+            documentForm.OpenFile(System.IO.Path.Combine(LocalPathTextBox.Text, LocalListview.SelectedItems(0).Text))
         End If
     End Sub
 
@@ -917,9 +916,9 @@ Public Class FTPClient
 
                         Dim Buffer As String = System.Text.Encoding.UTF8.GetString(Client.DownloadFile(FileName))
 
-                        Dim configForm As New DocumentDockableForm(DockPanel, FileName, My.Computer.FileSystem.GetFileInfo(FileName).Extension, Buffer, True, IO.Path.Combine(Client.PrintWorkingDirectory(), FileName).Replace("\", "/"), "")
+                        Dim documentForm As New DocumentDockableForm(DockPanel, FileName, My.Computer.FileSystem.GetFileInfo(FileName).Extension, Buffer, True, IO.Path.Combine(Client.PrintWorkingDirectory(), FileName).Replace("\", "/"), "")
 
-                        configForm.Show()
+                        documentForm.Show()
                         EventsTextbox.Text &= vbNewLine & My.Resources.FTPClient_FileOpened
                     End If
                 End If
@@ -1056,8 +1055,8 @@ Public Class FTPClient
                 ' The directory change runs synchronously, while the listing runs on a separate
                 ' thread.
                 Client.ChangeWorkingDirectory(ServerPathTextBox.Text)
-                Dim connectthread As New Thread(Sub() RefreshOnlineFiles())
-                connectthread.Start()
+                Dim refreshthread As New Thread(Sub() RefreshOnlineFiles())
+                refreshthread.Start()
             Catch ex As Exception
             End Try
         End If
