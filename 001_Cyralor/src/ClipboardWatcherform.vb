@@ -26,7 +26,6 @@ Public Class ClipboardWatcherform
 			If format = "Shell IDList Array" Then
 				format = "FileDrop"
 			End If
-			Dim f() As String = My.Computer.Clipboard.GetDataObject.GetFormats
 			Dim m As Object = My.Computer.Clipboard.GetData(format)
 			Dim info As String = ""
 			Dim title As String = ""
@@ -47,11 +46,9 @@ Public Class ClipboardWatcherform
 						title = My.Computer.Clipboard.GetText
 						i.Text = My.Computer.Clipboard.GetText
 					ElseIf format = "Embed Source" Or format.ToLower.Contains("bitmap") Or format.ToLower.Contains("image") Then
-						Dim erg As Boolean = False
 						Try
 							Dim image As Bitmap
 							image = CType(My.Computer.Clipboard.GetImage, Bitmap)
-							erg = True
 							' number is the image key, so each image gets its own key: the first
 							' is 0, the next 1.
 							ImageList1.Images.Add(number, image)

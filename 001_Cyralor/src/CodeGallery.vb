@@ -69,20 +69,17 @@ Public Class CodeGallery
         cmd1.Connection = cn
         cmd2.Connection = cn
 
-        Dim olecon As OleDbConnection
-
         cn.Open()
-        olecon = cn
 
         ' IDs are stored as text and are passed as strings in the commands below. Description,
         ' content and title are memo fields, as they may be longer than 50 characters.
         Dim oleCmd As New OleDbCommand("CREATE TABLE Items(ID nvarchar(50), Description longtext, Content longtext, Lexer nvarchar(50), Category nvarchar(50), Title longtext)", cn)
 
-        Dim UpdateData As Integer = oleCmd.ExecuteNonQuery()
+        oleCmd.ExecuteNonQuery()
         ' With ID as the primary key, inserting an ID that already exists throws.
         Dim oleCmd2 As New OleDbCommand("ALTER TABLE Items ADD PRIMARY KEY (ID)", cn)
 
-        Dim UpdateData2 As Integer = oleCmd2.ExecuteNonQuery()
+        oleCmd2.ExecuteNonQuery()
         cn.Close()
     End Sub
 
@@ -106,11 +103,7 @@ Public Class CodeGallery
         cmd1.Connection = cn
         cmd2.Connection = cn
 
-        Dim olecon As OleDbConnection
-
-        Dim da As OleDbDataAdapter
         cn.Open()
-        olecon = cn
 
 
         Dim tmp As New DataTable
@@ -167,7 +160,7 @@ Public Class CodeGallery
             cmd1.Parameters.AddWithValue("@Title", If(item.Title, ""))
             cmd1.Parameters.AddWithValue("@ID", CStr(publicdt.Rows(tmpindex)(0)))
 
-            Dim UpdateData As Integer = cmd1.ExecuteNonQuery()
+            cmd1.ExecuteNonQuery()
             cn.Close()
 
             MessageBox.Show(My.Resources.CodeGallery_SaveButton_Success_Text, My.Resources.CodeGallery_RemoveEntryMenuItem_Success_Caption, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -190,7 +183,6 @@ Public Class CodeGallery
             End If
 
 
-            Dim NewEntryCreated As Boolean = False
             Try
                 Dim cn As OleDbConnection = New OleDbConnection()
                 Dim cmd1 As OleDbCommand = New OleDbCommand()
@@ -205,10 +197,7 @@ Public Class CodeGallery
                 cmd1.Connection = cn
                 cmd2.Connection = cn
 
-                Dim olecon As OleDbConnection
-
                 cn.Open()
-                olecon = cn
 
 
                 Dim tmp As New DataTable
@@ -225,9 +214,8 @@ Public Class CodeGallery
                 cmd1.Parameters.AddWithValue("@Category", If(ni.Category, ""))
                 cmd1.Parameters.AddWithValue("@Title", If(ni.Title, ""))
 
-                Dim UpdateData As Integer = cmd1.ExecuteNonQuery()
+                cmd1.ExecuteNonQuery()
                 cn.Close()
-                NewEntryCreated = True
                 RefreshEntries()
             Catch ex As OleDbException
                 MessageBox.Show(My.Resources.MainFrm_ThereWasAnError_Text, My.Resources.MainFrm_ThereWasAnError_Caption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -273,7 +261,7 @@ Public Class CodeGallery
             cmd1.Parameters.AddWithValue("@Title", If(AdvancedLib.UI.AdvancedInputBox.Show(My.Resources.CodeGallery_RenameMenuItem_Ask_Text, My.Resources.CodeGallery_RenameMenuItem_Ask_Caption, Me.Icon, ""), ""))
             cmd1.Parameters.AddWithValue("@ID", CStr(tmpindex))
 
-            Dim UpdateData As Integer = cmd1.ExecuteNonQuery()
+            cmd1.ExecuteNonQuery()
             cn.Close()
 
             MessageBox.Show(My.Resources.CodeGallery_SaveButton_Success_Text, My.Resources.CodeGallery_RemoveEntryMenuItem_Success_Caption, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -284,7 +272,6 @@ Public Class CodeGallery
 
     Private Sub DeleteButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteButton.Click
         If MessageBox.Show(My.Resources.CodeGallery_RemoveEntryMenuItem_Ask_Text, My.Resources.CodeGallery_RemoveEntryMenuItem_Ask_Caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            Dim DatabaseFileDeleted As Boolean = False
             Try
                 Dim cn As OleDbConnection = New OleDbConnection()
                 Dim cmd1 As OleDbCommand = New OleDbCommand()
@@ -307,11 +294,10 @@ Public Class CodeGallery
                 ' a non-numeric ID throws before anything is deleted.
                 cmd1.CommandText = "delete from Items where ID = '" & CStr(CInt(EntriesListView.SelectedItems(0).Tag)) & "'"
 
-                Dim UpdateData As Integer = cmd1.ExecuteNonQuery()
+                cmd1.ExecuteNonQuery()
                 cn.Close()
                 RefreshEntries()
 
-                DatabaseFileDeleted = True
                 MessageBox.Show(My.Resources.CodeGallery_RemoveEntryMenuItem_Success_Text, My.Resources.CodeGallery_RemoveEntryMenuItem_Success_Caption, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
             End Try

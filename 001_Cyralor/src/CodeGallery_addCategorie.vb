@@ -23,7 +23,7 @@ Public Class CodeGallery_addCategorie
             ' Appends to a "|"-terminated list, e.g. "A|" becomes "A|B|".
             commandA.Parameters.AddWithValue("@Kategorie", aktsprachen & TextBox1.Text & "|")
             commandA.Parameters.AddWithValue("@ID", ID)
-            Dim anzahlA As Integer = commandA.ExecuteNonQuery()
+            commandA.ExecuteNonQuery()
             connectionA.Close()
             success = True
         Catch ex As Exception
