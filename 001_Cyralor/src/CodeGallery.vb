@@ -57,17 +57,8 @@ Public Class CodeGallery
 
     Private Sub CreateDatabase()
         Dim cn As OleDbConnection = New OleDbConnection()
-        Dim cmd1 As OleDbCommand = New OleDbCommand()
-        Dim cmd2 As OleDbCommand = New OleDbCommand()
-        Dim ds As DataSet = New DataSet()
-        Dim dt As New DataTable
-        Dim bs As New BindingSource
-
-        dt.Clear()
 
         cn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + DataBasePath + ";"
-        cmd1.Connection = cn
-        cmd2.Connection = cn
 
         cn.Open()
 
@@ -91,23 +82,15 @@ Public Class CodeGallery
     Public Sub RefreshEntries()
         EntriesListView.Items.Clear()
         Dim cn As OleDbConnection = New OleDbConnection()
-        Dim cmd1 As OleDbCommand = New OleDbCommand()
-        Dim cmd2 As OleDbCommand = New OleDbCommand()
-        Dim ds As DataSet = New DataSet()
         Dim dt As New DataTable
-        Dim bs As New BindingSource
 
         dt.Clear()
 
         cn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + DataBasePath + ";"
-        cmd1.Connection = cn
-        cmd2.Connection = cn
 
         cn.Open()
 
 
-        Dim tmp As New DataTable
-        ds.Tables.Add(tmp)
         Dim ad As New OleDbDataAdapter("select * from Items", cn)
         ad.Fill(dt)
         publicdt = dt
@@ -141,7 +124,6 @@ Public Class CodeGallery
 
             Dim cn As OleDbConnection = New OleDbConnection()
             Dim cmd1 As OleDbCommand = New OleDbCommand()
-            Dim cmd2 As OleDbCommand = New OleDbCommand()
 
             cn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + DataBasePath + ";"
             cmd1.Connection = cn
@@ -186,22 +168,16 @@ Public Class CodeGallery
             Try
                 Dim cn As OleDbConnection = New OleDbConnection()
                 Dim cmd1 As OleDbCommand = New OleDbCommand()
-                Dim cmd2 As OleDbCommand = New OleDbCommand()
-                Dim ds As DataSet = New DataSet()
                 Dim dt As New DataTable
-                Dim bs As New BindingSource
 
                 dt.Clear()
 
                 cn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + DataBasePath + ";"
                 cmd1.Connection = cn
-                cmd2.Connection = cn
 
                 cn.Open()
 
 
-                Dim tmp As New DataTable
-                ds.Tables.Add(tmp)
                 Dim ad As New OleDbDataAdapter("select * from Items", cn)
                 ad.Fill(dt)
 
@@ -240,7 +216,6 @@ Public Class CodeGallery
         Try
             Dim cn As OleDbConnection = New OleDbConnection()
             Dim cmd1 As OleDbCommand = New OleDbCommand()
-            Dim cmd2 As OleDbCommand = New OleDbCommand()
 
             cn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + DataBasePath + ";"
             cmd1.Connection = cn
@@ -275,7 +250,6 @@ Public Class CodeGallery
             Try
                 Dim cn As OleDbConnection = New OleDbConnection()
                 Dim cmd1 As OleDbCommand = New OleDbCommand()
-                Dim bs As New BindingSource
 
                 cn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + DataBasePath + ";"
                 cmd1.Connection = cn

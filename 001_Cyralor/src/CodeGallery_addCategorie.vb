@@ -8,7 +8,6 @@ Public Class CodeGallery_addCategorie
         Try
             Dim connectionA As New OleDb.OleDbConnection
             Dim commandA As New OleDb.OleDbCommand
-            Dim bindingSourceA As New BindingSource
             connectionA.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + CodeGallery.DataBasePath + ";"
             commandA.Connection = connectionA
             connectionA.Open()
@@ -32,7 +31,6 @@ Public Class CodeGallery_addCategorie
             If TryCast(ex, OleDb.OleDbException)?.Errors(0).SQLState = "3163" Then
                 Dim connectionB As New OleDb.OleDbConnection
                 Dim commandB As New OleDb.OleDbCommand
-                Dim bindingSourceB As New BindingSource
                 connectionB.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" + CodeGallery.DataBasePath + ";"
                 commandB.Connection = connectionB
                 connectionB.Open()
