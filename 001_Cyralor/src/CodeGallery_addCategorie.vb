@@ -2,7 +2,7 @@ Imports OleDb = OleDbSqlite
 Public Class CodeGallery_addCategorie
     Dim sprache As String = ""
     Dim ID As String = ""
-    Dim aktsprachen As String = ""
+    Dim aktkategorien As String = ""
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim success As Boolean = False
         Try
@@ -14,13 +14,13 @@ Public Class CodeGallery_addCategorie
             ' The language's stored categories, to which the new one is appended.
             commandA.CommandText = "select Kategorie from Rubriken2 where ID = ?"
             commandA.Parameters.AddWithValue("@ID", ID)
-            aktsprachen = commandA.ExecuteScalar()
+            aktkategorien = commandA.ExecuteScalar()
             commandA.Parameters.Clear()
             ' OLE DB parameters are positional, so the AddWithValue order must match the ? order.
             commandA.CommandText = "Update Rubriken2 SET Sprache = ?, Kategorie = ? where ID = ?"
             commandA.Parameters.AddWithValue("@Sprache", sprache)
             ' Appends to a "|"-terminated list, e.g. "A|" becomes "A|B|".
-            commandA.Parameters.AddWithValue("@Kategorie", aktsprachen & TextBox1.Text & "|")
+            commandA.Parameters.AddWithValue("@Kategorie", aktkategorien & TextBox1.Text & "|")
             commandA.Parameters.AddWithValue("@ID", ID)
             commandA.ExecuteNonQuery()
             connectionA.Close()
@@ -35,7 +35,7 @@ Public Class CodeGallery_addCategorie
                 commandB.Connection = connectionB
                 connectionB.Open()
                 ' Width example: "A|" + "|" + "B" gives varchar(4).
-                commandB.CommandText = "ALTER TABLE Rubriken2 ALTER COLUMN Kategorie varchar(" & (aktsprachen + "|" + TextBox1.Text).Length & ")"
+                commandB.CommandText = "ALTER TABLE Rubriken2 ALTER COLUMN Kategorie varchar(" & (aktkategorien + "|" + TextBox1.Text).Length & ")"
                 commandB.ExecuteNonQuery()
                 connectionB.Close()
             End If
