@@ -973,11 +973,11 @@ Public Class FTPClient
             ' Subitem 4 is the rights column filled from IOElement.Rigths.
             Dim win As New ChangePermissions(Item.SubItems(4).Text)
             If win.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim Rigths As String = win.NumericValueTextbox.Text.Trim
+                Dim Rights As String = win.NumericValueTextbox.Text.Trim
                 ' Input must be three characters accepted by ValidateString against "01234567",
                 ' such as "644". Anything else is dropped without a message.
-                If Rigths.Length = 3 AndAlso MainFrm.ValidateString(Rigths, "01234567") Then
-                    If Client.ChangePermission(Item.Text, Rigths) Then RefreshOnlineFiles()
+                If Rights.Length = 3 AndAlso MainFrm.ValidateString(Rights, "01234567") Then
+                    If Client.ChangePermission(Item.Text, Rights) Then RefreshOnlineFiles()
                 End If
             End If
         Next
