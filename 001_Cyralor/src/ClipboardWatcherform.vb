@@ -26,7 +26,6 @@ Public Class ClipboardWatcherform
 			If format = "Shell IDList Array" Then
 				format = "FileDrop"
 			End If
-			Dim f() As String = My.Computer.Clipboard.GetDataObject.GetFormats
 			Dim m As Object = My.Computer.Clipboard.GetData(format)
 			Dim info As String = ""
 			Dim title As String = ""
@@ -47,11 +46,9 @@ Public Class ClipboardWatcherform
 						title = My.Computer.Clipboard.GetText
 						i.Text = My.Computer.Clipboard.GetText
 					ElseIf format = "Embed Source" Or format.ToLower.Contains("bitmap") Or format.ToLower.Contains("image") Then
-						Dim erg As Boolean = False
 						Try
 							Dim image As Bitmap
 							image = CType(My.Computer.Clipboard.GetImage, Bitmap)
-							erg = True
 							' number is the image key, so each image gets its own key: the first
 							' is 0, the next 1.
 							ImageList1.Images.Add(number, image)
@@ -97,7 +94,7 @@ Public Class ClipboardWatcherform
 
 	End Sub
 
-	Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItemsListView.DoubleClick
+	Private Sub ItemsListView_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ItemsListView.DoubleClick
 		ignorier_change = True
 		Dim index As Integer = ItemsListView.SelectedIndices.Item(0)
 		Dim format As String = clipboard_formats.Item(index)
@@ -109,11 +106,11 @@ Public Class ClipboardWatcherform
 		ignorier_change = False
 	End Sub
 
-	Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearButton.Click
+	Private Sub ClearButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ClearButton.Click
 		My.Computer.Clipboard.Clear()
 	End Sub
 
-	Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteButton.Click
+	Private Sub DeleteButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteButton.Click
 		Do While ItemsListView.SelectedIndices.Count > 0
 			Dim index As Integer = ItemsListView.SelectedIndices.Item(0)
 			clipboard.RemoveAt(index)

@@ -173,19 +173,19 @@ Public Class FTPClient
             End If
 
             If file.IsFile Then
-                Dim FileExtention As String
+                Dim FileExtension As String
                 Dim dotpos As Integer = file.Name.LastIndexOf(".")
                 If dotpos = -1 Then
                     ' A name without a dot uses the whole name as the icon key. For example,
                     ' "Makefile" gets the key "Makefile".
                     dotpos = 0
                 End If
-                FileExtention = file.Name.Substring(dotpos)
-                If Not FileIconsImageList.Images.ContainsKey(FileExtention) Then
-                    FileIconsImageList.Images.Add(FileExtention, Shell32.GetFileIcon(FileExtention, False))
+                FileExtension = file.Name.Substring(dotpos)
+                If Not FileIconsImageList.Images.ContainsKey(FileExtension) Then
+                    FileIconsImageList.Images.Add(FileExtension, Shell32.GetFileIcon(FileExtension, False))
                 End If
 
-                item.ImageKey = FileExtention
+                item.ImageKey = FileExtension
             Else
                 ' "dp-directory" is shared with the local pane. Whichever pane adds it first
                 ' decides the folder icon for both.
@@ -259,9 +259,9 @@ Public Class FTPClient
 
                         ' Path.Combine on Windows joins with "\". For example, "/www" and "a.txt"
                         ' give "/www\a.txt", which is turned into "/www/a.txt".
-                        Dim configForm As New DocumentDockableForm(DockPanel, FileName, My.Computer.FileSystem.GetFileInfo(FileName).Extension, Buffer, True, IO.Path.Combine(Client.PrintWorkingDirectory(), FileName).Replace("\", "/"), "")
+                        Dim documentForm As New DocumentDockableForm(DockPanel, FileName, My.Computer.FileSystem.GetFileInfo(FileName).Extension, Buffer, True, IO.Path.Combine(Client.PrintWorkingDirectory(), FileName).Replace("\", "/"), "")
 
-                        configForm.Show()
+                        documentForm.Show()
                     Next
                     EventsTextbox.Text &= vbNewLine & My.Resources.FTPClient_FileOpened
                 End If
@@ -272,9 +272,9 @@ Public Class FTPClient
     'Drag+Drop
     Private Sub ServerListview_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ServerListview.DragDrop
         ' "FileDrop" data may arrive as a single string or as a string array.
-        Dim FormatsAvailible As String() = e.Data.GetFormats(True)
+        Dim FormatsAvailable As String() = e.Data.GetFormats(True)
         '
-        If FormatsAvailible.Contains("FileDrop") Then
+        If FormatsAvailable.Contains("FileDrop") Then
             Dim objfiles() As String = New String(0) {}
             '
             If TypeOf e.Data.GetData("FileDrop") Is String Then
@@ -318,9 +318,9 @@ Public Class FTPClient
         End If
     End Sub
 
-    Public Sub UploadFile(ByVal Contence() As Byte, ByVal ServerPath As String, ByVal Name As String, Optional ByVal BinaryMode As Boolean = False)
+    Public Sub UploadFile(ByVal Content() As Byte, ByVal ServerPath As String, ByVal Name As String, Optional ByVal BinaryMode As Boolean = False)
         ' Queues the upload. Nothing is sent on this thread.
-        AddUpload(ServerPath, Name, Contence, BinaryMode)
+        AddUpload(ServerPath, Name, Content, BinaryMode)
     End Sub
     'Upload Queue
     Public Sub AddUpload(ByVal ServerPath As String, ByVal Name As String, ByVal Buffer() As Byte, Optional ByVal BinaryMode As Boolean = False)
@@ -328,7 +328,7 @@ Public Class FTPClient
 
         cmd.CommandType = NetworkCommandType.Upload
         cmd.LocalName = Name
-        cmd.Contence = Buffer
+        cmd.Content = Buffer
         cmd.BinaryMode = BinaryMode
         cmd.ServerPath = ServerPath
 
@@ -405,15 +405,14 @@ Public Class FTPClient
                 waitForDownloadUpload = True
 
                 If cmd.CommandType = NetworkCommandType.Upload Then
-                    Client.AsyncUploadFile(cmd.LocalName, cmd.Contence, AddressOf FinishNetworkCommand, cmd.BinaryMode)
+                    Client.AsyncUploadFile(cmd.LocalName, cmd.Content, AddressOf FinishNetworkCommand, cmd.BinaryMode)
                 ElseIf cmd.CommandType = NetworkCommandType.Download Then
                     Client.AsyncDownloadFile(cmd.ServerName, Sub(file As Byte())
                                                                   ' The file is written on the UI thread. A failed
                                                                   ' download or a target rejected by GetLocalTargetPath
                                                                   ' is skipped without an error.
                                                                   Me.Invoke(Sub()
-                                                                                Dim cmd2 As NetworkCommand = cmd
-                                                                                Dim targetPath As String = GetLocalTargetPath(cmd2.LocalPath, cmd2.LocalName)
+                                                                                Dim targetPath As String = GetLocalTargetPath(cmd.LocalPath, cmd.LocalName)
                                                                                 If targetPath IsNot Nothing AndAlso file IsNot Nothing Then
                                                                                     System.IO.File.WriteAllBytes(targetPath, file)
                                                                                 End If
@@ -526,9 +525,9 @@ Public Class FTPClient
     End Sub
 
     Private Sub LocalListview_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles LocalListview.DragDrop
-        Dim FormatsAvailible As String() = e.Data.GetFormats(True)
+        Dim FormatsAvailable As String() = e.Data.GetFormats(True)
         '
-        If FormatsAvailible.Contains("FileName") Then
+        If FormatsAvailable.Contains("FileName") Then
             Dim file As String = CType(e.Data.GetData("FileName"), String)
             ' Only the last "/" segment is used as the local name. An existing local file is never
             ' overwritten.
@@ -608,18 +607,18 @@ Public Class FTPClient
         Client.ChangeWorkingDirectory(ServerPathTextBox.Text)
         PrintEvent(My.Resources.FTPClient_LoggedIn & vbCrLf, Color.Green)
 
-        Dim connectthread As New Thread(Sub()
+        Dim refreshthread As New Thread(Sub()
                                             RefreshOnlineFiles()
                                             RefreshOnlineFiles()
                                         End Sub)
-        connectthread.Start()
+        refreshthread.Start()
     End Sub
     'Local
     'Enter button
     Private Sub LocalPathTextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LocalPathTextBox.KeyDown
         If e.KeyCode = Keys.Enter Then
-            Dim connectthread As New Thread(Sub() RefreshLocalFiles(LocalPathTextBox.Text))
-            connectthread.Start()
+            Dim refreshthread As New Thread(Sub() RefreshLocalFiles(LocalPathTextBox.Text))
+            refreshthread.Start()
         End If
     End Sub
 
@@ -805,8 +804,8 @@ Public Class FTPClient
             ' typed has none, so the file open below joins the name with Path.Combine.
             LocalPathTextBox.Text &= "\"
         Else
-            Dim configForm As New DocumentDockableForm(MainFrm.DockPanel)
-            configForm.OpenFile(System.IO.Path.Combine(LocalPathTextBox.Text, LocalListview.SelectedItems(0).Text))
+            Dim documentForm As New DocumentDockableForm(MainFrm.DockPanel)
+            documentForm.OpenFile(System.IO.Path.Combine(LocalPathTextBox.Text, LocalListview.SelectedItems(0).Text))
         End If
     End Sub
 
@@ -835,7 +834,7 @@ Public Class FTPClient
         End If
     End Sub
     'LocalMakeDirectory
-    Private Sub LocalMakeDirectoyMenuitem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LocalMakeDirectoyMenuitem.Click
+    Private Sub LocalMakeDirectoryMenuitem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LocalMakeDirectoryMenuitem.Click
         Dim DirectoryName As String = AdvancedLib.UI.AdvancedInputBox.Show(My.Resources.FTPClient_LocalMakeDirectoyMenuitem_Text, My.Resources.FTPClient_LocalMakeDirectoyMenuitem_Caption, Icon, "")
         ' An empty name combines to the current folder, which exists, so nothing is created.
         If System.IO.Directory.Exists(System.IO.Path.Combine(LocalPathTextBox.Text, DirectoryName)) = False Then
@@ -917,9 +916,9 @@ Public Class FTPClient
 
                         Dim Buffer As String = System.Text.Encoding.UTF8.GetString(Client.DownloadFile(FileName))
 
-                        Dim configForm As New DocumentDockableForm(DockPanel, FileName, My.Computer.FileSystem.GetFileInfo(FileName).Extension, Buffer, True, IO.Path.Combine(Client.PrintWorkingDirectory(), FileName).Replace("\", "/"), "")
+                        Dim documentForm As New DocumentDockableForm(DockPanel, FileName, My.Computer.FileSystem.GetFileInfo(FileName).Extension, Buffer, True, IO.Path.Combine(Client.PrintWorkingDirectory(), FileName).Replace("\", "/"), "")
 
-                        configForm.Show()
+                        documentForm.Show()
                         EventsTextbox.Text &= vbNewLine & My.Resources.FTPClient_FileOpened
                     End If
                 End If
@@ -956,7 +955,7 @@ Public Class FTPClient
         Next
     End Sub
     'ServerMakeDir
-    Private Sub ServerMakeDirectoyMenuitem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServerMakeDirectoyMenuitem.Click
+    Private Sub ServerMakeDirectoryMenuitem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServerMakeDirectoryMenuitem.Click
         Dim DirectoryName As String = AdvancedLib.UI.AdvancedInputBox.Show(My.Resources.FTPClient_LocalMakeDirectoyMenuitem_Text, My.Resources.FTPClient_LocalMakeDirectoyMenuitem_Caption, Icon, "")
         Client.MakeDirectory(DirectoryName)
         RefreshOnlineFiles()
@@ -974,11 +973,11 @@ Public Class FTPClient
             ' Subitem 4 is the rights column filled from IOElement.Rigths.
             Dim win As New ChangePermissions(Item.SubItems(4).Text)
             If win.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim Rigths As String = win.NumericValueTextbox.Text.Trim
+                Dim Rights As String = win.NumericValueTextbox.Text.Trim
                 ' Input must be three characters accepted by ValidateString against "01234567",
                 ' such as "644". Anything else is dropped without a message.
-                If Rigths.Length = 3 AndAlso MainFrm.ValidateString(Rigths, "01234567") Then
-                    If Client.ChangePermission(Item.Text, Rigths) Then RefreshOnlineFiles()
+                If Rights.Length = 3 AndAlso MainFrm.ValidateString(Rights, "01234567") Then
+                    If Client.ChangePermission(Item.Text, Rights) Then RefreshOnlineFiles()
                 End If
             End If
         Next
@@ -1020,7 +1019,7 @@ Public Class FTPClient
         Next
     End Sub
 
-    Private Sub UploadQueueListView_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NetworkCommandsQueueListView.MouseClick
+    Private Sub NetworkCommandsQueueListView_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NetworkCommandsQueueListView.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Right AndAlso NetworkCommandsQueueListView.SelectedItems.Count > 0 Then
             UploadQueueContextMenu.Show(NetworkCommandsQueueListView, e.Location)
         End If
@@ -1056,8 +1055,8 @@ Public Class FTPClient
                 ' The directory change runs synchronously, while the listing runs on a separate
                 ' thread.
                 Client.ChangeWorkingDirectory(ServerPathTextBox.Text)
-                Dim connectthread As New Thread(Sub() RefreshOnlineFiles())
-                connectthread.Start()
+                Dim refreshthread As New Thread(Sub() RefreshOnlineFiles())
+                refreshthread.Start()
             Catch ex As Exception
             End Try
         End If

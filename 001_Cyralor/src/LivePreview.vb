@@ -36,7 +36,7 @@ Partial Public Class LivePreview
     Public UseFirebug As Boolean = False
 #End Region
 #Region "Functions"
-    Private Sub WebBrowser1_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles PreviewBrowser.DocumentCompleted
+    Private Sub PreviewBrowser_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles PreviewBrowser.DocumentCompleted
         ' Once a page is shown, further navigation inside the preview is blocked.
         PreviewBrowser.AllowNavigation = False
         SiteTitleLabel.Text = My.Resources.LivePreview_SiteTitle
@@ -95,14 +95,14 @@ Partial Public Class LivePreview
     Public Property ModifyDate() As DateTime
     Private DocumentName As String = ""
     Public Property IsShown() As Boolean
-    Private Sub UpdateView(Optional ByVal param As Boolean = True)
+    Private Sub UpdateView(Optional ByVal textModified As Boolean = True)
         ' Any engine other than Trident takes the Gecko path.
-        If ActiveEngine = EngineLoad.Engine.Trident Then TridentUpdateView(param) Else GeckoUpdateView(param)
+        If ActiveEngine = EngineLoad.Engine.Trident Then TridentUpdateView(textModified) Else GeckoUpdateView(textModified)
     End Sub
-    Private Sub ToolStripDropDownButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshBUtton.Click
+    Private Sub RefreshButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
         UpdateView()
     End Sub
-    Private Sub Update_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Updater.Tick
+    Private Sub Updater_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Updater.Tick
         If Me.Visible AndAlso Me.IsShown Then
             ' False renders only when the editor has flagged a change; refresh and load pass True
             ' to force it.
