@@ -196,7 +196,7 @@ Public Class FTPClient
             End If
 
             item.SubItems.Add(file.LastEdit)
-            item.SubItems.Add(file.Rigths)
+            item.SubItems.Add(file.Rights)
             item.Tag = file
             item.Name = file.Name
             ServerFilesList.Add(item)
@@ -971,7 +971,7 @@ Public Class FTPClient
     'Permissions
     Private Sub ServerChangePermissionsMenuitem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ServerChangePermissionsMenuitem.Click
         For Each Item As ListViewItem In ServerListview.SelectedItems
-            ' Subitem 4 is the rights column filled from IOElement.Rigths.
+            ' Subitem 4 is the rights column filled from IOElement.Rights.
             Dim win As New ChangePermissions(Item.SubItems(4).Text)
             If win.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Dim Rigths As String = win.NumericValueTextbox.Text.Trim

@@ -383,8 +383,8 @@ Public Class FTP
                 End If
 
                 ' The three digits are joined as text and read back as a number; for example
-                ' "-rw-r--r--" gives 6, 4 and 4, so Rigths = 644.
-                newIO.Rigths = CInt(totalind.ToString & Userind.ToString & othersind.ToString)
+                ' "-rw-r--r--" gives 6, 4 and 4, so Rights = 644.
+                newIO.Rights = CInt(totalind.ToString & Userind.ToString & othersind.ToString)
 
 
                 ' Get unused stuff

@@ -7,7 +7,7 @@ Public Class IOElement
     Public Property LastEdit As String
     Public Property Path As String
     Public Property Size As Integer
-    Public Property Rigths As Integer
+    Public Property Rights As Integer
     Public Property Owner As String
     Public Property Group As String
     Public Property IsFile As Boolean

@@ -336,7 +336,7 @@ Public Class FtpAndWebTests
         Assert.True(ftp.ChangePermission("b.bin", "600"))
         ftp.EnterPassiveMode()
         Dim listed As AdvancedLib.IOElement = ftp.ListFiles().Single()
-        Assert.Equal({"b.bin", "600", "5"}, {listed.Name, listed.Rigths.ToString(), listed.Size.ToString()})
+        Assert.Equal({"b.bin", "600", "5"}, {listed.Name, listed.Rights.ToString(), listed.Size.ToString()})
         Assert.Equal(New Byte() {1, 2, 3, 0, 255}, ftp.DownloadFile("b.bin"))
         Assert.Null(ftp.DownloadFile("missing.bin"))
         Assert.True(ftp.DeleteFile("b.bin"))
