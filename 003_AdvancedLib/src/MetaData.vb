@@ -8,8 +8,8 @@ Public Class MetaData
     Public Property Keywords As String
     Public Property Creator As String
     Public Property Producer As String
-    Public Property CreationData As Date
-    Public Property ModData As Date
+    Public Property CreationDate As Date
+    Public Property ModDate As Date
     Public Property Trapped As String
 
     ''' <summary>
@@ -52,18 +52,18 @@ Public Class MetaData
         Producer = _producer
     End Sub
 
-    Public Sub New(_title As String, _author As String, _subject As String, _keywords As String, _creator As String, _producer As String, _creationData As Date)
+    Public Sub New(_title As String, _author As String, _subject As String, _keywords As String, _creator As String, _producer As String, _creationDate As Date)
         Me.New(_title, _author, _subject, _keywords, _creator, _producer)
-        CreationData = _creationData
+        CreationDate = _creationDate
     End Sub
 
-    Public Sub New(_title As String, _author As String, _subject As String, _keywords As String, _creator As String, _producer As String, _creationData As Date, _moddate As Date)
-        Me.New(_title, _author, _subject, _keywords, _creator, _producer, _creationData)
-        ModData = _moddate
+    Public Sub New(_title As String, _author As String, _subject As String, _keywords As String, _creator As String, _producer As String, _creationDate As Date, _moddate As Date)
+        Me.New(_title, _author, _subject, _keywords, _creator, _producer, _creationDate)
+        ModDate = _moddate
     End Sub
 
-    Public Sub New(_title As String, _author As String, _subject As String, _keywords As String, _creator As String, _producer As String, _creationData As Date, _moddata As Date, _trapped As String)
-        Me.New(_title, _author, _subject, _keywords, _creator, _producer, _creationData, _moddata)
+    Public Sub New(_title As String, _author As String, _subject As String, _keywords As String, _creator As String, _producer As String, _creationDate As Date, _moddate As Date, _trapped As String)
+        Me.New(_title, _author, _subject, _keywords, _creator, _producer, _creationDate, _moddate)
         Trapped = _trapped
     End Sub
 End Class
