@@ -339,34 +339,34 @@ Public Class FTP
                 End If
 
                 ' Get rights
-                Dim totalind As Integer = 0
-                Dim Userind As Integer = 0
+                Dim ownerind As Integer = 0
+                Dim groupind As Integer = 0
                 Dim othersind As Integer = 0
 
                 If filetype(1) = "r" Then
-                    totalind += 4
+                    ownerind += 4
                 End If
 
                 If filetype(2) = "w" Then
-                    totalind += 2
+                    ownerind += 2
                 End If
 
                 If filetype(3) = "x" Then
-                    totalind += 1
+                    ownerind += 1
                 End If
 
 
-                ' USER
+                ' Group
                 If filetype(4) = "r" Then
-                    Userind += 4
+                    groupind += 4
                 End If
 
                 If filetype(5) = "w" Then
-                    Userind += 2
+                    groupind += 2
                 End If
 
                 If filetype(6) = "x" Then
-                    Userind += 1
+                    groupind += 1
                 End If
 
                 ' Others
@@ -384,11 +384,11 @@ Public Class FTP
 
                 ' The three digits are joined as text and read back as a number; for example
                 ' "-rw-r--r--" gives 6, 4 and 4, so Rights = 644.
-                newIO.Rights = CInt(totalind.ToString & Userind.ToString & othersind.ToString)
+                newIO.Rights = CInt(ownerind.ToString & groupind.ToString & othersind.ToString)
 
 
                 ' Get unused stuff
-                Dim bug = TempString.Substring(0, TempString.IndexOf(" "))
+                Dim linkCount = TempString.Substring(0, TempString.IndexOf(" "))
                 TempString = TempString.Remove(0, TempString.IndexOf(" ")).Trim
 
                 ' Get owner
