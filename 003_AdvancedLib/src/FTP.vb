@@ -309,7 +309,7 @@ Public Class FTP
         Dim Answer As String = SendCommandReadAnswer("LIST" & vbNewLine)
 
         ' The whole listing is read from the passive socket until the server closes it.
-        Dim AnswerReadByte As String = ReadAnswer(PassiveSocket)
+        Dim Listing As String = ReadAnswer(PassiveSocket)
 
         Dim TempString As String
         Dim returnedList As New List(Of IOElement)()
@@ -318,7 +318,7 @@ Public Class FTP
         ' Split is given vbNewLine, which converts to its first character, so lines are split
         ' at the carriage return only and each later part starts with a line feed; the Trim on
         ' filetype removes it before the permission characters are indexed.
-        For Each s As String In AnswerReadByte.Trim.Split(vbNewLine)
+        For Each s As String In Listing.Trim.Split(vbNewLine)
 
             ' The Try is inside the loop, so a line that does not parse, such as a summary line,
             ' is skipped and the entries after it are still returned.
@@ -530,7 +530,7 @@ Public Class FTP
     ''' <summary>
     ''' Downloading file is finished
     ''' </summary>
-    Event AsyncDownloadDownloadFinished()
+    Event AsyncDownloadFinished()
 
     ''' <summary>
     ''' Download file in background thread
@@ -722,11 +722,11 @@ Public Class FTP
     ''' </summary>
     ''' <param name="Name">Filename to upload</param>
     ''' <param name="Buffer">Bytes of the file</param>
-    ''' <param name="AsyncUploadFileFinishedDeleagte">The delegate function called when the upload is complete</param>
+    ''' <param name="CallBack">The delegate function called when the upload is complete</param>
     ''' <param name="BinaryMode">Is this file a binary file?</param>
     Public Sub AsyncUploadFile(ByVal Name As String,
                                ByVal Buffer As Byte(),
-                               ByVal AsyncUploadFileFinishedDeleagte As AsyncUploadFileFinishedDelegate,
+                               ByVal CallBack As AsyncUploadFileFinishedDelegate,
                                Optional ByVal BinaryMode As Boolean = False)
 
         Dim AsyncThread As New Thread(Sub()
@@ -740,7 +740,7 @@ Public Class FTP
                                           ' it once the upload is done.
                                           AsyncThreads.Remove(AsyncThread)
 
-                                          AsyncUploadFileFinishedDeleagte()
+                                          CallBack()
 
                                       End Sub)
 
