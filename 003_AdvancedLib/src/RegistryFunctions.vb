@@ -8,20 +8,20 @@ Public Class RegistryFunctions
     ''' </summary>
     Public Shared Function AddToExplorerContextMenu(ByVal [extension] As String, ByVal text As String, ByVal command As String) As Boolean
         Try
-            Dim [structure] As RegistryKey = Registry.CurrentUser
-            Dim structure2 As RegistryKey = [structure].CreateSubKey("Software\Classes\*\shell\")
+            Dim currentUser As RegistryKey = Registry.CurrentUser
+            Dim allFilesShell As RegistryKey = currentUser.CreateSubKey("Software\Classes\*\shell\")
             ' The key name is fixed, so repeated calls overwrite one shared entry.
-            Dim shell As RegistryKey = structure2.CreateSubKey("cyralor", RegistryKeyPermissionCheck.ReadWriteSubTree)
+            Dim shell As RegistryKey = allFilesShell.CreateSubKey("cyralor", RegistryKeyPermissionCheck.ReadWriteSubTree)
             ' The empty value name sets the default value, which Explorer shows as the menu text.
             shell.SetValue("", text)
             shell.SetValue("Icon", Application.StartupPath & "\Cyralor.exe")
-            Dim structure3 As RegistryKey = shell.CreateSubKey("command", RegistryKeyPermissionCheck.ReadWriteSubTree)
+            Dim commandKey As RegistryKey = shell.CreateSubKey("command", RegistryKeyPermissionCheck.ReadWriteSubTree)
             ' Explorer runs this default value as the command line.
-            structure3.SetValue("", command)
-            structure3.Close()
+            commandKey.SetValue("", command)
+            commandKey.Close()
             shell.Close()
-            structure2.Close()
-            [structure].Close()
+            allFilesShell.Close()
+            currentUser.Close()
             Return True
         Catch ex As Exception
             Return False
@@ -34,11 +34,11 @@ Public Class RegistryFunctions
     ''' </summary>
     Public Shared Function RemoveFromExplorerContextMenu(ByVal [extension] As String, ByVal text As String) As Boolean
         Try
-            Dim [structure] As RegistryKey = Registry.CurrentUser
-            Dim structure2 As RegistryKey = [structure].OpenSubKey("Software\Classes\*\shell\", True)
-            structure2.DeleteSubKeyTree("cyralor")
-            structure2.Close()
-            [structure].Close()
+            Dim currentUser As RegistryKey = Registry.CurrentUser
+            Dim allFilesShell As RegistryKey = currentUser.OpenSubKey("Software\Classes\*\shell\", True)
+            allFilesShell.DeleteSubKeyTree("cyralor")
+            allFilesShell.Close()
+            currentUser.Close()
             Return True
         Catch ex As Exception
             Return False
