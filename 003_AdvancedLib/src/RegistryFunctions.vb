@@ -134,11 +134,6 @@ Public Class RegistryFunctions
 
             Dim Dateiendung, ContentType, NullFile As String
 
-            Dim RegistryDateiEndung As RegistryKey
-            Dim RegistryNullFile As RegistryKey
-
-
-            Dim RegistryProg, RegistryProgIcon, RegistryProgCommand As RegistryKey
             Dim Programm, Prog_Command, Prog_DefaultIcon As String
 
             Dateiendung = endung
