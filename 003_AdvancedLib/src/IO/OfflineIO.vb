@@ -15,7 +15,6 @@ Public Class OfflineIO
                 objfile.Status = AdvancedFile.StatusTypes.local
                 ' Stored as text in the current culture's date format.
                 objfile.LastAccess = File.GetLastAccessTime(filePath).ToString()
-                Dim realfile = New FileInfo(filePath)
                 returnlist.Add(objfile)
             Next
         Catch
@@ -33,7 +32,6 @@ Public Class OfflineIO
                 Dim objfile As AdvancedFile = New AdvancedFile(filePath, AdvancedFile.StatusTypes.local)
                 objfile.Status = AdvancedFile.StatusTypes.local
                 objfile.LastAccess = File.GetLastAccessTime(filePath).ToString()
-                Dim realfile = New FileInfo(filePath)
                 returnlist.Add(objfile)
             Next
         Catch
