@@ -38,11 +38,11 @@ Public Class OnlineIO
         requestDirs.Credentials = credential
         requestDirs.Method = WebRequestMethods.Ftp.ListDirectory
         Using response As System.Net.FtpWebResponse = DirectCast(requestDirs.GetResponse(), System.Net.FtpWebResponse)
-            Using reader = response.GetResponseStream()
-                Using reader2 = New StreamReader(reader)
-                    result = reader2.ReadToEnd()
+            Using responseStream = response.GetResponseStream()
+                Using reader = New StreamReader(responseStream)
+                    result = reader.ReadToEnd()
                 End Using
-                reader.Close()
+                responseStream.Close()
             End Using
             response.Close()
         End Using
@@ -301,7 +301,7 @@ Public Class OnlineIO
     ''' UseBinary defaults to False here, the opposite of FtpWebRequest's own default, so uploads go
     ''' in ASCII mode unless True is passed.
     ''' </summary>
-    Public Shared Function UploadFile(path As String, contence As Byte(), credential As NetworkCredential, Optional UseBinary As Boolean = False) As Boolean
+    Public Shared Function UploadFile(path As String, content As Byte(), credential As NetworkCredential, Optional UseBinary As Boolean = False) As Boolean
         Dim request As System.Net.FtpWebRequest = DirectCast(WebRequest.Create(path), System.Net.FtpWebRequest)
         request.Credentials = credential
         request.Method = WebRequestMethods.Ftp.UploadFile
@@ -314,7 +314,7 @@ Public Class OnlineIO
             ' The request stream must be closed before GetResponse so the upload completes and the
             ' server's reply can be read.
             Using RequestStream = request.GetRequestStream
-                RequestStream.Write(contence, 0, contence.Length)
+                RequestStream.Write(content, 0, content.Length)
             End Using
             Using response As System.Net.FtpWebResponse = DirectCast(request.GetResponse(), System.Net.FtpWebResponse)
                 response.Close()
