@@ -49,19 +49,19 @@ Friend Class AdvancedInputBoxInternal
         DefaultAnswer = dfaultanswer
         TextBox1.Text = DefaultAnswer
         Dim b As Integer = 0
-        Dim messageslt As New List(Of String)
+        Dim messageLines As New List(Of String)
         For a As Integer = 0 To message.Length - 1
             Dim siz As SizeF = CreateGraphics().MeasureString(message.Substring(b, a - b), New System.Drawing.Font("Segoe UI", 8.25!))
             If siz.Width > Width - 40 Then
-                messageslt.Add(message.Substring(b, a - b))
+                messageLines.Add(message.Substring(b, a - b))
                 b = a
             End If
 
         Next
         ' The rest after the last break (or a message that never exceeds the width) is the last line.
-        If b < message.Length Then messageslt.Add(message.Substring(b))
+        If b < message.Length Then messageLines.Add(message.Substring(b))
         message = ""
-        For Each s In messageslt
+        For Each s In messageLines
             message &= s & vbNewLine
         Next
         AdvancedLabel1.Text = message
