@@ -61,7 +61,6 @@ Public Class PDF
         ' If no startxref was found, the array still holds the keyword bytes and this conversion
         ' throws.
         Dim XrefOffset As Integer = CInt(Encoding.UTF8.GetString(XrefOffsetposition))
-        Dim XRefoffset2 As Integer = -1
         For a As Integer = XrefOffset To RawBytes.Length - 2
             ' Keeps only line feeds followed by an ASCII digit (48 to 57).
             If RawBytes(a) = 10 AndAlso (RawBytes(a + 1) >= 48 And RawBytes(a + 1) <= 57) Then linefeedarray.Add(a)
