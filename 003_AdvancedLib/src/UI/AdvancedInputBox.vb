@@ -42,11 +42,11 @@ Friend Class AdvancedInputBoxInternal
     ''' Wraps the message by measuring ever longer substrings in Segoe UI 8.25 and breaking once one
     ''' exceeds Width-40 pixels. Breaks fall at characters, not at words.
     ''' </summary>
-    Public Sub New(message As String, title_ As String, icon As System.Drawing.Icon, Optional dfaultanswer As String = "")
+    Public Sub New(message As String, title_ As String, icon As System.Drawing.Icon, Optional defaultanswer_ As String = "")
         InitializeComponent()
         Me.Icon = icon
         Title = title_
-        DefaultAnswer = dfaultanswer
+        DefaultAnswer = defaultanswer_
         TextBox1.Text = DefaultAnswer
         Dim b As Integer = 0
         Dim messageLines As New List(Of String)
