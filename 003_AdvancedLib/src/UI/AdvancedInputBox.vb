@@ -42,26 +42,26 @@ Friend Class AdvancedInputBoxInternal
     ''' Wraps the message by measuring ever longer substrings in Segoe UI 8.25 and breaking once one
     ''' exceeds Width-40 pixels. Breaks fall at characters, not at words.
     ''' </summary>
-    Public Sub New(message As String, title_ As String, icon As System.Drawing.Icon, Optional dfaultanswer As String = "")
+    Public Sub New(message As String, title_ As String, icon As System.Drawing.Icon, Optional defaultanswer_ As String = "")
         InitializeComponent()
         Me.Icon = icon
         Title = title_
-        DefaultAnswer = dfaultanswer
+        DefaultAnswer = defaultanswer_
         TextBox1.Text = DefaultAnswer
         Dim b As Integer = 0
-        Dim messageslt As New List(Of String)
+        Dim messageLines As New List(Of String)
         For a As Integer = 0 To message.Length - 1
             Dim siz As SizeF = CreateGraphics().MeasureString(message.Substring(b, a - b), New System.Drawing.Font("Segoe UI", 8.25!))
             If siz.Width > Width - 40 Then
-                messageslt.Add(message.Substring(b, a - b))
+                messageLines.Add(message.Substring(b, a - b))
                 b = a
             End If
 
         Next
         ' The rest after the last break (or a message that never exceeds the width) is the last line.
-        If b < message.Length Then messageslt.Add(message.Substring(b))
+        If b < message.Length Then messageLines.Add(message.Substring(b))
         message = ""
-        For Each s In messageslt
+        For Each s In messageLines
             message &= s & vbNewLine
         Next
         AdvancedLabel1.Text = message
