@@ -74,13 +74,11 @@ Public Class useInterface
     Public Shared InterfaceControl As New PluginUserControl
     ''' <summary> Used for calling subs from a plugin </summary>
     Public Shared Function CallSub(ByVal file As System.Reflection.Assembly, ByVal subname As String, ByVal klassenname As String) As Boolean
-        Dim myAssembly As System.Reflection.Assembly
-        myAssembly = file
         Dim myObject As Object
         ' klassenname must be the namespace-qualified type name, matched ignoring case; Nothing
         ' comes back if no such type exists. Exceptions from here are outside the Try and reach
         ' the caller. Each call makes a fresh instance, so no state is kept between calls.
-        myObject = myAssembly.CreateInstance(klassenname, True)
+        myObject = file.CreateInstance(klassenname, True)
         Try
             ' No arguments are passed, so only a public parameterless method can run; a missing,
             ' overloaded or throwing method ends in the Catch and gives False.
@@ -93,17 +91,13 @@ Public Class useInterface
     End Function
     ''' <summary> Used for calling functions from a plugin </summary>
     Public Shared Function CallFunction(ByVal file As System.Reflection.Assembly, ByVal subname As String, ByVal klassenname As String) As Object
-        Dim myAssembly As System.Reflection.Assembly
-        myAssembly = file
         Dim myObject As Object
-        myObject = myAssembly.CreateInstance(klassenname, True)
+        myObject = file.CreateInstance(klassenname, True)
         Try
             ' Nothing is returned both on failure and when the method itself gives Nothing, so
             ' callers cannot tell these apart.
             Dim args() As Object = Nothing
-            Dim output As Object
-            output = myObject.[GetType]().GetMethod(subname).Invoke(myObject, args)
-            Return output
+            Return myObject.[GetType]().GetMethod(subname).Invoke(myObject, args)
         Catch ex As Exception
             Return Nothing
         End Try
