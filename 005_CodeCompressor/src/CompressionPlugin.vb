@@ -66,7 +66,7 @@ Public Class CompressionPlugin
             Dim inDoubleQuotationmark As Boolean
             Dim inSingleLineComment As Boolean
             Dim inMultiLineComment As Boolean
-            Dim zeichen As Integer = 0
+            Dim pass As Integer = 0
             ' The whole scan runs twice, with all state flags reset before each pass; the second
             ' pass sees the text already shortened by the first.
             Do
@@ -201,20 +201,20 @@ Public Class CompressionPlugin
                             End If
                     End Select
                 Next
-                zeichen = zeichen + 1
-            Loop Until zeichen > 1
+                pass = pass + 1
+            Loop Until pass > 1
             PluginContainer.MainFrm.Editor.Text = s
         End If
     End Sub
 
     ''' <summary>
-    ''' The parameter named inSingleLineComment receives the OR of both comment flags. Outside
+    ''' The parameter inComment receives the OR of both comment flags. Outside
     ''' strings and comments, one space before and one after the character are removed, so "a = b"
     ''' becomes "a=b". Inside a comment, the character itself is removed.
     ''' </summary>
     Private Sub RemoveWhitespaceNextToSpecialChar(ByRef s As String, ByVal inSingleQuotationMark As Boolean, ByVal inDoubleQuotationmark As Boolean, _
-                                                  ByVal inSingleLineComment As Boolean, ByRef i As Integer)
-        If inSingleQuotationMark = False And inDoubleQuotationmark = False And inSingleLineComment = False Then
+                                                  ByVal inComment As Boolean, ByRef i As Integer)
+        If inSingleQuotationMark = False And inDoubleQuotationmark = False And inComment = False Then
 
             If i > 0 AndAlso s(i - 1) = " " Then
                 s = s.Remove(i - 1, 1)
@@ -226,7 +226,7 @@ Public Class CompressionPlugin
                 s = s.Remove(i + 1, 1)
             End If
 
-        ElseIf inSingleLineComment Then
+        ElseIf inComment Then
             s = s.Remove(i, 1)
             ' Steps back so the caller's next iteration sees the character that replaced the
             ' removed one.
