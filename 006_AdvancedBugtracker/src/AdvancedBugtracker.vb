@@ -47,7 +47,7 @@ Public Class AdvancedBugTracker
     ''' </summary>
     Sub ActivateExceptionHandling()
         AddHandler AppDomain.CurrentDomain.UnhandledException, AddressOf ExceptionHandled
-        AddHandler System.Windows.Forms.Application.ThreadException, AddressOf ThreadExcption
+        AddHandler System.Windows.Forms.Application.ThreadException, AddressOf ThreadException
     End Sub
 
     ''' <summary>
@@ -74,35 +74,35 @@ Public Class AdvancedBugTracker
         End Try
 
 
-        Dim ex2 As New ExceptionForm
-        ex2.ID = Me.ID
-        ex2.WindowTitle = Me.WindowTitle
-        ex2.Company = Me.Company
-        ex2.Program = Me.Program
+        Dim dialog As New ExceptionForm
+        dialog.ID = Me.ID
+        dialog.WindowTitle = Me.WindowTitle
+        dialog.Company = Me.Company
+        dialog.Program = Me.Program
         ' The normalized report URL is passed, not the raw Server value.
-        ex2.Server = Me.InternalServer
-        ex2.Version = Me.Version
-        ex2.ex = e
-        ex2.MainWelcomeText = Me.MainWelcomeText
-        ex2.SubWelcomeText = Me.SubWelcomeText
-        ex2.ErrorMessageText = Me.ErrorMessageText
-        ex2.SendLogCheckboxText = Me.SendLogCheckboxText
-        ex2.ExitText = Me.ExitText
-        ex2.RestartText = Me.RestartText
-        ex2.DetailsText = Me.DetailsText
-        ex2.CommentText = Me.CommentText
-        ex2.EmailCheckboxText = Me.EmailCheckboxText
-        ex2.EmailText = Me.EmailText
-        ex2.DateText = Me.DateText
-        ex2.ContinueText = Me.ContinueText
-        ex2.GenericText = Me.GenericText
-        ex2.ArchitectureText = Me.ArchitectureText
-        ex2.DescriptionText = Me.DescriptionText
-        ex2.MessageText = Me.MessageText
+        dialog.Server = Me.InternalServer
+        dialog.Version = Me.Version
+        dialog.ex = e
+        dialog.MainWelcomeText = Me.MainWelcomeText
+        dialog.SubWelcomeText = Me.SubWelcomeText
+        dialog.ErrorMessageText = Me.ErrorMessageText
+        dialog.SendLogCheckboxText = Me.SendLogCheckboxText
+        dialog.ExitText = Me.ExitText
+        dialog.RestartText = Me.RestartText
+        dialog.DetailsText = Me.DetailsText
+        dialog.CommentText = Me.CommentText
+        dialog.EmailCheckboxText = Me.EmailCheckboxText
+        dialog.EmailText = Me.EmailText
+        dialog.DateText = Me.DateText
+        dialog.ContinueText = Me.ContinueText
+        dialog.GenericText = Me.GenericText
+        dialog.ArchitectureText = Me.ArchitectureText
+        dialog.DescriptionText = Me.DescriptionText
+        dialog.MessageText = Me.MessageText
 
         ' Errors while showing the dialog are swallowed, so this handler never throws itself.
         Try
-            ex2.ShowDialog()
+            dialog.ShowDialog()
         Catch ex As Exception
         End Try
     End Sub
@@ -125,7 +125,7 @@ Public Class AdvancedBugTracker
     Public Property DateText As String = "Datum:"
     Public Property ContinueText As String = "&Weiter"
 
-    Private Sub ThreadExcption(sender As System.Object, ex As System.Threading.ThreadExceptionEventArgs)
+    Private Sub ThreadException(sender As System.Object, ex As System.Threading.ThreadExceptionEventArgs)
         ' IsTerminating is False because a thread exception does not end the process, so both
         ' events share one handler.
         ExceptionHandled(sender, New UnhandledExceptionEventArgs(ex.Exception, False))
