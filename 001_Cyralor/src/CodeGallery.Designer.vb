@@ -61,7 +61,7 @@ Partial Class CodeGallery
         'EntriesListView
         '
         Me.EntriesListView.AutoArrange = False
-        Me.EntriesListView.AutoResizeColoums = False
+        Me.EntriesListView.AutoResizeLastColumn = False
         Me.EntriesListView.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.EntriesListView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.EntriesColumnHeader})
         resources.ApplyResources(Me.EntriesListView, "EntriesListView")

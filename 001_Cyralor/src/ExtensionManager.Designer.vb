@@ -37,7 +37,7 @@ Partial Class ExtensionManager
         '
         'ExtensionsListView
         '
-        Me.ExtensionsListView.AutoResizeColoums = False
+        Me.ExtensionsListView.AutoResizeLastColumn = False
         Me.ExtensionsListView.FullRowSelect = True
         resources.ApplyResources(Me.ExtensionsListView, "ExtensionsListView")
         Me.ExtensionsListView.MultiSelect = False

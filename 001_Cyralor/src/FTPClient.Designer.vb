@@ -161,7 +161,7 @@ Partial Class FTPClient
         'LocalListview
         '
         Me.LocalListview.AllowDrop = true
-        Me.LocalListview.AutoResizeColoums = false
+        Me.LocalListview.AutoResizeLastColumn = false
         Me.LocalListview.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.LocalListview.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Dateiname, Me.Dateigröße, Me.Dateityp, Me.Änderungsdatum, Me.Berechtigungen})
         resources.ApplyResources(Me.LocalListview, "LocalListview")
@@ -238,7 +238,7 @@ Partial Class FTPClient
         'ServerListview
         '
         Me.ServerListview.AllowDrop = true
-        Me.ServerListview.AutoResizeColoums = false
+        Me.ServerListview.AutoResizeLastColumn = false
         Me.ServerListview.BorderStyle = System.Windows.Forms.BorderStyle.None
         Me.ServerListview.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4, Me.ColumnHeader5})
         resources.ApplyResources(Me.ServerListview, "ServerListview")
@@ -282,7 +282,7 @@ Partial Class FTPClient
         '
         'NetworkCommandsQueueListView
         '
-        Me.NetworkCommandsQueueListView.AutoResizeColoums = false
+        Me.NetworkCommandsQueueListView.AutoResizeLastColumn = false
         Me.NetworkCommandsQueueListView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader6, Me.ColumnHeader7, Me.ColumnHeader8, Me.ColumnHeader10, Me.ColumnHeader9})
         resources.ApplyResources(Me.NetworkCommandsQueueListView, "NetworkCommandsQueueListView")
         Me.NetworkCommandsQueueListView.FullRowSelect = true

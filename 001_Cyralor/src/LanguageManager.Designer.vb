@@ -116,7 +116,7 @@ Partial Class LanguageManager
         '
         'AdvancedListView2
         '
-        Me.AdvancedListView2.AutoResizeColoums = False
+        Me.AdvancedListView2.AutoResizeLastColumn = False
         Me.AdvancedListView2.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader2})
         Me.AdvancedListView2.FullRowSelect = True
         resources.ApplyResources(Me.AdvancedListView2, "AdvancedListView2")
@@ -324,7 +324,7 @@ Partial Class LanguageManager
         'AdvancedListView1
         '
         resources.ApplyResources(Me.AdvancedListView1, "AdvancedListView1")
-        Me.AdvancedListView1.AutoResizeColoums = False
+        Me.AdvancedListView1.AutoResizeLastColumn = False
         Me.AdvancedListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1})
         Me.AdvancedListView1.FullRowSelect = True
         Me.AdvancedListView1.Name = "AdvancedListView1"

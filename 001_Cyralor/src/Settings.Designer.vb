@@ -118,7 +118,7 @@
         'LanguagesListview
         '
         resources.ApplyResources(Me.LanguagesListview, "LanguagesListview")
-        Me.LanguagesListview.AutoResizeColoums = False
+        Me.LanguagesListview.AutoResizeLastColumn = False
         Me.LanguagesListview.CheckBoxes = True
         Me.LanguagesListview.FullRowSelect = True
         Me.LanguagesListview.Name = "LanguagesListview"

@@ -236,7 +236,7 @@ Partial Class ViewBugDetails
         '
         'AssembliesListView
         '
-        Me.AssembliesListView.AutoResizeColoums = False
+        Me.AssembliesListView.AutoResizeLastColumn = False
         Me.AssembliesListView.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me._Name, Me.Version_})
         resources.ApplyResources(Me.AssembliesListView, "AssembliesListView")
         Me.AssembliesListView.FullRowSelect = True

@@ -75,15 +75,15 @@ Namespace UI
 			Return iRtn
 		End Function
 
-        Public Property AutoResizeColoums() As Boolean
+        Public Property AutoResizeLastColumn() As Boolean
             Get
-                Return m_AutoResizeColoums
+                Return m_AutoResizeLastColumn
             End Get
             Set(ByVal value As Boolean)
-                m_AutoResizeColoums = value
+                m_AutoResizeLastColumn = value
             End Set
         End Property
-        Private m_AutoResizeColoums As Boolean
+        Private m_AutoResizeLastColumn As Boolean
 
         Protected Function GetSubItemBounds(ByVal Item As ListViewItem, ByVal SubItem As Integer) As Rectangle
 			Dim Results As Rectangle = Rectangle.Empty
@@ -110,13 +110,13 @@ Namespace UI
 			' This sums the widths of the columns shown before the target. With widths 50, 60, 70
 			' for columns 0 to 2 and order {2, 0, 1}, subitem 0 starts at Left + 70 with width 50.
 			For i = 0 To Order.Length - 1
-				Dim Colom As ColumnHeader = Me.Columns(Order(i))
+				Dim Column As ColumnHeader = Me.Columns(Order(i))
 
-				If Colom.Index = SubItem Then
+				If Column.Index = SubItem Then
 					Exit For
 				End If
 
-				ColPos += Colom.Width
+				ColPos += Column.Width
 			Next
 
 			Results = New Rectangle(ColPos, Bounds.Top, Me.Columns(Order(i)).Width, Bounds.Height)
@@ -136,7 +136,7 @@ Namespace UI
 			Public Item As ListViewItem
 		End Structure
 
-		Private Delegate Sub _AddEmbeddedControl(ByVal c As Control, ByVal col As Integer, ByVal row As Integer, ByVal _dockstype As DockStyle)
+		Private Delegate Sub _AddEmbeddedControl(ByVal c As Control, ByVal col As Integer, ByVal row As Integer, ByVal dock As DockStyle)
 
         Public Sub AddEmbeddedControl(ByVal c As Control, ByVal col As Integer, ByVal row As Integer)
             ' Invoke runs the four-argument overload on the UI thread and needs the handle to
@@ -215,7 +215,7 @@ Namespace UI
 		Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 			Select Case m.Msg
 				Case WM_PAINT
-					If Me.AutoResizeColoums AndAlso Me.View = View.Details AndAlso Me.Columns.Count > 0 Then
+					If Me.AutoResizeLastColumn AndAlso Me.View = View.Details AndAlso Me.Columns.Count > 0 Then
 						' Width -2 sizes the last column to fill the remaining width.
 						Me.Columns(Me.Columns.Count - 1).Width = -2
 					End If
