@@ -1,4 +1,3 @@
-' Written from its caller (Help > About, MainFrm.LoadAndClose.vb); the form was missing from the first commit.
 Public Class About
     Private Sub About_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         NameLabel.Text = My.Application.Info.ProductName

@@ -1,4 +1,3 @@
-' Written from its callers (Extras > Console, MainFrm.StateAndLoading.vb; CloseConsole at exit, MainFrm.LoadAndClose.vb); the window was missing from the first commit.
 Public Class Console
     Private WithEvents Interpreter As Process
 

@@ -1,4 +1,3 @@
-' Written from its caller (Extras > contrast analysis, MainFrm.ConstructorAndExtras.vb); the form was missing from the first commit.
 Public Class ContrastAnalyzer
     Private Sub TextColorButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TextColorButton.Click
         ColorDialog1.Color = PreviewLabel.ForeColor

@@ -1,4 +1,3 @@
-' Written from its callers (Extras > HTML validator, MainFrm.StateAndLoading.vb); the window was missing from the first commit.
 Imports System.Net
 Imports System.Text.RegularExpressions
 

@@ -1,4 +1,3 @@
-' Written from its caller (Help > Feedback, MainFrm.SessionAndToolbar.vb); the form was missing from the first commit.
 Imports System.Collections.Specialized
 Imports System.Net
 

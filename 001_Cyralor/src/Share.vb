@@ -1,4 +1,3 @@
-' Written from its callers (share document or selection, MainFrm.ConstructorAndExtras.vb); the class was missing from the first commit.
 Imports System.Collections.Specialized
 Imports System.Net
 Imports System.Text
