@@ -115,8 +115,8 @@ Public Class DocumentDockableForm
                     Dim reader As New StreamReader(filepath, GetChoosedEncoding(TextEncoding.UTF8withoutBOM), True)
                     Dim content As String = reader.ReadToEnd
                     reader.Dispose()
-                    ' "#CyraLor" is nine characters, so Remove(0, 9) passes only what follows it
-                    ' to DecryptString, together with the password typed into the input box.
+                    ' Remove(0, 9) drops "#CyraLor" and the carriage return after it, and passes the
+                    ' rest to DecryptString, together with the password typed into the input box.
                     If content.StartsWith("#CyraLor") Then
                             content = ShareDocument.DecryptString(content.Remove(0, 9), AdvancedLib.UI.AdvancedInputBox.Show(My.Resources.MainFrm_OpenFile_EnterPasswordMessage, My.Resources.MainFrm_OpenFile_EnterPasswordTitle, Me.Icon, My.Resources.MainFrm_OpenFile_EnterPasswordDefault))
                     End If

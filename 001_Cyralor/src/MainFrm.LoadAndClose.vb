@@ -306,8 +306,8 @@ Partial Public Class MainFrm
     End Sub
 
     ''' <summary>
-    ''' SaveAsync is started without waiting, so the save may still be running when this method
-    ''' returns. The tab must be a DocumentDockableForm, or the cast fails.
+    ''' SaveAsync saves before it returns, despite its name. The tab must be a DocumentDockableForm,
+    ''' or the cast fails.
     ''' </summary>
     Public Sub Save(Optional ByVal tab As AdvancedDockableForm = Nothing)
         If tab Is Nothing Then
