@@ -561,7 +561,6 @@ Public Class DocumentDockableForm
     End Function
 
 
-    Public Delegate Sub _SaveAs()
     Public Sub SaveAs()
         Dim SaveFileDialog As New SaveFileDialog
         SaveFileDialog.Filter = My.Resources.MainFrm_SaveAs_AllFiles & "(*.*)|*.*"
@@ -578,7 +577,6 @@ Public Class DocumentDockableForm
         End If
 
     End Sub
-    Public Delegate Sub _Save()
     Public Sub SaveAsync()
         Save()
     End Sub

@@ -109,6 +109,5 @@ Partial Public Class MainFrm
     Public Delegate Sub _CheckLinks()
     Public Delegate Sub _InitializeGecko()
     Private Delegate Sub _LoadLastData()
-    Public Delegate Sub _OpenFile(Path As String)
 
 End Class
