@@ -19,6 +19,8 @@ Public Class LocalServers
         Directory.CreateDirectory(Pages)
         Directory.CreateDirectory(Root)
         Directory.CreateDirectory("/var/run/vsftpd/empty")
+        ' Debian's PAM stack holds a wrong password's 530 back for about two seconds, as long as the FTP library waits for a reply.
+        File.WriteAllText("/etc/pam.d/cyralor-ftp", "auth required pam_unix.so nodelay" & vbLf & "account required pam_unix.so" & vbLf & "session required pam_unix.so" & vbLf)
         Process.Start("chown", User & " " & Root).WaitForExit()
         Directory.CreateDirectory(Path.Combine(Pages, "docs"))
         File.WriteAllText(Path.Combine(Pages, "index.html"), "<a href=""/about.html"">About</a> <a href=""./contact.html"">Contact</a> <a href=""docs/guide.html"">Guide</a> " &
@@ -29,7 +31,7 @@ Public Class LocalServers
         File.WriteAllText(Path.Combine(Pages, "faq.html"), "<a href=""/index.html"">Home</a>")
         File.WriteAllText(Path.Combine(Pages, "contact.html"), "<a href=""/about.html"">About</a>")
         File.WriteAllText(Pages & ".conf", "listen=YES" & vbLf & "listen_address=127.0.0.1" & vbLf & "anonymous_enable=NO" & vbLf & "local_enable=YES" & vbLf & "write_enable=YES" & vbLf & "local_umask=022" & vbLf &
-                          "dirmessage_enable=YES" & vbLf & "delay_failed_login=0" & vbLf & "seccomp_sandbox=NO" & vbLf & "isolate=NO" & vbLf & "isolate_network=NO" & vbLf & "pam_service_name=vsftpd" & vbLf & "local_root=" & Root & vbLf)
+                          "dirmessage_enable=YES" & vbLf & "delay_failed_login=0" & vbLf & "seccomp_sandbox=NO" & vbLf & "isolate=NO" & vbLf & "isolate_network=NO" & vbLf & "pam_service_name=cyralor-ftp" & vbLf & "local_root=" & Root & vbLf)
         ftp = Process.Start("vsftpd", Pages & ".conf")
         http = Process.Start(New ProcessStartInfo("python3", "-m http.server --bind 127.0.0.1 18089 -d " & Pages) With {.UseShellExecute = False, .RedirectStandardError = True})
         For Each port As Integer In {21, 18089}
