@@ -240,6 +240,7 @@ Public Class DocumentDockableForm
             .Text = Titel
 
             .TabText = Titel
+            .TabPageContextMenu = MainFrm.TabContext
             .AllowEndUserDocking = True
             .IsOnline = IsOnline
             .OnlinePath = OnlinePath

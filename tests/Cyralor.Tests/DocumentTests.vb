@@ -240,6 +240,18 @@ Public Class DocumentTests
         fresh.Close()
     End Sub
 
+    <Fact>
+    Public Sub TabMenuOfAnOpenedDocumentClosesAllOthers()
+        Dim frm As MainFrm = Clean()
+        Dim tab = Opened(frm, "tab.txt", "t")
+        Opened(frm, "next.txt", "n")
+        tab.Activate()
+        Assert.Same(frm.TabContext, tab.TabPageContextMenu)
+        tab.TabPageContextMenu.MenuItems(3).PerformClick()
+        Assert.Equal(New Object() {tab}, frm.DockPanel.Documents.ToArray())
+        tab.Close()
+    End Sub
+
     ''' <summary> .ci/run makes cups-pdf the default printer, writing each job as a PDF into this folder. </summary>
     Private Const PrintedFolder As String = "/var/spool/cups-pdf/cyralor"
 
